@@ -1,0 +1,53 @@
+Partial Class MDIParent1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RibbonButton15 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton16 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton17 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonGroup12 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonMenu4 As C1.Win.C1Ribbon.RibbonMenu
+    Friend WithEvents RibbonMenu5 As C1.Win.C1Ribbon.RibbonMenu
+    Friend WithEvents RibbonGroup13 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonButton23 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton24 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonGroup14 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonButton25 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonMenu6 As C1.Win.C1Ribbon.RibbonMenu
+    Friend WithEvents RibbonButton26 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton27 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonTab6 As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents RibbonGroup15 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonButton28 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton29 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton30 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton31 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonSeparator1 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonButton32 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton33 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonSeparator2 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonButton34 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton35 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton36 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonGroup17 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonButton45 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton46 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton55 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonGroup19 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonButton57 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton56 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonGroup20 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonButton59 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton58 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonGroup21 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonButton60 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonGroup22 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonMenu8 As C1.Win.C1Ribbon.RibbonMenu
+    Friend WithEvents RibbonSeparator4 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonButton63 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton64 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton65 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton66 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonGroup18 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonGroup24 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonSeparator5 As C1.Win.C1Ribbon.RibbonSeparator
+End Class

@@ -1,0 +1,52 @@
+Partial Class MDIParent1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RibbonCheckBox1 As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents RibbonCheckBox2 As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents RibbonGroup5 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonGroup8 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonButton37 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton38 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonSeparator7 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonButton39 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton40 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton41 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton42 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton43 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton44 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonSeparator8 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonButton67 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonCheckBox4 As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents RibbonGroup16 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonMenu2 As C1.Win.C1Ribbon.RibbonMenu
+    Friend WithEvents RibbonMenu3 As C1.Win.C1Ribbon.RibbonMenu
+    Friend WithEvents RibbonButton61 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton62 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton68 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonSeparator9 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonButton69 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton70 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonSeparator10 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonButton71 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton72 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton73 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonSeparator11 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonButton74 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton75 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonMenu10 As C1.Win.C1Ribbon.RibbonMenu
+    Friend WithEvents RibbonButton76 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton77 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton78 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton79 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton80 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonCheckBox5 As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents RibbonComboBox1 As C1.Win.C1Ribbon.RibbonComboBox
+    Friend WithEvents RibbonComboBox2 As C1.Win.C1Ribbon.RibbonComboBox
+    Friend WithEvents RibbonButton81 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton82 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton83 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton84 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton85 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton86 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton50 As C1.Win.C1Ribbon.RibbonButton
+End Class

@@ -1,0 +1,52 @@
+Partial Class PRJ_Tabella_CAVIevo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RibbonButton19 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonComboBox4 As C1.Win.C1Ribbon.RibbonComboBox
+    Friend WithEvents RibbonSeparator1 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonSeparator2 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonSeparator3 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonButton20 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton13 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton21 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonComboBox5 As C1.Win.C1Ribbon.RibbonComboBox
+    Friend WithEvents RibbonSeparator4 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonComboBox2 As C1.Win.C1Ribbon.RibbonComboBox
+    Friend WithEvents RibbonButton8 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton9 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton10 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton11 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton12 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton14 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton15 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton16 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton22 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents C1SplitContainer1 As C1.Win.C1SplitContainer.C1SplitContainer
+    Friend WithEvents C1SplitterPanel1 As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents C1SplitterPanel2 As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RibbonComboBox7 As C1.Win.C1Ribbon.RibbonComboBox
+    Friend WithEvents ToolStripMenuItem16 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem17 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem18 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RibbonLabel3 As C1.Win.C1Ribbon.RibbonLabel
+    Friend WithEvents C1FlexGrid1 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents C1TrueDBGrid2 As C1.Win.C1TrueDBGrid.C1TrueDBGrid
+    Friend WithEvents C1CommandDock1 As C1.Win.C1Command.C1CommandDock
+    Friend WithEvents C1DockingTab1 As C1.Win.C1Command.C1DockingTab
+    Friend WithEvents C1DockingTabPage1 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents RibbonToggleButton2 As C1.Win.C1Ribbon.RibbonToggleButton
+    Friend WithEvents RibbonSeparator6 As C1.Win.C1Ribbon.RibbonSeparator
+End Class

@@ -1,0 +1,50 @@
+Partial Class PRJ_Tabella_CAVIevo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RibbonButton23 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton24 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton25 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton26 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ToolStripDropDownButton3 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents Zoom50 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Zoom60 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Zoom70 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Zoom80 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Zoom90 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Zoom100 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Zoom120 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Zoom150 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Zoom200 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RibbonButton27 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton28 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton29 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents StartUP_Label As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents RibbonButton30 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ToolStripDropDownButton4 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripMenuItem24 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem27 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem30 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CurrentCableToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AllCablesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem32 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResetAllCheckToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WiresInterconnectedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CableWithChapterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CableWithoutChapterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TableOfCablesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InterconnectionListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RibbonButton31 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents DeleteFilteredDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DeleteAllInterconnectionNoteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InsertBridgeConnectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InsertNewBridgeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteExeistingBridgeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SearchDynamicBridgeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AutohideWireViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RibbonINFO As C1.Win.C1Ribbon.RibbonLabel
+End Class

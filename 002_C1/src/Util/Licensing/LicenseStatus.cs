@@ -1,0 +1,12 @@
+namespace C1.Util.Licensing
+{
+    /// <summary>
+    /// Possible outcomes of a license check.
+    /// </summary>
+    internal enum LicenseStatus
+    {
+        Valid,
+        Expired,
+        Unlicensed,
+    };
+}
