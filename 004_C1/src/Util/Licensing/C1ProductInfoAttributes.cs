@@ -11,26 +11,4 @@ namespace C1.Util.Licensing
         Unlicensed,
         Expired
     };
-
-    /// <summary>
-    /// Holds the name shown for a product in its about box.
-    /// </summary>
-    [AttributeUsage(AttributeTargets.All, Inherited = false)]
-    internal class C1AboutNameAttribute : Attribute
-    {
-        private string _aboutName;
-
-        public C1AboutNameAttribute(string aboutName)
-        {
-            _aboutName = aboutName;
-        }
-
-        public string AboutName
-        {
-            get
-            {
-                return _aboutName;
-            }
-        }
-    }
 }

@@ -1,0 +1,58 @@
+Imports BGA_cry
+
+''' <summary>Login: the EULA acceptance and the users of User.lic.</summary>
+Public Class LoginTests
+
+    Private Shared Function Acceptance() As String
+        Return Application.UserAppDataPath & "\" & "Acceptance_license_Rev" & DalroZo.My.MyProject.Application.Info.Version.ToString & ".dat"
+    End Function
+
+    Private Shared Sub WriteUsers(ParamArray userPass() As String)
+        Dim key = DalroZo.My.MySettings.Default.BGA_CryptoKEY
+        File.WriteAllLines(Path.Combine(ExeDir(), "User.lic"), userPass.Select(Function(x) BGA_Crypto.Encrypt(x, key)))
+    End Sub
+
+    <Fact>
+    Public Sub EULA_not_accepted_disables_the_login_until_it_is_accepted()
+        Ui.Start()
+        ExeDir()
+        File.Delete(Acceptance())
+        Dim f As New DalroZo.Login
+        f.Show()
+        Assert.False(f.User.Enabled)
+        Assert.False(f.OK.Enabled)
+
+        f.Button2.PerformClick()
+
+        Assert.True(f.User.Enabled)
+        Assert.True(f.OK.Enabled)
+        Assert.StartsWith("Acceptance LICENSE - EULA", File.ReadAllText(Acceptance()))
+        CloseAll()
+    End Sub
+
+    <Fact>
+    Public Sub A_user_of_User_lic_opens_the_main_window_and_a_wrong_password_does_not()
+        Ui.Start()
+        WriteUsers("USERB", "secretB", "ADMIN", "secretA")
+
+        Dim f As New DalroZo.Login
+        f.Show()
+        f.Button2.PerformClick()
+        f.User.Text = "ADMIN"
+        f.Pass.Text = "wrong"
+        f.OK.PerformClick()
+        Assert.True(f.IsDisposed)
+        Assert.Null(OpenForm(Of DalroZo.MDIParent1)())
+
+        f = New DalroZo.Login
+        f.Show()
+        f.User.Text = "ADMIN"
+        f.Pass.Text = "secretA"
+        f.OK.PerformClick()
+        Dim main = OpenForm(Of DalroZo.MDIParent1)()
+        Assert.NotNull(main)
+        Assert.Equal("ADMIN", main.ToolStripStatusLabel3.Text)
+        CloseAll()
+    End Sub
+
+End Class
