@@ -22,17 +22,17 @@ Public Module TORMEDOR_Event_MANAGEMENT
 
     Private Sub Scrivi(ByVal sql As String, ByVal ParamArray valori() As Object)
         If String.IsNullOrEmpty(My.Settings.BGA_PRJ_strConn) Then Exit Sub
+        Dim conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
         Try
-            Using conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
-                conn.Open()
-                Using cmd As New OleDbCommand(sql, conn)
-                    For Each valore In valori
-                        cmd.Parameters.AddWithValue("?", If(valore, ""))
-                    Next
-                    cmd.ExecuteNonQuery()
-                End Using
-            End Using
+            conn.Open()
+            Dim cmd As New OleDbCommand(sql, conn)
+            For Each valore In valori
+                cmd.Parameters.AddWithValue("?", If(valore, ""))
+            Next
+            cmd.ExecuteNonQuery()
         Catch
+        Finally
+            conn.Close()
         End Try
     End Sub
 
