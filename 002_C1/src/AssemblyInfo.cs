@@ -22,3 +22,11 @@ using System.Resources;
 [assembly: CLSCompliant(false)]
 [assembly: ComVisible(false)]
 [assembly: System.Runtime.InteropServices.Guid("684FB72C-5C93-40FA-A9B7-B8FA271EDB42")]
+
+/// <summary>
+/// Version text of this build, as AssemblyInformationalVersion above reads it.
+/// </summary>
+internal static class AssemblyInfo
+{
+	internal const string InformationalVersion = "4.0.20173.282";
+}

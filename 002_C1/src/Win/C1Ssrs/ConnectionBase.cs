@@ -171,8 +171,8 @@ namespace C1.Win.C1Ssrs
 
             /// <summary>
             /// On abort the scope is dropped without Dispose, because disposing a scope on a thread
-            /// other than the one that made it throws. Both paths abort the channel rather than
-            /// closing it.
+            /// other than the one that made it throws. A channel still open is closed, any other is
+            /// aborted: on Mono, aborting a channel also disposes the factory it came from.
             /// </summary>
             void Close(bool abort)
             {
@@ -184,7 +184,10 @@ namespace C1.Win.C1Ssrs
                             _scope.Dispose();
                         _scope = null;
                     }
-                    ((ICommunicationObject)Channel).Abort();
+                    if (abort || Channel.State != CommunicationState.Opened)
+                        ((ICommunicationObject)Channel).Abort();
+                    else
+                        Channel.Close();
                     Channel = null;
                 }
             }
@@ -227,7 +230,10 @@ namespace C1.Win.C1Ssrs
 		}
         internal static bool IsSecurityException(Exception ex)
 		{
-            return ex is System.ServiceModel.Security.MessageSecurityException;
+            // Mono reports a refused sign-in (HTTP 401) as a WebException, not as MessageSecurityException.
+            WebException webException = ex as WebException;
+            return ex is System.ServiceModel.Security.MessageSecurityException
+                || webException != null && webException.Response is HttpWebResponse && ((HttpWebResponse)webException.Response).StatusCode == HttpStatusCode.Unauthorized;
 		}
         /// <summary>
         /// Abort is used instead of Close so that a faulted factory does not throw; the ref

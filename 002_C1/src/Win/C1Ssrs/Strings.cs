@@ -48,4 +48,13 @@ namespace C1.Win.C1Ssrs
 		}
 		#endregion
 	}
+
+	/// <summary>
+	/// Strings type of the property-grid attributes (C1Description); it holds no resources of
+	/// its own, so StringsManager looks the texts up in the satellite resources or keeps the defaults.
+	/// </summary>
+	[System.Reflection.Obfuscation(Exclude = true, ApplyToMembers = true), DoNotObfuscateType]
+	static class AttrStrings
+	{
+	}
 }

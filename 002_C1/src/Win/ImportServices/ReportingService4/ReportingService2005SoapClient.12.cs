@@ -1,8 +1,6 @@
 namespace C1.Win.ImportServices.ReportingService4 {
     
     
-    [System.Diagnostics.DebuggerStepThroughAttribute()]
-    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")]
     public partial class ReportingService2005SoapClient : System.ServiceModel.ClientBase<C1.Win.ImportServices.ReportingService4.ReportingService2005Soap>, C1.Win.ImportServices.ReportingService4.ReportingService2005Soap {
         public C1.Win.ImportServices.ReportingService4.ServerInfoHeader GetExtensionSettings(string Extension, out C1.Win.ImportServices.ReportingService4.ExtensionParameter[] ExtensionParameters) {
             C1.Win.ImportServices.ReportingService4.GetExtensionSettingsRequest inValue = new C1.Win.ImportServices.ReportingService4.GetExtensionSettingsRequest();

@@ -683,6 +683,66 @@ namespace C1.Win.ImportServices.ReportingService4 {
         System.IAsyncResult ReportingService2005Soap.BeginRegenerateModel(RegenerateModelRequest request, System.AsyncCallback callback, object asyncState) {
             return base.Channel.BeginRegenerateModel(request, callback, asyncState);
         }
+        
+        [System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)]
+        public System.IAsyncResult BeginRegenerateModel(BatchHeader BatchHeader, string Model, System.AsyncCallback callback, object asyncState) {
+            RegenerateModelRequest inValue = new RegenerateModelRequest();
+            inValue.BatchHeader = BatchHeader;
+            inValue.Model = Model;
+            return ((ReportingService2005Soap)(this)).BeginRegenerateModel(inValue, callback, asyncState);
+        }
+        
+        [System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)]
+        RegenerateModelResponse ReportingService2005Soap.EndRegenerateModel(System.IAsyncResult result) {
+            return base.Channel.EndRegenerateModel(result);
+        }
+        
+        [System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)]
+        public ServerInfoHeader EndRegenerateModel(System.IAsyncResult result, out Warning[] Warnings) {
+            RegenerateModelResponse retVal = ((ReportingService2005Soap)(this)).EndRegenerateModel(result);
+            Warnings = retVal.Warnings;
+            return retVal.ServerInfoHeader;
+        }
+        
+        private System.IAsyncResult OnBeginRegenerateModel(object[] inValues, System.AsyncCallback callback, object asyncState) {
+            BatchHeader BatchHeader = ((BatchHeader)(inValues[0]));
+            string Model = ((string)(inValues[1]));
+            return this.BeginRegenerateModel(BatchHeader, Model, callback, asyncState);
+        }
+        
+        private object[] OnEndRegenerateModel(System.IAsyncResult result) {
+            Warning[] Warnings = base.GetDefaultValueForInitialization<Warning[]>();
+            ServerInfoHeader retVal = this.EndRegenerateModel(result, out Warnings);
+            return new object[] {
+                    Warnings,
+                    retVal};
+        }
+        
+        private void OnRegenerateModelCompleted(object state) {
+            if ((this.RegenerateModelCompleted != null)) {
+                System.ServiceModel.ClientBase<ReportingService2005Soap>.InvokeAsyncCompletedEventArgs e = ((System.ServiceModel.ClientBase<ReportingService2005Soap>.InvokeAsyncCompletedEventArgs)(state));
+                this.RegenerateModelCompleted(this, new RegenerateModelCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState));
+            }
+        }
+        
+        public void RegenerateModelAsync(BatchHeader BatchHeader, string Model) {
+            this.RegenerateModelAsync(BatchHeader, Model, null);
+        }
+        
+        public void RegenerateModelAsync(BatchHeader BatchHeader, string Model, object userState) {
+            if ((this.onBeginRegenerateModelDelegate == null)) {
+                this.onBeginRegenerateModelDelegate = new System.ServiceModel.ClientBase<ReportingService2005Soap>.BeginOperationDelegate(this.OnBeginRegenerateModel);
+            }
+            if ((this.onEndRegenerateModelDelegate == null)) {
+                this.onEndRegenerateModelDelegate = new System.ServiceModel.ClientBase<ReportingService2005Soap>.EndOperationDelegate(this.OnEndRegenerateModel);
+            }
+            if ((this.onRegenerateModelCompletedDelegate == null)) {
+                this.onRegenerateModelCompletedDelegate = new System.Threading.SendOrPostCallback(this.OnRegenerateModelCompleted);
+            }
+            base.InvokeAsync(this.onBeginRegenerateModelDelegate, new object[] {
+                        BatchHeader,
+                        Model}, this.onEndRegenerateModelDelegate, this.onRegenerateModelCompletedDelegate, userState);
+        }
     }
 }
 #pragma warning restore 1591

@@ -1,6 +1,4 @@
 namespace C1.Win.ImportServices.ReportingService4 {
-    [System.Diagnostics.DebuggerStepThroughAttribute()]
-    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")]
     public partial class ReportingService2005SoapClient : System.ServiceModel.ClientBase<ReportingService2005Soap>, ReportingService2005Soap {
         [System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)]
         ReportingService4.SetSystemPropertiesResponse ReportingService4.ReportingService2005Soap.SetSystemProperties(ReportingService4.SetSystemPropertiesRequest request) {

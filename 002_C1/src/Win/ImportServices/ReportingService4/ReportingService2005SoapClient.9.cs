@@ -4,8 +4,6 @@ namespace C1.Win.ImportServices.ReportingService4 {
     using System;
     using System.Xml.Serialization;
     using System.ServiceModel;
-    [System.Diagnostics.DebuggerStepThroughAttribute()]
-    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")]
     public partial class ReportingService2005SoapClient : System.ServiceModel.ClientBase<ReportingService2005Soap>, ReportingService2005Soap {
         
         private void OnListReportHistoryCompleted(object state) {

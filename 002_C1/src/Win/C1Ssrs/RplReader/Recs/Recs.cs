@@ -1,5 +1,4 @@
 using System.Collections.Generic;
-using C1.Util.Localization;
 
 namespace C1.Win.C1Ssrs.RplReader.Recs
 {

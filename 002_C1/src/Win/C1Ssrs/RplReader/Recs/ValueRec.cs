@@ -5,5 +5,10 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
     /// </summary>
     public class ValueRec : RplRec
     {
+        protected override void Read(RplReader rr)
+        {
+            // Stands for a RichTextBox's original value (property 34), whose layout this reader does not know.
+            throw new System.NotSupportedException();
+        }
     }
 }
