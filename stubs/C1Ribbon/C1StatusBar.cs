@@ -1,5 +1,6 @@
 // Stand-in for the C1 status bar: an XView docked at the bottom of its form that shows its left pane items
 // from the left edge and its right pane items against the right edge, on a WinForms StatusStrip.
+using System;
 using System.ComponentModel;
 using System.Windows.Forms;
 
@@ -16,6 +17,8 @@ namespace C1.Win.C1Ribbon
             Height = 22;
             _strip.Items.Add(_gap);
             Controls.Add(_strip);
+            // The bar grows when its items need more than the height it was given (fonts differ between systems).
+            _strip.Layout += (s, e) => Height = Math.Max(Height, _strip.PreferredSize.Height);
             LeftPaneItems = RibbonCollection<RibbonItem>.Of(_strip.Items, () => 0);
             RightPaneItems = RibbonCollection<RibbonItem>.Of(_strip.Items, () => _strip.Items.IndexOf(_gap) + 1);
         }

@@ -142,11 +142,15 @@ namespace C1.Win.C1Ribbon
     {
         private readonly CheckBox _box;
 
-        public RibbonCheckBox() : this(new CheckBox { AutoSize = true, BackColor = Color.Transparent }) { }
+        public RibbonCheckBox() : this(new CheckBox { AutoSize = true }) { }
 
-        private RibbonCheckBox(CheckBox box) : base(new ToolStripControlHost(box))
+        private RibbonCheckBox(CheckBox box) : base(new ToolStripControlHost(box) { AutoSize = false, ControlAlign = ContentAlignment.MiddleLeft })
         {
             _box = box;
+            // The size is taken again once the box has its handle, when it has the font of the strip that shows it.
+            EventHandler fit = (s, e) => { Tool.Size = box.PreferredSize; Tool.Owner?.PerformLayout(); };
+            box.TextChanged += fit;
+            box.HandleCreated += fit;
             box.Click += (s, e) => Click?.Invoke(this, e);
             box.CheckedChanged += (s, e) => CheckedChanged?.Invoke(this, e);
         }
@@ -164,6 +168,8 @@ namespace C1.Win.C1Ribbon
         {
             _box.Image = SmallImage;
             _box.TextImageRelation = TextImageRelation.ImageBeforeText;
+            Tool.Size = _box.PreferredSize;
+            Tool.Owner?.PerformLayout();
         }
     }
 
@@ -179,6 +185,7 @@ namespace C1.Win.C1Ribbon
             panel.Controls.Add(_label);
             panel.Controls.Add(_combo);
             _combo.SelectedIndexChanged += (s, e) => SelectedIndexChanged?.Invoke(this, e);
+            panel.HandleCreated += (s, e) => Fit();
             Fit();
         }
 
@@ -226,6 +233,7 @@ namespace C1.Win.C1Ribbon
             _label.SetBounds(0, 0, labelWidth, _combo.Height);
             _combo.Left = labelWidth;
             Tool.Size = new Size(labelWidth + _combo.Width, _combo.Height);
+            Tool.Owner?.PerformLayout();
         }
     }
 
