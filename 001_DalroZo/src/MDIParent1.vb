@@ -21,7 +21,14 @@ Partial Public Class MDIParent1
 
     Private Sub MDIParent1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
+            ' The C.evo Config items show the stored choices.
+            RibbonComboBox1.Text = My.Settings.BGA_AutoSizeColumnsMode
+            RibbonComboBox2.Text = My.Settings.BGA_GridSelectionMode
+            RibbonCheckBox1.Checked = (My.Settings.BGA_CableGridColorView = "True")
+            RibbonCheckBox2.Checked = (My.Settings.BGA_CableColorFromRevision = "True")
+            RibbonCheckBox3.Checked = (My.Settings.BGA_CableRowColorFromCheck = "True")
             RibbonCheckBox5.Checked = (My.Settings.BGA_MinimizeRIBBON = "True")
+            RibbonCheckBox6.Checked = My.Settings.ProjectNAME_NETWORK_VERSION
             AggiornaRecenti(Nothing)
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)
@@ -379,6 +386,11 @@ Partial Public Class MDIParent1
 
     Private Sub RibbonButton54_Click(sender As Object, e As EventArgs) Handles RibbonButton54.Click
         BGA_ActivationCODE.Show()
+    End Sub
+
+    Private Sub RibbonButton61_Click(sender As Object, e As EventArgs) Handles RibbonButton61.Click
+        Dim utenti As New BGA_UsersMANAGEMENT
+        utenti.ShowDialog(Me)
     End Sub
 
     Private Sub RibbonButton18_Click(sender As Object, e As EventArgs) Handles RibbonButton18.Click

@@ -47,12 +47,59 @@ Public Class LoginTests
         f = New DalroZo.Login
         f.Show()
         f.User.Text = "ADMIN"
+        f.OK.PerformClick()
+        Assert.Null(OpenForm(Of DalroZo.MDIParent1)())
+
+        f = New DalroZo.Login
+        f.Show()
+        f.User.Text = "ADMIN"
         f.Pass.Text = "secretA"
         f.OK.PerformClick()
         Dim main = OpenForm(Of DalroZo.MDIParent1)()
         Assert.NotNull(main)
         Assert.Equal("ADMIN", main.ToolStripStatusLabel3.Text)
+        Assert.Equal(6, main.C1Ribbon1.Tabs.Count)
         CloseAll()
     End Sub
+
+End Class
+
+''' <summary>Users management (MDIParent1's RibbonButton61) writes the users that Login accepts.</summary>
+Public Class UsersManagementTests
+
+    <Fact>
+    Public Sub Users_added_and_removed_in_Users_management_are_the_ones_Login_accepts()
+        Ui.Start()
+        File.Delete(Path.Combine(ExeDir(), "User.lic"))
+        Dim main = DalroZo.My.MyProject.Forms.MDIParent1
+        main.Show()
+        Dim edit As New Timer With {.Interval = 100}
+        AddHandler edit.Tick, Sub()
+                                  Dim f = OpenForm(Of DalroZo.BGA_UsersMANAGEMENT)()
+                                  If f Is Nothing Then Exit Sub
+                                  edit.Stop()
+                                  f.Utenti.Rows.Add("ANNA", "a1")
+                                  f.Utenti.Rows.Add("BRUNO", "b2")
+                                  f.Utenti.Rows.RemoveAt(0)
+                                  f.Save.PerformClick()
+                              End Sub
+        edit.Start()
+        Click(main.RibbonButton61)
+        CloseAll()
+
+        Assert.False(LogIn("ANNA", "a1"))
+        Assert.True(LogIn("BRUNO", "b2"))
+        CloseAll()
+    End Sub
+
+    Private Shared Function LogIn(user As String, pass As String) As Boolean
+        Dim f As New DalroZo.Login
+        f.Show()
+        f.Button2.PerformClick()
+        f.User.Text = user
+        f.Pass.Text = pass
+        f.OK.PerformClick()
+        Return OpenForm(Of DalroZo.MDIParent1)() IsNot Nothing
+    End Function
 
 End Class
