@@ -13,7 +13,7 @@ Namespace Global.BGA_rep
 
         ''' <summary>Writes the project's cables (TABELLA_CAVI) to File_PDF; Visualizza opens it when written.</summary>
         Public Sub ReportPDF_TABLEOFCABLE(ByVal File_PDF As String, ByVal Visualizza As Boolean)
-            Dim SQL_Query As String = "SELECT REVISIONE_CAVO AS [REV], CAVO, CODICE_CAVO AS [CODE], SEZIONE_CAVO AS [SECTION], " &
+            Dim SQL_Query As String = "SELECT REVISIONE_CAVO AS [REV], CAVO AS [CABLE], CODICE_CAVO AS [CODE], SEZIONE_CAVO AS [SECTION], " &
                 "TIPO_CAVO AS [TYPE], DIAMETRO_CAVO AS [DIAMETER], QUADRO_RIFERIMENTO AS [REF BOARD], DA_QUADRO AS [FROM], " &
                 "DA_MORSETTIERA AS [FROM TERMINAL], A_QUADRO AS [TO], A_MORSETTIERA AS [TO TERMINAL], LIVELLO_CAVO AS [LEVEL], " &
                 "LUNGHEZZA_TOTALE AS [LENGTH], NOTE_CAVO AS [NOTE] FROM TABELLA_CAVI ORDER BY CAVO"
@@ -22,7 +22,7 @@ Namespace Global.BGA_rep
 
         ''' <summary>Writes the project's interconnections (TABELLA_INTERCONNESSIONI) to File_PDF.</summary>
         Public Sub ReportPDF_INTERCONNECTIONLIST(ByVal File_PDF As String, ByVal Visualizza As Boolean)
-            Dim SQL_Query As String = "SELECT REVISIONE_CONNESSIONE AS [REV], CAVO, PARTENZA_CONNESSIONE AS [FROM], " &
+            Dim SQL_Query As String = "SELECT REVISIONE_CONNESSIONE AS [REV], CAVO AS [CABLE], PARTENZA_CONNESSIONE AS [FROM], " &
                 "ARRIVO_CONNESSIONE AS [TO], NOTE_CONNESSIONE AS [NOTE] FROM TABELLA_INTERCONNESSIONI ORDER BY CAVO, ID"
             Call MakeREPORT.Report_PDF(File_PDF, "Interconnection list", SQL_Query, Visualizza)
         End Sub

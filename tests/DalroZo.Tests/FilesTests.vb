@@ -1,3 +1,4 @@
+Imports Mono.Data.Sqlite
 Imports PdfSharp.Pdf
 Imports PdfSharp.Pdf.IO
 
@@ -39,5 +40,43 @@ Public Class FilesTests
         For Each atteso In {"Interconnection list - Plant", "W-101", "X1:4", "U1"}
             Assert.Contains(atteso, testo)
         Next
+    End Sub
+    <Fact>
+    Public Sub QR_Code_shows_the_code_of_the_text_it_is_given()
+        Ui.Start()
+        DalroZo.My.MySettings.Default.BGA_QR_Code = "W-101"
+        Dim f = DalroZo.My.MyProject.Forms.PRJ_QR_Code
+        f.Show()
+        Dim lettore As New ZXing.BarcodeReader
+        Assert.Equal("W-101", lettore.Decode(CType(f.C1BarCode1.Image, Drawing.Bitmap))?.Text)
+        f.TextBox1.Text = "W-102 QE1 > M13"
+        Assert.Equal("W-102 QE1 > M13", lettore.Decode(CType(f.C1BarCode1.Image, Drawing.Bitmap))?.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Catalogue_report_shows_the_catalogue_rows()
+        Ui.Start()
+        ' Under dotnet test Application.StartupPath is the test host's folder (Mono takes it from the command
+        ' line), not the program's: the report placeholder the form looks for is put there for the test.
+        Dim rpt = Path.Combine(Application.StartupPath, "Anag_REPORT_CAVI.rpt"), messo = Not File.Exists(rpt)
+        If messo Then File.Copy(Path.Combine(ExeDir(), "Anag_REPORT_CAVI.rpt"), rpt)
+        Using conn As New SqliteConnection("Data Source=" & Path.Combine(ExeDir(), "PELRERIO_ANAGRAFICA.accdb")),
+              cmd As New SqliteCommand("INSERT INTO ANAGRAFICA_CAVI (GRUPPO_CAVO, CODICE_CAVO) VALUES ('TEST', 'FG7R-4X2.5')", conn)
+            conn.Open()
+            cmd.ExecuteNonQuery()
+            Try
+                Dim catalogo = DalroZo.My.MyProject.Forms.Anag_CAVIevo
+                catalogo.Show()
+                catalogo.ToolStripButton3.PerformClick()
+                Assert.True(WaitFor(Function() OpenForm(Of DalroZo.Anag_REPORT)() IsNot Nothing))
+                Dim griglia = OpenForm(Of DalroZo.Anag_REPORT)().CrystalReportViewer1.Controls.OfType(Of DataGridView)().First()
+                Assert.Contains(griglia.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells("CODICE_CAVO").Value) = "FG7R-4X2.5")
+            Finally
+                cmd.CommandText = "DELETE FROM ANAGRAFICA_CAVI WHERE GRUPPO_CAVO = 'TEST'"
+                cmd.ExecuteNonQuery()
+                If messo Then File.Delete(rpt)
+            End Try
+        End Using
+        Assert.Empty(Messages)
     End Sub
 End Class
