@@ -133,6 +133,7 @@ Partial Public Class MDIParent1
         My.Settings.REV_ti = UltimaRevisione("CARTIGLIO_TABELLA_INTERCONNESSIONI")
         My.Settings.REV_tp = UltimaRevisione("CARTIGLIO_TABELLA_PASSERELLE")
         My.Settings.REV_tt = UltimaRevisione("CARTIGLIO_TABELLA_TUBI")
+        My.Settings.REV_rm = UltimaRevisione("CARTIGLIO_TABELLA_BOBINE")
         ToolStripStatusLabel6.Text = If(My.Settings.REV_tc = "", "**", My.Settings.REV_tc)
         ToolStripStatusLabel8.Text = If(My.Settings.REV_ti = "", "**", My.Settings.REV_ti)
         ToolStripStatusLabel10.Text = If(My.Settings.REV_tp = "", "**", My.Settings.REV_tp)
@@ -166,6 +167,7 @@ Partial Public Class MDIParent1
         My.Settings.REV_ti = ""
         My.Settings.REV_tp = ""
         My.Settings.REV_tt = ""
+        My.Settings.REV_rm = ""
         ToolStripStatusLabel6.Text = "**"
         ToolStripStatusLabel8.Text = "**"
         ToolStripStatusLabel10.Text = "**"
@@ -342,6 +344,36 @@ Partial Public Class MDIParent1
     Private Sub RibbonButton9_Click(sender As Object, e As EventArgs) Handles RibbonButton9.Click
         My.Settings.Save()
         Me.Close()
+    End Sub
+#End Region
+
+#Region "Revisions"
+    ''' <summary>Project Management > Revision: the title-block tables of the project documents and the reference drawings.</summary>
+    Private Sub RibbonButtonRevision_Click(sender As Object, e As EventArgs) Handles RibbonButton28.Click, RibbonButton29.Click, RibbonButton30.Click, RibbonButton31.Click, RibbonButton32.Click, RibbonButton33.Click, RibbonButton34.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            Dim figlio As Form
+            If sender Is RibbonButton28 Then
+                figlio = PRJ_Revisione_CAVIevo
+            ElseIf sender Is RibbonButton29 Then
+                figlio = PRJ_Revisione_INTERCevo
+            ElseIf sender Is RibbonButton30 Then
+                figlio = PRJ_Revisione_PASSevo
+            ElseIf sender Is RibbonButton31 Then
+                figlio = PRJ_Revisione_TUBIevo
+            ElseIf sender Is RibbonButton32 Then
+                figlio = PRJ_Revisione_INSTALLAZIONECAVIevo
+            ElseIf sender Is RibbonButton33 Then
+                figlio = PRJ_Revisione_BOBINEevo
+            Else
+                figlio = PRJ_ReferenceDRAWINGS
+            End If
+            figlio.MdiParent = Me
+            figlio.Dock = DockStyle.Fill
+            figlio.Show()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
     End Sub
 #End Region
 

@@ -73,6 +73,9 @@ Public Class PRJ_ReferenceDRAWINGS
 
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "REFERENCE_DRAWINGS"
+            ' Bound again to the filled source: Mono's grid takes the fields only when it is bound to one.
+            DataGridView1.DataSource = Nothing
+            DataGridView1.DataSource = BindingSource1
 
             BGA_connection.Close()
             ' Leaves every loaded row Unchanged, so only edits made on this screen are saved at
@@ -91,6 +94,19 @@ Public Class PRJ_ReferenceDRAWINGS
             Call BGA_Event_MANAGEMENT.RegistrazioneEVENTO("Error: " & stringaErrore)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A row just added becomes the current one, and the grid is drawn again from the list once the add is done, as
+    ''' on .NET: Mono's BindingSource leaves the position where it was (so FormClosed's EndEdit missed the last new
+    ''' row), and Mono's grid shows every committed new row twice.
+    ''' </summary>
+    Private Sub BindingSource1_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs) Handles BindingSource1.ListChanged
+        If e.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded AndAlso e.NewIndex = BindingSource1.Count - 1 Then
+            BindingSource1.Position = e.NewIndex
+            BeginInvoke(New MethodInvoker(Sub() BindingSource1.ResetBindings(False)))
+        End If
+    End Sub
+
     Private Sub DataGridView1_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles DataGridView1.SelectionChanged
         Try
             ' Runs on every selection change, so widths fit only the rows currently displayed.
@@ -132,10 +148,13 @@ Public Class PRJ_ReferenceDRAWINGS
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
             ' PASSO 3
-            Me.BindingSource1.MoveFirst()
-            ' Pasting always starts at the first cell of the first row, whatever was selected;
-            ' with no rows this throws and the error is reported below.
-            Me.DataGridView1.CurrentCell = DataGridView1(0, 0)
+            ' Pasting starts at the first row inserted by Step 1 ("....."), so the drawings already
+            ' listed stay; with no such row this throws and the error is reported below.
+            Dim primo As Integer = 0
+            While primo < DataGridView1.Rows.Count AndAlso DataGridView1(0, primo).Value & "" <> "....."
+                primo += 1
+            End While
+            Me.DataGridView1.CurrentCell = DataGridView1(0, primo)
             ' * The insertion point is based on the currentcell
             Dim rowsArr() As String = Clipboard.GetText.Split(New Char() {Chr(13)})
             Dim colArr() As String
@@ -144,8 +163,8 @@ Public Class PRJ_ReferenceDRAWINGS
             iRow = DataGridView1.SelectedCells(0).RowIndex
             iCol = DataGridView1.SelectedCells(0).ColumnIndex
             For r = 0 To rowsArr.Length - 1
-                ' * Avoid last empty line
-                If rowsArr(r) = "" Then Continue For
+                ' * Avoid last empty line (after the last CR only the LF of the CR/LF pair is left)
+                If rowsArr(r).Trim(Chr(10)) = "" Then Continue For
                 ' * tab is the delimiter symbol
                 colArr = rowsArr(r).Split(New Char() {Chr(9)})
 

@@ -739,9 +739,8 @@ Public Class PRJ_Revisione_BOBINEevo
             Dim DataCorrente As Date = Date.Now
             ' ** CONVERSIONE DATA CORRENTE IN STRINGA DD/MM/YYYY
             Dim BGA_DateString As String
-            ' In a .NET custom format, "/" stands for the current culture's date separator, so the
-            ' text follows the regional setting rather than always using slashes.
-            BGA_DateString = DataCorrente.ToString("dd/MM/yyyy")
+            ' The short date of the current culture: the grid reads the text back in that culture.
+            BGA_DateString = DataCorrente.ToString("d")
             ' ** COSTRUZIONE DEL RECORD DI DATI
 
 
@@ -779,7 +778,7 @@ Public Class PRJ_Revisione_BOBINEevo
             Dim DataCorrente As Date = Date.Now
             ' ** CONVERSIONE DATA CORRENTE IN STRINGA DD/MM/YYYY
             Dim BGA_DateString As String
-            BGA_DateString = DataCorrente.ToString("dd/MM/yyyy")
+            BGA_DateString = DataCorrente.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
 
             '' ** COPIA Ultima REVISIONE e AGGIORNMENTO campi nella nuova revisione
             Application.DoEvents()
@@ -943,6 +942,13 @@ Public Class PRJ_Revisione_BOBINEevo
                 ' height and font in place. A scaled layout saved here would become the base at
                 ' the next load, and the factors would then compound.
                 Me.C1TrueDBGrid1.SaveLayout(My.Application.Info.DirectoryPath & "\Cevo.PRJ_REV_BOB.Grd-01.xml")
+            End If
+            ' The last reel revision is kept in REV_rm (read by Work Progress for its export names); no rows clear it.
+            If Me.C1TrueDBGrid1.Splits(0).Rows.Count - 1 <> -1 Then
+                Me.BindingSource1.MoveLast()
+                My.Settings.REV_rm = Me.C1TrueDBGrid1.Columns("REVISIONE").Value.ToString
+            Else
+                My.Settings.REV_rm = Nothing
             End If
             Me.Visible = False
         Catch ex As Exception

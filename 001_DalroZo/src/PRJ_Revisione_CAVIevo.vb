@@ -763,7 +763,7 @@ Public Class PRJ_Revisione_CAVIevo
 
     ''' <summary>
     ''' Fills defaults into the current row, expecting it to be the row the navigator has just
-    ''' added. The values come from the project settings. The date is written as dd/MM/yyyy text,
+    ''' added. The values come from the project settings. The date is written as short-date text of the current culture,
     ''' unlike the month-first literal used when duplicating.
     ''' </summary>
     Private Sub BindingNavigatorAddNewItem_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BindingNavigatorAddNewItem.MouseUp
@@ -771,7 +771,7 @@ Public Class PRJ_Revisione_CAVIevo
         Try
             Application.DoEvents()
             Dim Date_Data As DateTime = DateTime.Now
-            Dim str_Date As String = Date_Data.ToString("dd/MM/yyyy")
+            Dim str_Date As String = Date_Data.ToString("d")
 
 
             C1TrueDBGrid1.Columns("DESCRIZIONE").Value = "Rev.Description"

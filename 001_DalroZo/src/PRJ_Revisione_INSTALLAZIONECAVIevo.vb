@@ -745,7 +745,7 @@ Public Class PRJ_Revisione_INSTALLAZIONECAVIevo
             Application.DoEvents()
 
             Dim oDate As Date = DateTime.Now
-            Dim strDateTime As String = oDate.ToString("dd/MM/yyyy")
+            Dim strDateTime As String = oDate.ToString("d")
 
             C1TrueDBGrid1.Columns("DESCRIZIONE").Value = "Rev.Description"
             C1TrueDBGrid1.Columns("DATA").Value = strDateTime

@@ -648,9 +648,8 @@ Public Class PRJ_Revisione_INTERCevo
             Application.DoEvents()
             Dim Oggi_adesso As DateTime
             Oggi_adesso = DateTime.Now
-            ' "/" in a custom date format prints the current culture's date separator, with the
-            ' day placed first.
-            Dim Str1 As String = Oggi_adesso.ToString("dd/MM/yyyy")
+            ' The short date of the current culture: the grid reads the text back in that culture.
+            Dim Str1 As String = Oggi_adesso.ToString("d")
             Me.C1TrueDBGrid1.Columns.Item("DESCRIZIONE").Value = ("Rev.Description")
             Me.C1TrueDBGrid1.Columns.Item("DATA").Value = (Str1)
             Me.C1TrueDBGrid1.Columns.Item("CLIENTE_1").Value = (My.Settings.Project_Info_CUSTOMER)

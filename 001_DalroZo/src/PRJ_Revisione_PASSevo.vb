@@ -815,12 +815,12 @@ Public Class PRJ_Revisione_PASSevo
 
     ''' <summary>
     ''' Fills the header fields of the current row from the project settings, so the newly added row
-    ''' must be the current one when this runs. DATA receives the date as dd/MM/yyyy text.
+    ''' must be the current one when this runs. DATA receives the date as short-date text of the current culture.
     ''' </summary>
     Private Sub BindingNavigatorAddNewItem_MouseUp(sender As Object, e As MouseEventArgs) Handles BindingNavigatorAddNewItem.MouseUp
         Try
             Application.DoEvents()
-            Dim dateString As String = Date.Now.ToString("dd/MM/yyyy")
+            Dim dateString As String = Date.Now.ToString("d")
             ' Compila intestazione nuova Revisione
             Me.C1TrueDBGrid1.Columns("DESCRIZIONE").Value = "Rev.Description"
             Me.C1TrueDBGrid1.Columns("DATA").Value = dateString

@@ -622,7 +622,7 @@ Public Class PRJ_Revisione_TUBIevo
         Try
             Application.DoEvents()
             Dim NOW_DATE As DateTime = DateTime.Now
-            Dim FormatDateTime As String = NOW_DATE.ToString("dd/MM/yyyy")
+            Dim FormatDateTime As String = NOW_DATE.ToString("d")
             C1TrueDBGrid1.Columns("DESCRIZIONE").Value = "Rev.Description"
             C1TrueDBGrid1.Columns("DATA").Value = FormatDateTime
             C1TrueDBGrid1.Columns("CLIENTE_1").Value = My.Settings.Project_Info_CUSTOMER
