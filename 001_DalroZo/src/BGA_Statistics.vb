@@ -37,6 +37,8 @@ Public Class BGA_Statistics
             BGA_dataadapter.Fill(BGA_dataset, "STATISTICS_USERS")
             Me.BindingSource1.DataSource = BGA_dataset
             Me.BindingSource1.DataMember = "STATISTICS_USERS"
+            ' Mono's grid binds its designer columns only when it takes its source: it takes it again, now with the table.
+            DataGridView1.DataSource = Nothing : DataGridView1.DataSource = BindingSource1
             BGA_connection.Close()
             ' Loaded rows start as unchanged, so only later edits count as changes on Save.
             BGA_dataset.AcceptChanges()

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+﻿Imports System.Data.OleDb
 Imports System.IO
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
@@ -342,6 +342,33 @@ Partial Public Class MDIParent1
     Private Sub RibbonButton9_Click(sender As Object, e As EventArgs) Handles RibbonButton9.Click
         My.Settings.Save()
         Me.Close()
+    End Sub
+#End Region
+
+#Region "Tools"
+    ''' <summary>Import > Eplan, Split project, Project event management, Project statistics data and Tools (hardware information).</summary>
+    Private Sub RibbonButtonTools_Click(sender As Object, e As EventArgs) Handles RibbonButton7.Click, RibbonButton89.Click, RibbonButton62.Click, RibbonButton68.Click, RibbonButton72.Click
+        Try
+            ' The hardware information needs no project.
+            If sender IsNot RibbonButton72 AndAlso Not ProgettoAperto() Then Exit Sub
+            Dim figlio As Form
+            If sender Is RibbonButton7 Then
+                figlio = PRJ_Import_EPLAN
+            ElseIf sender Is RibbonButton89 Then
+                figlio = PRJ_Split_PROJECT
+            ElseIf sender Is RibbonButton62 Then
+                figlio = TORMEDOR_Events
+            ElseIf sender Is RibbonButton68 Then
+                figlio = BGA_Statistics
+            Else
+                figlio = TORMEDOR_SystemINFO
+            End If
+            figlio.MdiParent = Me
+            figlio.Dock = DockStyle.Fill
+            figlio.Show()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
     End Sub
 #End Region
 

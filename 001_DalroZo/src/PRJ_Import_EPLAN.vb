@@ -54,6 +54,59 @@ Public Class PRJ_Import_EPLAN
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Imports the chosen EPLAN export, read line by line. Each line is one wire: cable designation;
+    ''' from terminal; to terminal (";"-separated, further columns ignored), e.g.
+    ''' "=A1+QA001-W1;=A1+QA001-X1:5;=A1+QB01-X2:5". The header lines ticked in CheckBox3/CheckBox4 are
+    ''' skipped. The adjacent lines of one cable fill DATI_CAVO (column 1 from Scansione_EPLAN_RECORD_Cavo,
+    ''' columns 2-5 and 6-9 from Scansione_EPLAN_RECORD_Quadro), which Elaborazione_DatiCAVO loads into the
+    ''' project. Log #2 gets every processing step, log #3 the records and the lines not imported; #3 is then
+    ''' shown in TextBox3.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Try
+            If TextBox1.Text = "" OrElse Not File.Exists(TextBox1.Text) Then MsgBox("Select an Eplan file db to continue ...", MsgBoxStyle.Exclamation, "Pelrerio Info") : Exit Sub
+            Me.Cursor = Cursors.WaitCursor
+            Dim LOG_Elaborazione As String = My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & " (Eplan " & CheckBox1.Text & " LOG).txt"
+            Dim LOG_Importazione As String = My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & " (Eplan " & CheckBox1.Text & " IMPORT).txt"
+            FileOpen(1, TextBox1.Text, OpenMode.Input) : FileOpen(2, LOG_Elaborazione, OpenMode.Output) : FileOpen(3, LOG_Importazione, OpenMode.Output)
+            ProgressBar1.Value = 0 : ProgressBar1.Maximum = CInt(Val(Label3.Text)) : TextBox3.Clear() : CheckBox2.Checked = False
+            Dim DATI_CAVO(100, 9) As Object : Dim riga_CAVO As Integer = 0 : Dim numero_RIGA As Integer = 0 : Dim numero_CAVI As Integer = 0 : Dim righe_SCARTATE As Integer = 0
+            Do While Not EOF(1)
+                Dim EPLAN_RIGA As String = LineInput(1) : numero_RIGA = numero_RIGA + 1
+                If ProgressBar1.Value < ProgressBar1.Maximum Then ProgressBar1.Value = ProgressBar1.Value + 1
+                If (numero_RIGA = 1 And CheckBox3.Checked) Or (numero_RIGA = 2 And CheckBox4.Checked) Or EPLAN_RIGA.Trim = "" Then Continue Do
+                Dim EPLAN_CAMPI() As String = EPLAN_RIGA.Split(";"c)
+                If EPLAN_CAMPI.Length < 3 OrElse EPLAN_CAMPI(0).Trim = "" OrElse EPLAN_CAMPI(1).Trim = "" OrElse EPLAN_CAMPI(2).Trim = "" Then
+                    ' A line without cable, from and to is not imported; the log keeps it.
+                    Print(2, vbTab & "** ERROR ** LINE " & numero_RIGA & " NOT IMPORTED: " & EPLAN_RIGA & vbCrLf & vbCrLf)
+                    Print(3, "** ERROR ** LINE " & numero_RIGA & " NOT IMPORTED:" & vbTab & EPLAN_RIGA & vbCrLf & vbCrLf)
+                    righe_SCARTATE = righe_SCARTATE + 1 : Continue Do
+                End If
+                ' A new cable name (or a full table) hands the cable read so far to the import, which empties the table.
+                If riga_CAVO > 0 AndAlso (EPLAN_CAMPI(0).Trim <> DATI_CAVO(0, 0) Or riga_CAVO > 100) Then Elaborazione_DatiCAVO(DATI_CAVO) : riga_CAVO = 0 : numero_CAVI = numero_CAVI + 1
+                DATI_CAVO(riga_CAVO, 0) = EPLAN_CAMPI(0).Trim
+                DATI_CAVO(riga_CAVO, 1) = Scansione_EPLAN_RECORD_Cavo(EPLAN_CAMPI(0).Trim)
+                Dim EPLAN_DA() As String = (Scansione_EPLAN_RECORD_Quadro(EPLAN_CAMPI(1).Trim) & "|||").Split("|"c)
+                Dim EPLAN_A() As String = (Scansione_EPLAN_RECORD_Quadro(EPLAN_CAMPI(2).Trim) & "|||").Split("|"c)
+                For KKK As Integer = 0 To 3
+                    DATI_CAVO(riga_CAVO, 2 + KKK) = EPLAN_DA(KKK) : DATI_CAVO(riga_CAVO, 6 + KKK) = EPLAN_A(KKK)
+                Next KKK
+                riga_CAVO = riga_CAVO + 1
+            Loop
+            If riga_CAVO > 0 Then Elaborazione_DatiCAVO(DATI_CAVO) : numero_CAVI = numero_CAVI + 1
+            FileClose(1, 2, 3)
+            TextBox3.Text = File.ReadAllText(LOG_Importazione)
+            CheckBox2.Checked = True
+            Me.Cursor = Cursors.Default
+            RegistrazioneEVENTO("IMPORT EPLAN " & TextBox1.Text & " (" & numero_CAVI & " cables, " & righe_SCARTATE & " lines not imported)")
+            MsgBox("Eplan data imported: " & numero_CAVI & " cables, " & righe_SCARTATE & " lines not imported ..." & vbCrLf & LOG_Importazione, MsgBoxStyle.Information, "Pelrerio Info")
+        Catch ex As Exception
+            FileClose(1, 2, 3)
+            Me.Cursor = Cursors.Default : Clipboard.Clear() : Dim st As New StackFrame() : Dim sf As System.Reflection.MethodBase = st.GetMethod() : Dim messaggio_errore As String = ex.Message & vbCrLf & "(" & Me.Name & " - " & sf.Name & ")" : Clipboard.SetText(messaggio_errore) : MsgBox(messaggio_errore, MsgBoxStyle.Critical, "DalroZo error information ...") : RegistrazioneEVENTO("Error: " & messaggio_errore)
+        End Try
+    End Sub
+
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Me.Close()
     End Sub
@@ -115,9 +168,9 @@ Public Class PRJ_Import_EPLAN
             ' "=A1+QA001". With more than 5 and a dot before '+', no branch matches and Nothing is
             ' returned.
             If (loc_meno - 1 - loc_piu > 5 And loc_punto > loc_piu And loc_punto < loc_meno) Then Cavo_Risulztante = EPLAN_RECORD.Substring(0, (loc_punto - 1))
-            ' Fewer than 5 between, a missing '-', or '-' before '+' all end here as "** ERROR
+            ' Fewer than 4 between, a missing '-', or '-' before '+' all end here as "** ERROR
             ' **".
-            If (loc_meno - 1 - loc_piu < 5) Then Cavo_Risulztante = "** ERROR **"
+            If (loc_meno - 1 - loc_piu < 4) Then Cavo_Risulztante = "** ERROR **"
             Return Cavo_Risulztante
         Catch ex As Exception
             Me.Cursor = Cursors.Default : Clipboard.Clear() : Dim st As New StackFrame() : Dim sf As System.Reflection.MethodBase = st.GetMethod() : Dim messaggio_errore As String = ex.Message & vbCrLf & "(" & Me.Name & " - " & sf.Name & ")" : Clipboard.SetText(messaggio_errore) : MsgBox(messaggio_errore, MsgBoxStyle.Critical, "DalroZo error information ...")
@@ -148,7 +201,7 @@ Public Class PRJ_Import_EPLAN
             If (loc_meno - 1 - loc_piu > 5 And loc_punto <> 0 And loc_punto > loc_meno) Then Quadro_Risulztante = "=" & EPLAN_RECORD.Substring(loc_piu, (Len(EPLAN_RECORD) - loc_piu)) : Cavo_Risulztante = "" : var_EPLAN_RECORD_MOD = var_EPLAN_RECORD_ORIGINALE
             ' "=A1+QA001.X1-W5" gives cabinet "=A1+QA001" and cable "-X1-W5".
             If (loc_meno - 1 - loc_piu > 5 And loc_punto > loc_piu And loc_punto < loc_meno) Then Quadro_Risulztante = EPLAN_RECORD.Substring(0, (loc_punto - 1)) : Cavo_Risulztante = "-" & EPLAN_RECORD.Substring(loc_punto, (Len(EPLAN_RECORD) - loc_punto)) : var_EPLAN_RECORD_MOD = var_EPLAN_RECORD_ORIGINALE
-            If loc_meno - 1 - loc_piu < 5 Then
+            If loc_meno - 1 - loc_piu < 4 Then
                 ' Only the exact input "=+" yields an empty cabinet instead of "** ERROR **".
                 If var_EPLAN_RECORD_ORIGINALE = "=+" Then Quadro_Risulztante = "" Else Quadro_Risulztante = "** ERROR **"
                 Cavo_Risulztante = "" : var_EPLAN_RECORD_MOD = var_EPLAN_RECORD_ORIGINALE
@@ -182,9 +235,9 @@ Public Class PRJ_Import_EPLAN
     ''' an empty column 0 are skipped. Column 0 is the cable and 1 the reference cabinet. Columns 2,
     ''' 3 and 4 are the from cabinet, strip and connection, and 6, 7 and 8 are the same for the to
     ''' side. Columns 5 and 9 reach only the log, the note and the memo. File numbers 2 and 3 must
-    ''' already be open for Print. The steps below write into the array that was passed in.
+    ''' already be open for Print. The steps below write into the array that was passed in, and the end empties it (ByRef).
     ''' </summary>
-    Public Sub Elaborazione_DatiCAVO(ByVal DATI_CAVO)
+    Public Sub Elaborazione_DatiCAVO(ByRef DATI_CAVO)
         Try
             'primo ciclo per cercare la presenza di quadri con SAME - FROM_MORS - TO_MORS
             Dim LETTO_TEMP_PARTENZA_RigaUno As String = Nothing : Dim Flag_CAMBIO_QR As Boolean = False

@@ -123,17 +123,16 @@ Public Class PRJ_Split_PROJECT
             Me.Cursor = Cursors.WaitCursor
 
             'FACCIO LA COPIA DEI FILE DI PROGETTO
-            System.IO.File.Copy(UCase(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & ".dan"), UCase(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & "_(Split_1of2).dan"))
+            System.IO.File.Copy(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & ".dan", My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & "_(Split_1of2).dan")
             'FACCIO LA COPIA DEI FILE DI PROGETTO
-            System.IO.File.Copy(UCase(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & ".dan"), UCase(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & "_(Split_2of2).dan"))
+            System.IO.File.Copy(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & ".dan", My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & "_(Split_2of2).dan")
 
             'FACCIO LA COPIA DEI FILE ACCESS
-            System.IO.File.Copy(UCase(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & ".accdb"), UCase(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & "_(Split_1of2).accdb"))
+            System.IO.File.Copy(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & ".accdb", My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & "_(Split_1of2).accdb")
             'FACCIO LA COPIA DEI FILE ACCESS
-            System.IO.File.Copy(UCase(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & ".accdb"), UCase(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & "_(Split_2of2).accdb"))
+            System.IO.File.Copy(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & ".accdb", My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & "_(Split_2of2).accdb")
 
-            ' These paths are not upper-cased like the copy targets above, but Windows ignores
-            ' case in file names, so they open the same files.
+            ' The same names as the copies above, so they open those files on any file system.
             Dim SorgenteACCESS_1of2 As String
             SorgenteACCESS_1of2 = My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & "_(Split_1of2).accdb"
 

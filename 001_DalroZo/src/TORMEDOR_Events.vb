@@ -81,6 +81,8 @@ Public Class TORMEDOR_Events
             TORMEDOR_dataadapter.Fill(Me.TORMEDOR_dataset, "TABELLA_EVENTI")
             BindingSource1.DataSource = TORMEDOR_dataset
             BindingSource1.DataMember = "TABELLA_EVENTI"
+            ' Mono's grid binds its designer columns only when it takes its source: it takes it again, now with the table.
+            DataGridView1.DataSource = Nothing : DataGridView1.DataSource = BindingSource1
             ' The adapter reopens a closed connection itself on Update and closes it again.
             TORMEDOR_connection.Close()
             ' Rows start Unchanged, so GetChanges on close reports only the user's edits.
