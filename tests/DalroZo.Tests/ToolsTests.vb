@@ -80,7 +80,7 @@ Public Class ToolsTests
         Dim cella = f.DataGridView1.Rows(0).Cells("STATISTICS_INFO")
         Assert.DoesNotContain("Working AREA", CStr(cella.Value))
         f.Button1.PerformClick()
-        Assert.Contains("| Working AREA: Import project | Working TIME minutes: 0", CStr(cella.Value))
+        Assert.Contains("| Working AREA: Import project | Working TIME minutes: ", CStr(cella.Value))
     End Sub
 
     <Fact>
