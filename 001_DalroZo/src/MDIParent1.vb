@@ -384,6 +384,33 @@ Partial Public Class MDIParent1
     End Sub
 #End Region
 
+#Region "Tools"
+    ''' <summary>Import > Eplan, Split project, Project event management, Project statistics data and Tools (hardware information).</summary>
+    Private Sub RibbonButtonTools_Click(sender As Object, e As EventArgs) Handles RibbonButton7.Click, RibbonButton89.Click, RibbonButton62.Click, RibbonButton68.Click, RibbonButton72.Click
+        Try
+            ' The hardware information needs no project.
+            If sender IsNot RibbonButton72 AndAlso Not ProgettoAperto() Then Exit Sub
+            Dim figlio As Form
+            If sender Is RibbonButton7 Then
+                figlio = PRJ_Import_EPLAN
+            ElseIf sender Is RibbonButton89 Then
+                figlio = PRJ_Split_PROJECT
+            ElseIf sender Is RibbonButton62 Then
+                figlio = TORMEDOR_Events
+            ElseIf sender Is RibbonButton68 Then
+                figlio = BGA_Statistics
+            Else
+                figlio = TORMEDOR_SystemINFO
+            End If
+            figlio.MdiParent = Me
+            figlio.Dock = DockStyle.Fill
+            figlio.Show()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+#End Region
+
 #Region "Info"
     Private Sub RibbonButton55_Click(sender As Object, e As EventArgs) Handles RibbonButton55.Click
         MsgBox(My.Application.Info.ProductName & vbCrLf & String.Format("Version {0}", My.Application.Info.Version.ToString) & vbCrLf &
