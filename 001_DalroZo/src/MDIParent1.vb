@@ -345,6 +345,43 @@ Partial Public Class MDIParent1
     End Sub
 #End Region
 
+#Region "Filling"
+    ''' <summary>Filling: the routing of the cables through the trays, with the cable, cabletray and conduit revisions set.</summary>
+    Private Sub RibbonButton53_Click(sender As Object, e As EventArgs) Handles RibbonButton53.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            If String.IsNullOrEmpty(My.Settings.REV_tc) Then
+                MsgBox("Insert rev. cable to continue ...", MsgBoxStyle.Exclamation, "Pelrerio Info")
+                Exit Sub
+            ElseIf String.IsNullOrEmpty(My.Settings.REV_tp) Then
+                MsgBox("Insert rev. cabletray to continue ...", MsgBoxStyle.Exclamation, "Pelrerio Info")
+                Exit Sub
+            ElseIf String.IsNullOrEmpty(My.Settings.REV_tt) Then
+                MsgBox("Insert rev. conduit to continue ...", MsgBoxStyle.Exclamation, "Pelrerio Info")
+                Exit Sub
+            End If
+            PRJ_Tabella_RIEMPIMENTIevo.MdiParent = Me
+            PRJ_Tabella_RIEMPIMENTIevo.Dock = DockStyle.Fill
+            PRJ_Tabella_RIEMPIMENTIevo.Show()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+    ''' <summary>How many users are connected to the project on the server (active NETWORK_USERS rows).</summary>
+    Private Function VER_num_UTENTI_NETWORKversion_LocalFilling() As Integer
+        Try
+            Dim utenti As New DataSet
+            Dim da As New OleDbDataAdapter("SELECT * FROM NETWORK_USERS WHERE NETWORK_USERS.NETUSER_ACTIVE = TRUE", New OleDbConnection(My.Settings.BGA_PRJ_strConn))
+            da.Fill(utenti, "NETWORK_USERS")
+            Return utenti.Tables("NETWORK_USERS").Rows.Count
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+            Return 0
+        End Try
+    End Function
+#End Region
+
 #Region "Info"
     Private Sub RibbonButton55_Click(sender As Object, e As EventArgs) Handles RibbonButton55.Click
         MsgBox(My.Application.Info.ProductName & vbCrLf & String.Format("Version {0}", My.Application.Info.Version.ToString) & vbCrLf &

@@ -428,6 +428,7 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
                     C1TrueDBGrid1.Columns(Cont).FilterMultiSelect = False
                 End If
             Next
+            ToolStripMenuItem1.Checked = Not ToolStripMenuItem1.Checked
         Catch ex As Exception
             Cursor = Cursors.Default
             Dim st As New StackFrame()

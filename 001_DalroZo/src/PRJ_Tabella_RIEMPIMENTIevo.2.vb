@@ -15,7 +15,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
     ''' repeated zooms do not compound. With a base row height of 20 and pcnt 1.5 the rows become
     ''' 30, and going back to 1 restores 20.
     ''' </summary>
-    Private Sub TORMEDOR_Zoom(ByVal pcnt As Single)
+    Private Sub BGA_Zoom(ByVal pcnt As Single)
         Try
             ' CInt rounds halves to the even integer, so a base of 17 at 0.5 gives 8, not 9.
             C1TrueDBGrid1.RowHeight = CInt(TORMEDOR_Zoom_rowHeight * pcnt)
@@ -64,6 +64,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             ' query must return a primary key or unique column for saving to work.
             TORMEDOR_builder = New OleDb.OleDbCommandBuilder(TORMEDOR_dataadapter)
             TORMEDOR_dataadapter.Fill(TORMEDOR_dataset, "TABELLA_CAVI")
+            BGA_dataset = TORMEDOR_dataset : BGA_dataadapter = TORMEDOR_dataadapter : BGA_builder = TORMEDOR_builder
 
             BindingSource1.DataSource = TORMEDOR_dataset
             BindingSource1.DataMember = "TABELLA_CAVI"
@@ -118,6 +119,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             TORMEDOR_dataadapter_db2 = New OleDb.OleDbDataAdapter(TORMEDOR_QRY, TORMEDOR_connection_db2)
             TORMEDOR_builder_db2 = New OleDb.OleDbCommandBuilder(TORMEDOR_dataadapter_db2)
             TORMEDOR_dataadapter_db2.Fill(TORMEDOR_dataset_db2, "TABELLA_RIEMPIMENTI")
+            BGA_dataset_db2 = TORMEDOR_dataset_db2 : BGA_dataadapter_db2 = TORMEDOR_dataadapter_db2 : BGA_builder_db2 = TORMEDOR_builder_db2
             BindingSource2.DataSource = TORMEDOR_dataset_db2
             BindingSource2.DataMember = "TABELLA_RIEMPIMENTI"
             C1TrueDBGrid2.DataSource = BindingSource2
@@ -149,7 +151,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             Dim TORMEDOR_dataset_temp As DataSet
 
 
-            TORMEDOR_QRY = "Select * From TABELLA_RIEMPIMENTI WHERE REVISIONE_RIEMPIMENTO LIKE '' OR REVISIONE_RIEMPIMENTO = NULL "
+            TORMEDOR_QRY = "Select * From TABELLA_RIEMPIMENTI WHERE REVISIONE_RIEMPIMENTO LIKE '' OR REVISIONE_RIEMPIMENTO IS NULL "
             TORMEDOR_connection_temp = New OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             TORMEDOR_connection_temp.Open()
             TORMEDOR_dataset_temp = New DataSet

@@ -348,6 +348,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     C1TrueDBGrid1.Columns(ind).FilterMultiSelect = False
                 End If
             Next
+            ToolStripMenuItem1.Checked = Not ToolStripMenuItem1.Checked
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             Dim METHOD_NAME As System.Reflection.MethodBase = (New StackFrame()).GetMethod()

@@ -5,7 +5,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
     Dim BGA_Zoom_rowHeight As Integer
     Dim BGA_Zoom_recSelWidth As Integer
     Dim BGA_Zoom_fontSize As Single
-    Dim BGA_Zoom_colWidths As ArrayList
+    Dim BGA_Zoom_colWidths As New ArrayList
 
     Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
     Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
@@ -26,6 +26,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                 End If
 
             Next K
+            ToolStripMenuItem4.Checked = Not ToolStripMenuItem4.Checked
 
         Catch ex As Exception
 

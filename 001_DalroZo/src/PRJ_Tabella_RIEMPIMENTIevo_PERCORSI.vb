@@ -40,20 +40,20 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
     ''' current sizes, so repeated zooms do not compound. For example, a base font of 8 with pcnt
     ''' 1.5 gives 12.
     ''' </summary>
-    Private Sub TORMEDOR_Zoom(ByVal pcnt As Single)
+    Private Sub BGA_Zoom(ByVal pcnt As Single)
         Try
             ' CInt rounds half to even, so a base row height of 25 with pcnt 0.5 gives 12, not 13.
-            C1TrueDBGrid1.RowHeight = CInt(TORMEDOR_Zoom_rowHeight * pcnt)
-            C1TrueDBGrid1.RecordSelectorWidth = CInt(TORMEDOR_Zoom_recSelWidth * pcnt)
+            C1TrueDBGrid1.RowHeight = CInt(BGA_Zoom_rowHeight * pcnt)
+            C1TrueDBGrid1.RecordSelectorWidth = CInt(BGA_Zoom_recSelWidth * pcnt)
             C1TrueDBGrid1.Styles("Normal").Font = New Font( _
                 C1TrueDBGrid1.Styles("Normal").Font.FontFamily, _
-                TORMEDOR_Zoom_fontSize * pcnt)
+                BGA_Zoom_fontSize * pcnt)
 
             ' The stored widths are matched by display column position. The list needs at least as
             ' many entries as there are display columns, otherwise the loop throws and the handler
             ' below shows the message.
             For I1 As Integer = 0 To C1TrueDBGrid1.Splits(0).DisplayColumns.Count - 1 Step 1
-                C1TrueDBGrid1.Splits(0).DisplayColumns(I1).Width = CInt(CSng(TORMEDOR_Zoom_colWidths(I1)) * pcnt)
+                C1TrueDBGrid1.Splits(0).DisplayColumns(I1).Width = CInt(CSng(BGA_Zoom_colWidths(I1)) * pcnt)
             Next I1
         Catch MESSAGGIO_errore As Exception
             Clipboard.Clear()
@@ -187,6 +187,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
             ' The table name TABELLA_PERCORSI must stay the same here, in DataMember, in
             ' SetDataBinding and in Update_DataBASE.
             TORMEDOR_dataadapter.Fill(TORMEDOR_dataset, "TABELLA_PERCORSI")
+            BGA_dataset = TORMEDOR_dataset : BGA_dataadapter = TORMEDOR_dataadapter : BGA_builder = TORMEDOR_builder
             BindingSource1.DataSource = TORMEDOR_dataset
             BindingSource1.DataMember = "TABELLA_PERCORSI"
 
