@@ -148,6 +148,7 @@ Partial Class PRJ_Tabella_PERCORSIevo
         '
         'C1TrueDBGrid1
         '
+        Me.C1TrueDBGrid1.AllowAddNew = True
         Me.C1TrueDBGrid1.AllowColMove = False
         Me.C1TrueDBGrid1.AlternatingRows = True
         Me.C1TrueDBGrid1.Dock = System.Windows.Forms.DockStyle.Fill

@@ -487,7 +487,7 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
                 ' The route value must be read before Delete, because the row's values can no
                 ' longer be read once it is gone.
                 For Cont = 0 To C1TrueDBGrid1.Splits(0).Rows.Count() - 2
-                    C1TrueDBGrid1.Row = Cont
+                    C1TrueDBGrid1.Row = 0
                     Dim Percorso As String = C1TrueDBGrid1.Columns("PERCORSO").Value.ToString()
                     C1TrueDBGrid1.Delete()
                     ' Saving after each delete commits the removed route before its fillings are

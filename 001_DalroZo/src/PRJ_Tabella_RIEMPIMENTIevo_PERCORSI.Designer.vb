@@ -130,12 +130,12 @@ Partial Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
         Me.ToolStripButton2.Text = "&Exit"
         '
         'Panel1: the current tray (name, code, length, dimension, fill, level, type), its fill gauge and the
-        'routing buttons; ListBox1 lists the cables routed in it.
+        'routing buttons; ListBox1 below them lists the cables routed in it.
         '
         Me.Panel1.Controls.AddRange(New System.Windows.Forms.Control() {Me.TextBox1, Me.TextBox2, Me.TextBox3, Me.TextBox4, Me.TextBox5, Me.TextBox6, Me.TextBox7, Me.PictureBox1, Me.PictureBox2, Me.Label6, Me.C1LinearGauge2, Me.CheckBox1, Me.C1Button1, Me.C1Button2, Me.C1Button3, Me.C1Button4, Me.ProgressBar1, Me.ListBox1})
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(460, 150)
+        Me.Panel1.Size = New System.Drawing.Size(460, 230)
         Me.TextBox1.Location = New System.Drawing.Point(4, 4)
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.ReadOnly = True
@@ -200,9 +200,9 @@ Partial Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
         Me.ProgressBar1.Location = New System.Drawing.Point(148, 90)
         Me.ProgressBar1.Name = "ProgressBar1"
         Me.ProgressBar1.Size = New System.Drawing.Size(140, 16)
-        Me.ListBox1.Location = New System.Drawing.Point(296, 4)
+        Me.ListBox1.Location = New System.Drawing.Point(4, 142)
         Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.Size = New System.Drawing.Size(160, 134)
+        Me.ListBox1.Size = New System.Drawing.Size(284, 82)
         '
         'C1TrueDBGrid1
         '
