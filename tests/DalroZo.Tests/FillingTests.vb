@@ -118,4 +118,105 @@ Public Class FillingTests
         Assert.Null(OpenForm(Of DalroZo.PRJ_Tabella_PERCORSIevo_ANAG)())
     End Sub
 
+    ''' <summary>The routing window, opened by the Filling item (RibbonButton53), with the tray list beside it.</summary>
+    Private Shared Function OpenFilling(p As Project) As DalroZo.PRJ_Tabella_RIEMPIMENTIevo
+        Click(p.Main.RibbonButton53)
+        Dim f = OpenForm(Of DalroZo.PRJ_Tabella_RIEMPIMENTIevo)()
+        f.ToolStripButton3.PerformClick()
+        Return f
+    End Function
+
+    ''' <summary>Moves a grid to a row with the keyboard, as the user does (the forms follow the row on KeyUp).</summary>
+    Private Shared Sub GoTo_(grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, row As Integer)
+        grid.Row = row
+        Dim view = grid.Controls.OfType(Of DataGridView)().First()
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view, {New KeyEventArgs(Keys.Down)})
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub Route_a_cable_through_the_trays_of_its_noise_level()
+        Dim p = NewProject()
+        Dim f = OpenFilling(p)
+        Dim t = OpenForm(Of DalroZo.PRJ_Tabella_RIEMPIMENTIevo_PERCORSI)()
+        Assert.Empty(Messages)
+        Assert.Equal("W1", f.RibbonButton1.Text)
+        Assert.Equal({"T001", "C001"}, Values(f.C1TrueDBGrid2, "PERCORSO"))
+
+        GoTo_(t.C1TrueDBGrid1, t.Ricerca_PERCORSO("T002"))
+        t.C1Button1.PerformClick()
+        Assert.Contains(Messages, Function(m) m.Contains("Cabletray not correct for current cable (Verify Noise Level)"))
+        GoTo_(t.C1TrueDBGrid1, t.Ricerca_PERCORSO("T001"))
+        t.C1Button1.PerformClick()
+        Assert.Contains(Messages, Function(m) m.Contains("Cabletray existing in current routing"))
+
+        GoTo_(t.C1TrueDBGrid1, t.Ricerca_PERCORSO("T003"))
+        t.C1Button1.PerformClick()
+        Assert.Equal({"T001", "C001", "T003"}, Values(f.C1TrueDBGrid2, "PERCORSO"))
+        Assert.Equal({"A|T001", "A|C001", "A|T003"}, p.Sql("SELECT REVISIONE_RIEMPIMENTO, PERCORSO FROM TABELLA_RIEMPIMENTI WHERE CAVO = 'W1' ORDER BY ID"))
+        Assert.Equal({"10"}, p.Sql("SELECT RIEMPIMENTO_PERCORSO FROM TABELLA_PERCORSI WHERE PERCORSO = 'T003'"))
+        Assert.Equal("10 %", t.TextBox5.Text)
+        ' 2 + 3 m at the ends and 10 + 2 + 4 m of trays.
+        Assert.Equal({"21"}, p.Sql("SELECT LUNGHEZZA_TOTALE FROM TABELLA_CAVI WHERE CAVO = 'W1'"))
+        Assert.Equal(2, Messages.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Upgrade_and_downgrade_the_level_letter_of_the_routing()
+        Dim p = NewProject()
+        p.Sql("INSERT INTO TABELLA_PERCORSI (REVISIONE_PERCORSO, PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO, DIMENSIONE_PERCORSO, TIPO_PERCORSO) VALUES ('A', 'KA1', 1, '1', 100, 'P'), ('A', 'KB1', 1, '1', 100, 'P')")
+        p.Sql("INSERT INTO TABELLA_RIEMPIMENTI (REVISIONE_RIEMPIMENTO, CAVO, PERCORSO) VALUES ('A', 'W2', 'KA1')")
+        Dim f = OpenFilling(p)
+        GoTo_(f.C1TrueDBGrid1, 1)
+        Assert.Equal({"T001", "KA1"}, Values(f.C1TrueDBGrid2, "PERCORSO"))
+        Answer = DialogResult.Yes
+        f.UpgradeLevelListToolStripMenuItem.PerformClick()
+        Assert.Equal({"T001", "KB1"}, p.Sql("SELECT PERCORSO FROM TABELLA_RIEMPIMENTI WHERE CAVO = 'W2' ORDER BY ID"))
+        Assert.Equal({"KA1|0", "KB1|15"}, p.Sql("SELECT PERCORSO, RIEMPIMENTO_PERCORSO FROM TABELLA_PERCORSI WHERE PERCORSO LIKE 'K%' ORDER BY PERCORSO"))
+        f.DowngradeLevelListToolStripMenuItem.PerformClick()
+        Assert.Equal({"T001", "KA1"}, p.Sql("SELECT PERCORSO FROM TABELLA_RIEMPIMENTI WHERE CAVO = 'W2' ORDER BY ID"))
+        Assert.Equal({"KA1|15", "KB1|0"}, p.Sql("SELECT PERCORSO, RIEMPIMENTO_PERCORSO FROM TABELLA_PERCORSI WHERE PERCORSO LIKE 'K%' ORDER BY PERCORSO"))
+    End Sub
+
+    <Fact>
+    Public Sub Export_a_routing_as_a_tray_list_and_import_it_on_another_cable()
+        Dim p = NewProject()
+        Dim f = OpenFilling(p)
+        f.ASCToolStripMenuItem.PerformClick()
+        Assert.Equal({"T001", "C001"}, f.RibbonComboBox2.Items.Cast(Of Object).Select(Function(i) i.ToString))
+        GoTo_(f.C1TrueDBGrid1, 1)
+        f.ImportCabletrayListToolStripMenuItem.PerformClick()
+        Assert.Contains(Messages, Function(m) m.Contains("Cabletray 'T001' existing in current routing"))
+        Assert.Contains(Messages, Function(m) m.Contains("Import Cabletray successfully completed"))
+        Assert.Equal({"T001", "C001"}, p.Sql("SELECT PERCORSO FROM TABELLA_RIEMPIMENTI WHERE CAVO = 'W2' ORDER BY ID"))
+        Assert.Equal({"W2|14"}, p.Sql("SELECT CAVO, LUNGHEZZA_TOTALE FROM TABELLA_CAVI WHERE CAVO = 'W2'"))
+    End Sub
+
+    <Fact>
+    Public Sub Cable_length_follows_its_end_lengths_and_route_and_is_saved()
+        Dim p = NewProject()
+        Dim f = OpenFilling(p)
+        Settings.REV_tc = "B"
+        Type(f.C1TrueDBGrid1, 0, "LUNGHEZZA_INIZIALE", "4")
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal({"B|4|3|19"}, p.Sql("SELECT REVISIONE_CAVO, LUNGHEZZA_INIZIALE, LUNGHEZZA_FINALE, LUNGHEZZA_TOTALE FROM TABELLA_CAVI WHERE CAVO = 'W1'"))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Tray_list_finds_the_cables_in_a_tray_and_goes_to_one()
+        Dim p = NewProject()
+        p.Sql("UPDATE TABELLA_PERCORSI SET RIEMPIMENTO_PERCORSO = 25 WHERE PERCORSO = 'T001'")
+        Dim f = OpenFilling(p)
+        Dim t = OpenForm(Of DalroZo.PRJ_Tabella_RIEMPIMENTIevo_PERCORSI)()
+        GoTo_(t.C1TrueDBGrid1, t.Ricerca_PERCORSO("T001"))
+        Assert.Equal({"W1", "W2"}, t.ListBox1.Items.Cast(Of Object).Select(Function(i) i.ToString))
+        Assert.Equal("Cabletray filling" & vbCrLf & "25%", t.Label6.Text)
+        t.ListBox1.SelectedIndex = 1
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t.ListBox1, {EventArgs.Empty})
+        Assert.Equal("W2", f.RibbonButton1.Text)
+        Assert.Equal({"T001"}, Values(f.C1TrueDBGrid2, "PERCORSO"))
+        Assert.Empty(Messages)
+    End Sub
+
 End Class
