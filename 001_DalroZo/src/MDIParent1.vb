@@ -380,6 +380,24 @@ Partial Public Class MDIParent1
             Return 0
         End Try
     End Function
+
+    ''' <summary>Project Prints: Cable tray filling list (&lt;project&gt;_TP.pdf) and Conduit filling list (&lt;project&gt;_TT.pdf).</summary>
+    Private Sub RibbonButton39_Click(sender As Object, e As EventArgs) Handles RibbonButton39.Click, RibbonButton40.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            Me.Cursor = Cursors.WaitCursor
+            Dim File_PDF As String = My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & If(sender Is RibbonButton40, "_TT.pdf", "_TP.pdf")
+            If sender Is RibbonButton40 Then
+                BGA_rep.REPORT_Percorsi_evo.ReportPDF_CONDUITFILLINGLIST(File_PDF, False)
+            Else
+                BGA_rep.REPORT_Percorsi_evo.ReportPDF_CABLETRAYFILLINGLIST(File_PDF, False)
+            End If
+            Me.Cursor = Cursors.Default
+            MsgBox("Export to PDF: " & File_PDF & " successfully completed ...", MsgBoxStyle.Information, "Pelrerio Info")
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
 #End Region
 
 #Region "Info"
