@@ -219,4 +219,32 @@ Public Class FillingTests
         Assert.Empty(Messages)
     End Sub
 
+    <Fact>
+    Public Sub Filling_warns_of_routings_without_revision()
+        Dim p = NewProject()
+        p.Sql("INSERT INTO TABELLA_RIEMPIMENTI (CAVO, PERCORSO) VALUES ('W2', 'T003')")
+        OpenFilling(p)
+        Assert.Contains(Messages, Function(m) m.Contains("cabletray routed without revision"))
+    End Sub
+
+    <Fact>
+    Public Sub Column_filter_switches_on_and_off_and_the_tray_list_zooms_from_its_opening_size()
+        Dim p = NewProject()
+        Dim f = OpenTrays(p)
+        f.ToolStripMenuItem1.PerformClick()
+        Assert.True(f.C1TrueDBGrid1.Columns("PERCORSO").FilterDropdown)
+        f.ToolStripMenuItem1.PerformClick()
+        Assert.False(f.C1TrueDBGrid1.Columns("PERCORSO").FilterDropdown)
+        f.Close()
+
+        OpenFilling(p)
+        Dim t = OpenForm(Of DalroZo.PRJ_Tabella_RIEMPIMENTIevo_PERCORSI)()
+        Dim altezza = t.C1TrueDBGrid1.RowHeight
+        t.Zoom150.PerformClick()
+        Assert.Equal(CInt(altezza * 1.5), t.C1TrueDBGrid1.RowHeight)
+        t.Zoom100.PerformClick()
+        Assert.Equal(altezza, t.C1TrueDBGrid1.RowHeight)
+        Assert.Empty(Messages)
+    End Sub
+
 End Class
