@@ -247,4 +247,17 @@ Public Class FillingTests
         Assert.Empty(Messages)
     End Sub
 
+    <Fact>
+    Public Sub Insert_a_tray_before_the_current_routing_row()
+        Dim p = NewProject()
+        Dim f = OpenFilling(p)
+        Dim t = OpenForm(Of DalroZo.PRJ_Tabella_RIEMPIMENTIevo_PERCORSI)()
+        f.C1TrueDBGrid2.Row = 1
+        GoTo_(t.C1TrueDBGrid1, t.Ricerca_PERCORSO("T003"))
+        t.C1Button3.PerformClick()
+        Assert.Equal({"A|T001", "A|T003", "A|C001"}, p.Sql("SELECT REVISIONE_RIEMPIMENTO, PERCORSO FROM TABELLA_RIEMPIMENTI WHERE CAVO = 'W1' ORDER BY ID"))
+        Assert.Equal({"T001", "T003", "C001"}, Values(f.C1TrueDBGrid2, "PERCORSO"))
+        Assert.Empty(Messages)
+    End Sub
+
 End Class
