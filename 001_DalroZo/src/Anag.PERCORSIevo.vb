@@ -617,18 +617,18 @@ Public Class Anag_PERCORSIevo
             ' The state is read once before the loop, so every column gets the same setting even
             ' though Checked flips on each pass. While the item is unchecked, a click turns the
             ' dropdowns on. With zero columns, Checked does not change.
-            Dim Enable_filter As Boolean = ColumnFilterToolStripMenuItem.Checked
+            Dim Enable_filter As Boolean = Not ColumnFilterToolStripMenuItem.Checked
 
             For Loop_counter = 0 To C1TrueDBGrid1.Columns.Count - 1 Step 1
 
                 If Enable_filter Then
                     C1TrueDBGrid1.Columns(Loop_counter).FilterDropdown = TRUE
                     C1TrueDBGrid1.Columns(Loop_counter).FilterMultiSelect = TRUE
-                    ColumnFilterToolStripMenuItem.Checked = FALSE
+                    ColumnFilterToolStripMenuItem.Checked = TRUE
                 Else
                     C1TrueDBGrid1.Columns(Loop_counter).FilterDropdown = FALSE
                     C1TrueDBGrid1.Columns(Loop_counter).FilterMultiSelect = FALSE
-                    ColumnFilterToolStripMenuItem.Checked = TRUE
+                    ColumnFilterToolStripMenuItem.Checked = FALSE
                 End If
 
             Next

@@ -540,7 +540,7 @@ Public Class Anag_CAVIevo
         Try
             ' The column settings use the state read before the toggle; the menu check is flipped
             ' only after the loop.
-            Dim FilterState As Boolean = ColumnFilterToolStripMenuItem.Checked
+            Dim FilterState As Boolean = Not ColumnFilterToolStripMenuItem.Checked
             For i As Integer = 0 To C1TrueDBGrid1.Columns.Count - 1
                 If FilterState = True Then
                     C1TrueDBGrid1.Columns(i).FilterDropdown = True
@@ -550,7 +550,7 @@ Public Class Anag_CAVIevo
                     C1TrueDBGrid1.Columns(i).FilterMultiSelect = False
                 End If
             Next
-            ColumnFilterToolStripMenuItem.Checked = Not FilterState
+            ColumnFilterToolStripMenuItem.Checked = FilterState
 
             Exit Sub
         Catch ex As Exception

@@ -501,20 +501,20 @@ Public Class Anag_FILIevo
 
     Private Sub ColumnFilterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ColumnFilterToolStripMenuItem.Click
         Try
+            Dim attivo As Boolean = Not ColumnFilterToolStripMenuItem.Checked
             Dim BGA_I As Integer
 
             For BGA_I = 0 To C1TrueDBGrid1.Columns.Count - 1
 
-                If ColumnFilterToolStripMenuItem.Checked = True Then
+                If attivo Then
                     C1TrueDBGrid1.Columns(BGA_I).FilterDropdown = True
                     C1TrueDBGrid1.Columns(BGA_I).FilterMultiSelect = True
-                    ColumnFilterToolStripMenuItem.Checked = False
                 Else
                     C1TrueDBGrid1.Columns(BGA_I).FilterDropdown = False
                     C1TrueDBGrid1.Columns(BGA_I).FilterMultiSelect = False
-                    ColumnFilterToolStripMenuItem.Checked = True
                 End If
             Next
+            ColumnFilterToolStripMenuItem.Checked = attivo
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -805,7 +805,7 @@ Public Class Anag_FILIevo
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
-        My.Settings.Anag_CORRENTI = "CAVI"
+        My.Settings.Anag_CORRENTI = "FILI"
         Anag_REPORT.Show()
     End Sub
 

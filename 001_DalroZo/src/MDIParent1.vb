@@ -345,6 +345,39 @@ Partial Public Class MDIParent1
     End Sub
 #End Region
 
+#Region "Catalogues"
+    ''' <summary>C.evo db System: the library catalogues of cabletray, cable and wire types (no project needed).</summary>
+    Private Sub RibbonButtonCevo_Click(sender As Object, e As EventArgs) Handles RibbonButton13.Click, RibbonButton14.Click, RibbonButton15.Click
+        Try
+            If sender Is RibbonButton13 Then MostraCatalogo(Anag_PERCORSIevo)
+            If sender Is RibbonButton14 Then MostraCatalogo(Anag_CAVIevo)
+            If sender Is RibbonButton15 Then MostraCatalogo(Anag_FILIevo)
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+    ''' <summary>Project db System: the project's own catalogues and the cable code tools.</summary>
+    Private Sub RibbonButtonPrj_Click(sender As Object, e As EventArgs) Handles RibbonButton10.Click, RibbonButton11.Click, RibbonButton12.Click, RibbonButton95.Click, RibbonButton22.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            If sender Is RibbonButton10 Then MostraCatalogo(PRJ_Anag_PERCORSIevo)
+            If sender Is RibbonButton11 Then MostraCatalogo(PRJ_Anag_CAVIevo)
+            If sender Is RibbonButton12 Then MostraCatalogo(PRJ_Anag_FILIevo)
+            If sender Is RibbonButton95 Then MostraCatalogo(PRJ_Anag_CAVI_GLOBALE)
+            If sender Is RibbonButton22 Then MostraCatalogo(PRJ_Anag_CAVI_NULLI)
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+    Private Sub MostraCatalogo(ByVal catalogo As Form)
+        catalogo.MdiParent = Me
+        catalogo.Dock = DockStyle.Fill
+        catalogo.Show()
+    End Sub
+#End Region
+
 #Region "Info"
     Private Sub RibbonButton55_Click(sender As Object, e As EventArgs) Handles RibbonButton55.Click
         MsgBox(My.Application.Info.ProductName & vbCrLf & String.Format("Version {0}", My.Application.Info.Version.ToString) & vbCrLf &

@@ -557,19 +557,19 @@ Public Class PRJ_Anag_CAVI_GLOBALE
 
 
         Try
+            Dim attivo As Boolean = Not ColumnFilterToolStripMenuItem.Checked
 
             ' Aggiorna dataset con importazione dei dati corrispondenti alla selezione effettuata
             For i As Integer = 0 To C1TrueDBGrid1.Columns.Count - 1
-                If ColumnFilterToolStripMenuItem.Checked Then
+                If attivo Then
                     C1TrueDBGrid1.Columns(i).FilterDropdown = True
                     C1TrueDBGrid1.Columns(i).FilterMultiSelect = True
-                    ColumnFilterToolStripMenuItem.Checked = False
                 Else
                     C1TrueDBGrid1.Columns(i).FilterDropdown = False
                     C1TrueDBGrid1.Columns(i).FilterMultiSelect = False
-                    ColumnFilterToolStripMenuItem.Checked = True
                 End If
             Next
+            ColumnFilterToolStripMenuItem.Checked = attivo
 
         Catch ex As Exception
             Cursor = Cursors.Default
@@ -604,7 +604,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
 #End Region
 
 
-    Private Sub C1TrueDBGrid1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub C1TrueDBGrid1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles C1TrueDBGrid1.KeyUp
         Try
 
             If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.PageUp _
@@ -626,7 +626,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
         End Try
     End Sub
 
-    Private Sub C1TrueDBGrid1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub C1TrueDBGrid1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles C1TrueDBGrid1.MouseClick
         Try
 
             Aggiorna_Dati_Griglia()
@@ -1008,7 +1008,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
                 ' *** AGGIORNAMENTO DEL CONTENUTO DELLA TABELLA DELLE ANAGRAFICHE APPLICAZIONI CAVO IN ITALIANO ***
                 ' *************************************************************************************************
 
-                For i As Integer = 0 To C1TrueDBGrid1.Splits(0).Rows.Count - 2
+                For i As Integer = 0 To C1TrueDBGrid1.Splits(0).Rows.Count - 1
 
                     ' sposto la riga selezionata
                     C1TrueDBGrid1.Row = i

@@ -425,16 +425,16 @@ Public Class PRJ_Anag_CAVI_NULLI
     Private Sub ColumnFilterToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ColumnFilterToolStripMenuItem.Click
         Try
 
-            Dim filterOn As Boolean = Me.ColumnFilterToolStripMenuItem.Checked
+            Dim filterOn As Boolean = Not Me.ColumnFilterToolStripMenuItem.Checked
             For i As Integer = 0 To Me.C1TrueDBGrid1.Columns.Count - 1 Step 1
                 If filterOn = True Then
                     Me.C1TrueDBGrid1.Columns(i).FilterDropdown = True
                     Me.C1TrueDBGrid1.Columns(i).FilterMultiSelect = True
-                    Me.ColumnFilterToolStripMenuItem.Checked = False
+                    Me.ColumnFilterToolStripMenuItem.Checked = True
                 Else
                     Me.C1TrueDBGrid1.Columns(i).FilterDropdown = False
                     Me.C1TrueDBGrid1.Columns(i).FilterMultiSelect = False
-                    Me.ColumnFilterToolStripMenuItem.Checked = True
+                    Me.ColumnFilterToolStripMenuItem.Checked = False
                 End If
 
             Next
@@ -466,7 +466,7 @@ Public Class PRJ_Anag_CAVI_NULLI
         End Try
     End Sub
 
-    Private Sub C1TrueDBGrid1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub C1TrueDBGrid1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles C1TrueDBGrid1.KeyUp
         Try
 
             If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.PageUp Or e.KeyCode = Keys.PageDown Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.Home Or e.KeyCode = Keys.End Then
@@ -484,7 +484,7 @@ Public Class PRJ_Anag_CAVI_NULLI
         End Try
     End Sub
 
-    Private Sub C1TrueDBGrid1_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub C1TrueDBGrid1_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles C1TrueDBGrid1.MouseClick
         Try
             Aggiorna_Dati_Griglia()
 
@@ -785,7 +785,7 @@ Public Class PRJ_Anag_CAVI_NULLI
                         CampoWHERE += "[TABELLA_CAVI." + Me.C1TrueDBGrid1.Columns(i).DataField.ToString + "] LIKE '" + Search_String + "' OR "
                     End If
                 Next
-                QRY_STRING_Order += CampoWHERE + "AND [TABELLA_CAVI.SEZIONE_CAVO] LIKE '.....' " + "ORDER BY " + Current_field
+                QRY_STRING_Order += "(" + CampoWHERE + ") AND [TABELLA_CAVI.SEZIONE_CAVO] LIKE '.....' " + "ORDER BY " + Current_field
 
                 Load_DataBASE(QRY_STRING_Order)
 
@@ -997,7 +997,7 @@ Public Class PRJ_Anag_CAVI_NULLI
                                                 MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
 
                 ' ----------------------------------------------------------------------------------------------------------------------------------
-                For i As Integer = 0 To Me.C1TrueDBGrid1.Splits(0).Rows.Count - 2
+                For i As Integer = 0 To Me.C1TrueDBGrid1.Splits(0).Rows.Count - 1
                     Me.C1TrueDBGrid1.Row = i
                     Dim CAVOcorrente = Me.C1TrueDBGrid1.Columns("CAVO").Value.ToString
                     ' esegui azioni

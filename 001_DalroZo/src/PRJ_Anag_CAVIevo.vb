@@ -535,18 +535,18 @@ MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 
     Private Sub ColumnFilterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ColumnFilterToolStripMenuItem.Click
         Try
+            Dim attivo As Boolean = Not ColumnFilterToolStripMenuItem.Checked
 
             For I = 0 To C1TrueDBGrid1.Columns.Count - 1
-                If ColumnFilterToolStripMenuItem.Checked = True Then
+                If attivo Then
                     C1TrueDBGrid1.Columns(I).FilterDropdown = True
                     C1TrueDBGrid1.Columns(I).FilterMultiSelect = True
-                    ColumnFilterToolStripMenuItem.Checked = False
                 Else
                     C1TrueDBGrid1.Columns(I).FilterDropdown = False
                     C1TrueDBGrid1.Columns(I).FilterMultiSelect = False
-                    ColumnFilterToolStripMenuItem.Checked = True
                 End If
             Next
+            ColumnFilterToolStripMenuItem.Checked = attivo
         Catch ex As Exception
 
             Me.Cursor = Cursors.Default

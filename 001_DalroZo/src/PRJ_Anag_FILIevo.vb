@@ -502,18 +502,18 @@ Public Class PRJ_Anag_FILIevo
 
     Private Sub ColumnFilterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ColumnFilterToolStripMenuItem.Click
         Try
+            Dim attivo As Boolean = Not ColumnFilterToolStripMenuItem.Checked
             Dim indice1 As Int32 = C1TrueDBGrid1.Columns.Count - 1
             For indice As Int32 = 0 To indice1
-                If ColumnFilterToolStripMenuItem.Checked = True Then
+                If attivo Then
                     C1TrueDBGrid1.Columns(indice).FilterDropdown = True
                     C1TrueDBGrid1.Columns(indice).FilterMultiSelect = True
-                    ColumnFilterToolStripMenuItem.Checked = False
                 Else
                     C1TrueDBGrid1.Columns(indice).FilterDropdown = False
                     C1TrueDBGrid1.Columns(indice).FilterMultiSelect = False
-                    ColumnFilterToolStripMenuItem.Checked = True
                 End If
             Next
+            ColumnFilterToolStripMenuItem.Checked = attivo
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             Dim currentMethod As System.Reflection.MethodBase = New StackFrame().GetMethod()

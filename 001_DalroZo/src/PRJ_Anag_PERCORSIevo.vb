@@ -457,17 +457,17 @@ Public Class PRJ_Anag_PERCORSIevo
 
     Private Sub ColumnFilterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ColumnFilterToolStripMenuItem.Click
         Try
+            Dim attivo As Boolean = Not ColumnFilterToolStripMenuItem.Checked
             For i = 0 To C1TrueDBGrid1.Columns.Count - 1
-                If ColumnFilterToolStripMenuItem.Checked = True Then
+                If attivo Then
                     C1TrueDBGrid1.Columns(i).FilterDropdown = True
                     C1TrueDBGrid1.Columns(i).FilterMultiSelect = True
-                    ColumnFilterToolStripMenuItem.Checked = False
                 Else
                     C1TrueDBGrid1.Columns(i).FilterDropdown = False
                     C1TrueDBGrid1.Columns(i).FilterMultiSelect = False
-                    ColumnFilterToolStripMenuItem.Checked = True
                 End If
             Next
+            ColumnFilterToolStripMenuItem.Checked = attivo
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             Dim sf As System.Reflection.MethodBase = New StackFrame().GetMethod()
