@@ -51,7 +51,8 @@ CREATE TABLE TABELLA_CAVI (
     WP_FILI_CAVO                        TEXT(250) COLLATE NOCASE,
     WP_NOME_DOC_TABELLA_CAVI            TEXT(250) COLLATE NOCASE,
     WP_TIPO_IMPIANTO                    TEXT(250) COLLATE NOCASE,
-    WP_MACRO_AREA                       TEXT(250) COLLATE NOCASE
+    WP_MACRO_AREA                       TEXT(250) COLLATE NOCASE,
+    BOBINA                              TEXT(15) COLLATE NOCASE
 );
 
 CREATE TABLE TABELLA_CAVI_tmp (
@@ -101,7 +102,8 @@ CREATE TABLE TABELLA_CAVI_tmp (
     WP_FILI_CAVO                        TEXT(250) COLLATE NOCASE,
     WP_NOME_DOC_TABELLA_CAVI            TEXT(250) COLLATE NOCASE,
     WP_TIPO_IMPIANTO                    TEXT(250) COLLATE NOCASE,
-    WP_MACRO_AREA                       TEXT(250) COLLATE NOCASE
+    WP_MACRO_AREA                       TEXT(250) COLLATE NOCASE,
+    BOBINA                              TEXT(15) COLLATE NOCASE
 );
 
 CREATE TABLE NEWcable_SITE (
@@ -151,5 +153,6 @@ CREATE TABLE NEWcable_SITE (
     WP_FILI_CAVO                        TEXT(250) COLLATE NOCASE,
     WP_NOME_DOC_TABELLA_CAVI            TEXT(250) COLLATE NOCASE,
     WP_TIPO_IMPIANTO                    TEXT(250) COLLATE NOCASE,
-    WP_MACRO_AREA                       TEXT(250) COLLATE NOCASE
+    WP_MACRO_AREA                       TEXT(250) COLLATE NOCASE,
+    BOBINA                              TEXT(15) COLLATE NOCASE
 );

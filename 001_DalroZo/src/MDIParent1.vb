@@ -345,6 +345,113 @@ Partial Public Class MDIParent1
     End Sub
 #End Region
 
+#Region "Work progress"
+    ''' <summary>WP Cables / WP Cabletray: the work-progress windows of the project, docked in the main window.</summary>
+    Private Sub RibbonButtonWP_Click(sender As Object, e As EventArgs) Handles RibbonButton20.Click, RibbonButton97.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            Dim finestra As Form = If(sender Is RibbonButton20, CType(PRJ_Work_PROGRESSevo, Form), PRJ_Work_PROGRESS_PERCORSIevo)
+            finestra.MdiParent = Me
+            finestra.Dock = DockStyle.Fill
+            finestra.Show()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+    ''' <summary>Plant Unit / Reel: the plainest editors of TABELLA_PLANT_UNIT and TABELLA_BOBINE.</summary>
+    Private Sub RibbonButtonTabelle_Click(sender As Object, e As EventArgs) Handles RibbonButton98.Click, RibbonButton21.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            Dim finestra As Form = If(sender Is RibbonButton98, New PRJ_Tabella_SEMPLICE("TABELLA_PLANT_UNIT", "Plant Unit"), New PRJ_Tabella_SEMPLICE("TABELLA_BOBINE", "Reel"))
+            finestra.MdiParent = Me
+            finestra.Dock = DockStyle.Fill
+            finestra.Show()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+    ''' <summary>Bill of Material: the report of TABELLA_BILL_OF_MATERIAL.</summary>
+    Private Sub RibbonButton23_Click(sender As Object, e As EventArgs) Handles RibbonButton23.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            My.Settings.BGA_Bill_of_MATERIAL_REPORT = "PRJ_Bill_of_MATERIAL_BOM-TC"
+            Dim stampa As New PRJ_Bill_of_MATERIAL_REPORT
+            stampa.Show()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+    ''' <summary>Summary Document: the cable / cabletray quantities, ordered by code.</summary>
+    Private Sub RibbonButtonSummary_Click(sender As Object, e As EventArgs) Handles RibbonButton43.Click, RibbonButton44.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            My.Settings.Summary_PRINTOUTS = If(sender Is RibbonButton43, "Summ_PRINT-CABLE-Order_CODE", "Summ_PRINT-CABLETRAY-Order_CODE")
+            Dim stampa As New PRJ_Summary_PRINTOUTS
+            stampa.Show()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+    ''' <summary>CSV Report Qt. interconnection: for each cable, the interconnections filled in at its start and at its end.</summary>
+    Private Sub RibbonButton45_Click(sender As Object, e As EventArgs) Handles RibbonButton45.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            Me.Cursor = Cursors.WaitCursor
+            Dim ds As New DataSet
+            Dim da As New OleDbDataAdapter("SELECT TABELLA_CAVI.CAVO, TABELLA_CAVI.CODICE_CAVO, TABELLA_CAVI.DA_QUADRO, TABELLA_CAVI.A_QUADRO, " &
+                "Count(IIf(TABELLA_INTERCONNESSIONI.PARTENZA_CONNESSIONE <> '', 1, Null)) AS N_PARTENZA, Count(IIf(TABELLA_INTERCONNESSIONI.ARRIVO_CONNESSIONE <> '', 1, Null)) AS N_ARRIVO " &
+                "FROM TABELLA_CAVI LEFT JOIN TABELLA_INTERCONNESSIONI ON TABELLA_CAVI.CAVO = TABELLA_INTERCONNESSIONI.CAVO " &
+                "GROUP BY TABELLA_CAVI.CAVO, TABELLA_CAVI.CODICE_CAVO, TABELLA_CAVI.DA_QUADRO, TABELLA_CAVI.A_QUADRO ORDER BY TABELLA_CAVI.CAVO", New OleDbConnection(My.Settings.BGA_PRJ_strConn))
+            da.Fill(ds, "QT")
+
+            Dim nomeFile As String = My.Settings.ProjectNAME & " (Report Qt. interconnection).csv"
+            FileClose()
+            FileOpen(1, My.Settings.ProjectNAME_FOLDER & "\" & nomeFile, OpenMode.Output, , , -1)
+            Print(1, ";CAVO;CODICE_CAVO;DA_QUADRO;A_QUADRO;PARTENZA_CONNESSIONE;ARRIVO_CONNESSIONE" & vbCrLf)
+            For Each riga As DataRow In ds.Tables("QT").Rows
+                Print(1, ";" & String.Join(";", riga.ItemArray) & vbCrLf)
+            Next
+            FileClose(1)
+            Me.Cursor = Cursors.Default
+            MsgBox("Export to " & nomeFile & " successfully completed ...", MsgBoxStyle.Information, "Pelrerio Info")
+        Catch ex As Exception
+            FileClose()
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+    ''' <summary>XML Project: the project's tables with their rows (and schema) in &lt;project&gt;.xml beside the project.</summary>
+    Private Sub RibbonButton49_Click(sender As Object, e As EventArgs) Handles RibbonButton49.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            Me.Cursor = Cursors.WaitCursor
+            Dim ds As New DataSet(My.Settings.ProjectNAME)
+            Dim conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
+            For Each tabella As String In {"TABELLA_CAVI", "TABELLA_INTERCONNESSIONI", "TABELLA_RIEMPIMENTI", "TABELLA_PERCORSI", "CAPITOLI_TABELLA_CAVI",
+                                           "ANAGRAFICA_CAVI", "ANAGRAFICA_FILI", "ANAGRAFICA_PERCORSI", "ANAGRAFICA_BOBINE", "TABELLA_BOBINE", "TABELLA_PLANT_UNIT",
+                                           "TABELLA_BILL_OF_MATERIAL", "REFERENCE_DRAWINGS", "CARTIGLIO_TABELLA_CAVI", "CARTIGLIO_TABELLA_INTERCONNESSIONI",
+                                           "CARTIGLIO_TABELLA_PASSERELLE", "CARTIGLIO_TABELLA_TUBI", "CARTIGLIO_TABELLA_BOBINE", "CARTIGLIO_TABELLA_INSTALLAZIONE_CAVI"}
+                Dim da As New OleDbDataAdapter("SELECT * FROM " & tabella, conn)
+                da.Fill(ds, tabella)
+            Next
+            ds.WriteXml(My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & ".xml", XmlWriteMode.WriteSchema)
+            Me.Cursor = Cursors.Default
+            MsgBox("Export to " & My.Settings.ProjectNAME & ".xml successfully completed ...", MsgBoxStyle.Information, "Pelrerio Info")
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+    ''' <summary>Reel Management, Table of reel and Cable installation prints: nothing in this version fills or shows them.</summary>
+    Private Sub RibbonButtonBobine_Click(sender As Object, e As EventArgs) Handles RibbonButton24.Click, RibbonButton41.Click, RibbonButton42.Click
+        MsgBox("This function is not part of this version of DalroZo ...", MsgBoxStyle.Information, "Pelrerio Info")
+    End Sub
+#End Region
+
 #Region "Info"
     Private Sub RibbonButton55_Click(sender As Object, e As EventArgs) Handles RibbonButton55.Click
         MsgBox(My.Application.Info.ProductName & vbCrLf & String.Format("Version {0}", My.Application.Info.Version.ToString) & vbCrLf &

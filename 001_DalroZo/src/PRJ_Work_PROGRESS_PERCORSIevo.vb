@@ -590,6 +590,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
                 End If
                 intCurColonna = intCurColonna + 1
             Loop
+            ToolStripMenuItem1.Checked = Not ToolStripMenuItem1.Checked
             '---------------------------------------------------------------------------------------------------
         Catch ex As Exception
             Me.Cursor = Cursors.Default

@@ -300,6 +300,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
                     C1TrueDBGrid1.Columns(col).FilterMultiSelect = False
                 End If
             Next
+            ToolStripMenuItem1.Checked = Not ToolStripMenuItem1.Checked
         Catch ex As Exception
             Cursor = Cursors.Default
             Dim currentMethodName As MethodBase = New StackFrame().GetMethod()

@@ -250,13 +250,13 @@ Partial Public Class PRJ_Work_PROGRESSevo
             ' see it and the edit would not be saved.
             BindingSource1.EndEdit()
             ' When nothing has changed, no database call is made.
-            If Not IsNothing(TORMEDOR_dataset.GetChanges()) Then
+            If Not IsNothing(BGA_dataset.GetChanges()) Then
                 ' After a successful update, the rows are marked unchanged, so the next save sends
                 ' only new edits.
-                TORMEDOR_dataadapter.AcceptChangesDuringUpdate = True
+                BGA_dataadapter.AcceptChangesDuringUpdate = True
                 ' commit changes
-                TORMEDOR_dataadapter.Update(TORMEDOR_dataset, "TABELLA_CAVI")
-                TORMEDOR_dataadapter.UpdateCommand = TORMEDOR_builder.GetUpdateCommand()
+                BGA_dataadapter.Update(BGA_dataset, "TABELLA_CAVI")
+                BGA_dataadapter.UpdateCommand = BGA_builder.GetUpdateCommand()
             End If
             ' This is reached only when the save succeeds; after an exception the button stays
             ' enabled so the user can retry.

@@ -411,7 +411,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
             ' The factor is the item's percentage divided by 100. For example, Zoom100 passes 1
             ' and Zoom50 passes 0.5.
-            TORMEDOR_Zoom(1)
+            BGA_Zoom(1)
 
 
         Catch ex As Exception
@@ -438,7 +438,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
             Zoom150.Checked = False
             Zoom200.Checked = False
 
-            TORMEDOR_Zoom(0.5)
+            BGA_Zoom(0.5)
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -463,7 +463,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
             Zoom120.Checked = False
             Zoom150.Checked = False
             Zoom200.Checked = False
-            TORMEDOR_Zoom(0.6)
+            BGA_Zoom(0.6)
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
