@@ -1,5 +1,5 @@
-Imports System.Reflection
 Imports DalroZo
+Imports Mono.Data.Sqlite
 
 ''' <summary>Work progress of cables and trays (PRJ_Work_PROGRESSevo, PRJ_Work_PROGRESS_PERCORSIevo), its reports and the summaries.</summary>
 Public Class WorkProgressTests
@@ -7,10 +7,28 @@ Public Class WorkProgressTests
 
     Private ReadOnly Settings As DalroZo.My.MySettings = DalroZo.My.MySettings.Default
 
+    Private ReadOnly Messi As New List(Of String)
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Answer = DialogResult.No
         CloseAll()
         Settings.ProjectNAME = ""
+        For Each f In Messi
+            File.Delete(f)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Under dotnet test Application.StartupPath is the test host's folder (Mono takes it from the command line), not the
+    ''' program's: the files the program looks for there are put there for the test, and taken away after it.
+    ''' </summary>
+    Private Sub AccantoAlProgramma(ParamArray nomi() As String)
+        For Each nome In nomi
+            Dim f = Path.Combine(Application.StartupPath, nome)
+            If File.Exists(f) Then Continue For
+            File.Copy(Path.Combine(ExeDir(), nome), f)
+            Messi.Add(f)
+        Next
     End Sub
 
     ''' <summary>A project with two cables in the chapters (C1, C2), one outside them and one bridge, and a tray.</summary>
@@ -32,6 +50,20 @@ Public Class WorkProgressTests
 
     Private Shared Function Colonna(grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, campo As String) As List(Of String)
         Return Enumerable.Range(0, grid.Splits(0).Rows.Count - If(grid.AllowAddNew, 1, 0)).Select(Function(i) grid(i, campo).ToString()).ToList()
+    End Function
+
+    ''' <summary>Runs SQL on another database file (a site file): the rows, fields joined by "|".</summary>
+    Private Shared Function SqlFile(file As String, text As String) As List(Of String)
+        Dim rows As New List(Of String)
+        Using conn As New SqliteConnection("Data Source=" & file), cmd As New SqliteCommand(text, conn)
+            conn.Open()
+            Using reader = cmd.ExecuteReader()
+                While reader.Read()
+                    rows.Add(String.Join("|", Enumerable.Range(0, reader.FieldCount).Select(Function(i) reader.GetValue(i).ToString())))
+                End While
+            End Using
+        End Using
+        Return rows
     End Function
 
     ''' <summary>Types a value into a cell as the user does (the grid raises its update events).</summary>
@@ -76,6 +108,93 @@ Public Class WorkProgressTests
         Assert.Equal({"C1|V0|V1|V2|V3|V4|V5|Power|LV|G1|3", "C2|V0|V1|V2|V3|V4|V5|Power|LV|G1|3", "C3||||||||||"},
                      p.Sql("SELECT CAVO, WP_NOME_DOC_TABELLA_CAVI, WP_TIPO_IMPIANTO, WP_MACRO_AREA, WP_AREA_IMPIANTO, WP_AREA_IMPIANTO_DESCRIZIONE, WP_LIVELLO_PIANO, " &
                            "WP_TIPO_CAVO, WP_TIPOLOGIA_CAVO, WP_GRUPPO_PER_SEZIONE, WP_FILI_CAVO FROM TABELLA_CAVI WHERE CAVO LIKE 'C%' ORDER BY CAVO"))
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
+    End Sub
+
+    <Fact>
+    Public Sub Replace_a_character_in_a_column_then_Clear_work_progress_data()
+        Dim p = Cantiere()
+        p.Sql("UPDATE TABELLA_CAVI SET NOTE_CAVO = 'a-b-a', CAVO_POSATO = 1, LUNGHEZZA_POSATA = 3")
+        Dim wp = ApriCavi(p)
+        wp.C1TrueDBGrid1.Col = Enumerable.Range(0, wp.C1TrueDBGrid1.Columns.Count).First(Function(i) wp.C1TrueDBGrid1.Columns(i).DataField = "NOTE_CAVO")
+        Rispondi("-", "/")
+        Answer = DialogResult.Yes
+        wp.ReplaceSpecificCHARcurrcolToolStripMenuItem1.PerformClick()
+        wp.ToolStripButton1.PerformClick()
+        Assert.Equal({"C1|a/b/a", "C2|a/b/a", "C3|a-b-a"}, p.Sql("SELECT CAVO, NOTE_CAVO FROM TABELLA_CAVI WHERE CAVO LIKE 'C%' ORDER BY CAVO"))
+
+        wp.ToolStripMenuItem3.PerformClick()
+        Assert.Equal({"|False|"}, p.Sql("SELECT DISTINCT NOTE_CAVO, CAVO_POSATO, LUNGHEZZA_POSATA FROM TABELLA_CAVI"))
+        Assert.Equal("", wp.C1TrueDBGrid1(0, "NOTE_CAVO").ToString)
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
+    End Sub
+
+    <Fact>
+    Public Sub Site_file_export_import_and_search_of_new_cables()
+        AccantoAlProgramma("WorkPROGRESS.accdb")
+        Dim p = Cantiere()
+        Dim wp = ApriCavi(p)
+        wp.ToolStripMenuItem6.PerformClick()
+        Dim site = Directory.GetFiles(p.Folder, "Site-WorkPROGRESS(Rev_*).accdb").Single()
+        Assert.Equal({"C1", "C2"}, SqlFile(site, "SELECT CAVO FROM TABELLA_CAVI ORDER BY CAVO"))
+
+        SqlFile(site, "UPDATE TABELLA_CAVI SET CAVO_POSATO = 1, LUNGHEZZA_POSATA = 9, AGGIORNAMENTO_CANTIERE = 'pulled' WHERE CAVO = 'C1'")
+        SqlFile(site, "INSERT INTO TABELLA_CAVI (ID, CAVO) VALUES (99, 'C9')")
+        Answer = DialogResult.Yes
+        FileAnswer = site
+        wp.ToolStripMenuItem7.PerformClick()
+        Assert.Equal({"C1|True|9|pulled" & vbCrLf, "C2|False||" & vbCrLf}, p.Sql("SELECT CAVO, CAVO_POSATO, LUNGHEZZA_POSATA, AGGIORNAMENTO_CANTIERE FROM TABELLA_CAVI WHERE CAVO IN ('C1', 'C2') ORDER BY CAVO"))
+
+        FileAnswer = site
+        wp.ToolStripMenuItem8.PerformClick()
+        Assert.Equal({"C9"}, SqlFile(site, "SELECT CAVO FROM NEWcable_SITE"))
+        Assert.Empty(SqlFile(site, "SELECT CAVO FROM TABELLA_CAVI_tmp"))
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
+    End Sub
+
+    <Fact>
+    Public Sub WEB_export_writes_the_three_files_and_the_MYSQL_text_updates_the_matching_cable()
+        Dim p = Cantiere()
+        p.Sql("INSERT INTO ANAGRAFICA_CAVI (CODICE_CAVO, CODICE_FILO) VALUES ('FG7', 'W2')")
+        p.Sql("INSERT INTO ANAGRAFICA_FILI (CODICE_FILO, FILO) VALUES ('W2', '1'), ('W2', '2')")
+        p.Sql("INSERT INTO TABELLA_INTERCONNESSIONI (REVISIONE_CONNESSIONE, CAVO, PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE, NOTE_CONNESSIONE) VALUES ('A', 'C1', 'X1', 'Y1', 'n')")
+        Dim wp = ApriCavi(p)
+        wp.ExportDataForWEBToolStripMenuItem.PerformClick()
+        Dim csv = Function(k As String) File.ReadAllLines(Path.Combine(p.Folder, "Site (WorkProgress '" & k & "'-Data WEB Server).csv"))
+        Assert.Equal(2, csv("TC").Length)
+        Assert.StartsWith(";A;C1;FG7;;;Q1;;M2;;1;10;;0;0;;0;0;", csv("TC")(0))
+        Assert.Equal(28, csv("TC")(0).Split(";"c).Length - 1)
+        Assert.Equal({";C1;1;A;X1;Y1;n", ";C1;2;;;;"}, csv("TI").Where(Function(l) l.StartsWith(";C1;")))
+        Assert.Equal({";A;C1;A;T-0001-A;P100;12;;;;"}, csv("TP"))
+
+        Dim txt = Path.Combine(p.Folder, "dump.txt")
+        Dim campi = Enumerable.Repeat("", 30).ToArray()
+        campi(3) = "C2" : campi(16) = "7" : campi(20) = "1" : campi(21) = "ok" : campi(22) = "0"
+        campi(26) = "2024-05-06" : campi(27) = "sup" : campi(28) = "0000-00-00" : campi(29) = "inst"
+        File.WriteAllLines(txt, {"h1", "h2", "h3", "h4", String.Join("|", campi)})
+        Answer = DialogResult.Yes
+        Rispondi("4")
+        FileAnswer = txt
+        wp.MYSQLTextFormatOutputToolStripMenuItem.PerformClick()
+        Assert.Equal({"7|True|ok|False|sup|inst"}, p.Sql("SELECT LUNGHEZZA_POSATA, WP_CAVO_APPROVATO, WP_CAVO_NOTE_APPROVAZIONE, WP_CAVO_RIFIUTATO, WP_UTENTE_SUPERVISORE, WP_UTENTE_INSTALLATORE FROM TABELLA_CAVI WHERE CAVO = 'C2'"))
+        Assert.Equal(New Date(2024, 5, 6), CDate(p.Sql("SELECT WP_DATA_AGGIORNAMENTO_SUPERVISORE FROM TABELLA_CAVI WHERE CAVO = 'C2'")(0)))
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
+    End Sub
+
+    <Fact>
+    Public Sub SOLVANEX_Excel_exports_write_workbooks_holding_the_cables_and_the_trays()
+        Dim p = Cantiere()
+        Dim wp = ApriCavi(p)
+        wp.SOLVANEXFormatToolStripMenuItem.PerformClick()
+        Dim cavi = New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(p.Folder, "Site (SOLVANEX WP_db - Table of Cables).xls"))).GetSheetAt(0)
+        Assert.Equal({"Cable", "C1", "C2"}, Enumerable.Range(0, 3).Select(Function(r) cavi.GetRow(r).GetCell(1).StringCellValue))
+        Assert.Equal("FG7", cavi.GetRow(1).GetCell(24).StringCellValue)
+
+        Click(p.Main.RibbonButton97)
+        Dim wpt = OpenForm(Of PRJ_Work_PROGRESS_PERCORSIevo)()
+        wpt.SOLVANEXExcelCabletrayToolStripMenuItem.PerformClick()
+        Dim vie = New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(p.Folder, "Site (SOLVANEX WP_db - Cabletray).xls"))).GetSheetAt(0)
+        Assert.Contains("T-0001-A", Enumerable.Range(0, vie.GetRow(1).LastCellNum).Select(Function(c) vie.GetRow(1).GetCell(c)?.ToString))
         Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
     End Sub
 
