@@ -198,4 +198,110 @@ Public Class WorkProgressTests
         Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
     End Sub
 
+    ''' <summary>What a report window shows: the report's title, its parameters and the column of its rows.</summary>
+    Private Shared Function Stampa(viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer, campo As String) As String
+        Dim righe = viewer.Controls.OfType(Of DataGridView)().Single().Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(campo).Value.ToString())
+        Return String.Join(" | ", viewer.Controls.OfType(Of Label)().Select(Function(l) l.Text).Reverse()) & " | " & String.Join(",", righe)
+    End Function
+
+    <Fact>
+    Public Sub Print_and_Print_WEB_data_open_the_work_progress_report_of_their_mode()
+        AccantoAlProgramma("PRJ_Work_PROGRESS.rpt", "PRJ_Work_PROGRESS_WEB.rpt")
+        Dim p = Cantiere()
+        Dim wp = ApriCavi(p)
+        wp.ToolStripButton3.PerformClick()
+        Dim report = OpenForm(Of PRJ_Work_PROGRESS_REPORT)()
+        Assert.Equal("PRJ_Work_PROGRESS | TitoloBGA: Work PROGRESS on site (List global cables by code)" & vbLf & "DocumentNUMBER: Document: Site | C2,C1,BRIDGE-C4,C3",
+                     Stampa(report.CrystalReportViewer1, "CAVO"))
+        report.Close()
+
+        wp.PrintWEBDataToolStripMenuItem.PerformClick()
+        Assert.StartsWith("PRJ_Work_PROGRESS_WEB | TitoloBGA: Work PROGRESS on site WEB ver.", Stampa(OpenForm(Of PRJ_Work_PROGRESS_REPORT)().CrystalReportViewer1, "CAVO"))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub WP_Cabletray_lists_the_trays_fills_the_work_progress_data_and_saves()
+        Dim p = Cantiere()
+        p.Sql("INSERT INTO TABELLA_PERCORSI (REVISIONE_PERCORSO, PERCORSO, CODICE_PERCORSO) VALUES ('A', 'T-0002-B-77', 'P100')")
+        Click(p.Main.RibbonButton97)
+        Dim wpt = OpenForm(Of PRJ_Work_PROGRESS_PERCORSIevo)()
+        Assert.Equal("Work Progress - Cabletray", wpt.Text)
+        Assert.Equal({"T-0001-A", "T-0002-B-77"}, Colonna(wpt.C1TrueDBGrid1, "PERCORSO"))
+        Assert.Equal({"C1"}, Colonna(wpt.C1TrueDBGrid2, "CAVO"))
+
+        Answer = DialogResult.Yes
+        wpt.InsertCabletrayNToolStripMenuItem.PerformClick()
+        Rispondi("U1")
+        wpt.InsertPlantUnitToolStripMenuItem.PerformClick()
+        Rispondi("Unit one")
+        wpt.InsertPUNameToolStripMenuItem.PerformClick()
+        Rispondi("North")
+        wpt.InsertMacroAreaToolStripMenuItem.PerformClick()
+        Scrivi(wpt.C1TrueDBGrid1, 1, "WP_AREA_IMPIANTO", "U2")
+        wpt.ToolStripButton1.PerformClick()
+        Assert.Equal({"T-0001-A||U1|Unit one|North", "T-0002-B-77|T-0002-B-|U2|Unit one|North"},
+                     p.Sql("SELECT PERCORSO, WP_NOME_GRUPPO_PERCORSO, WP_AREA_IMPIANTO, WP_AREA_IMPIANTO_DESCRIZIONE, WP_MACRO_AREA FROM TABELLA_PERCORSI ORDER BY PERCORSO"))
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
+    End Sub
+
+    <Fact>
+    Public Sub Bill_of_Material_and_the_two_Summary_prints_show_their_tables()
+        AccantoAlProgramma("PRJ_Bill_of_MATERIAL_BOM-TC.rpt", "Summ_PRINT-CABLE-Order_CODE.rpt", "Summ_PRINT-CABLETRAY-Order_CODE.rpt")
+        Dim p = Cantiere()
+        p.Sql("INSERT INTO TABELLA_BILL_OF_MATERIAL (QUANTITA_WORK_PROGRESS_3) VALUES (42)")
+        Click(p.Main.RibbonButton23)
+        Assert.Equal("PRJ_Bill_of_MATERIAL_BOM-TC | TitoloBOM: Bill of Material - TABLE" & vbLf & "DocumentNUMBER: Document: Site | 42",
+                     Stampa(OpenForm(Of PRJ_Bill_of_MATERIAL_REPORT)().CrystalReportViewer1, "QUANTITA_WORK_PROGRESS_3"))
+        Click(p.Main.RibbonButton43)
+        Assert.Equal("Summ_PRINT-CABLE-Order_CODE |  | C2,C1,C3,BRIDGE-C4", Stampa(OpenForm(Of PRJ_Summary_PRINTOUTS)().CrystalReportViewer1, "CAVO"))
+        OpenForm(Of PRJ_Summary_PRINTOUTS)().Close()
+        Click(p.Main.RibbonButton44)
+        Assert.Equal("Summ_PRINT-CABLETRAY-Order_CODE |  | T-0001-A", Stampa(OpenForm(Of PRJ_Summary_PRINTOUTS)().CrystalReportViewer1, "PERCORSO"))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub CSV_Report_Qt_interconnection_and_XML_Project_are_written_beside_the_project()
+        Dim p = Cantiere()
+        p.Sql("INSERT INTO TABELLA_INTERCONNESSIONI (CAVO, PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE) VALUES ('C1', 'X1', 'Y1'), ('C1', 'X2', ''), ('C1', '', '')")
+        Click(p.Main.RibbonButton45)
+        Dim righe = File.ReadAllLines(Path.Combine(p.Folder, "Site (Report Qt. interconnection).csv"))
+        Assert.Equal({";CAVO;CODICE_CAVO;DA_QUADRO;A_QUADRO;PARTENZA_CONNESSIONE;ARRIVO_CONNESSIONE", ";BRIDGE-C4;FG7;Q1;Q1;0;0", ";C1;FG7;Q1;M2;2;1", ";C2;FG7;Q1;M1;0;0", ";C3;FG7;Q9;M1;0;0"}, righe)
+
+        Click(p.Main.RibbonButton49)
+        Dim ds As New DataSet
+        ds.ReadXml(Path.Combine(p.Folder, "Site.xml"))
+        Assert.Equal(4, ds.Tables("TABELLA_CAVI").Rows.Count)
+        Assert.Equal("T-0001-A", ds.Tables("TABELLA_PERCORSI").Rows(0)("PERCORSO"))
+        Assert.Equal(2, Messages.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Plant_Unit_and_Reel_editors_add_edit_and_delete_rows()
+        Dim p = Cantiere()
+        p.Sql("INSERT INTO TABELLA_PLANT_UNIT (REVISIONE_PU, PU) VALUES ('A', 'U1'), ('A', 'U9')")
+        Click(p.Main.RibbonButton98)
+        Dim pu = OpenForm(Of PRJ_Tabella_SEMPLICE)()
+        Assert.Equal("Plant Unit", pu.Text)
+        Assert.Equal({"U1", "U9"}, Colonna(pu.C1TrueDBGrid1, "PU"))
+        Scrivi(pu.C1TrueDBGrid1, 0, "PU_DESCRIZIONE", "Unit one")
+        pu.C1TrueDBGrid1(2, "REVISIONE_PU") = "A"
+        pu.C1TrueDBGrid1(2, "PU") = "U2"
+        pu.C1TrueDBGrid1.Row = 1
+        pu.C1TrueDBGrid1.Delete()
+        pu.ToolStripButton1.PerformClick()
+        Assert.Equal({"U1|Unit one", "U2|"}, p.Sql("SELECT PU, PU_DESCRIZIONE FROM TABELLA_PLANT_UNIT ORDER BY PU"))
+        pu.Close()
+
+        Click(p.Main.RibbonButton21)
+        Dim reel = OpenForm(Of PRJ_Tabella_SEMPLICE)()
+        Assert.Equal("Reel", reel.Text)
+        reel.C1TrueDBGrid1(0, "BOBINA") = "R-01"
+        Answer = DialogResult.Yes
+        reel.Close()
+        Assert.Equal({"R-01"}, p.Sql("SELECT BOBINA FROM TABELLA_BOBINE"))
+        Assert.Equal({"Pelrerio Info: The database has been modified, do you want to save it ? "}, Messages)
+    End Sub
+
 End Class
