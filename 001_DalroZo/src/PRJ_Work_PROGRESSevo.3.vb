@@ -94,6 +94,8 @@ Partial Public Class PRJ_Work_PROGRESSevo
             ' Double that is rounded into the Integer Width.
             C1TrueDBDropdown1.Width = CInt(DimW.Text) / 4
             C1TrueDBDropdown1.ValueMember = "PU"
+            ' The grid column the list serves (the original named it in the grid's designer column data).
+            C1TrueDBGrid1.Columns("WP_AREA_IMPIANTO").DropDown = C1TrueDBDropdown1
 
         Catch ex As Exception
             Cursor = Cursors.Default

@@ -77,6 +77,9 @@ namespace C1.Win.C1TrueDBGrid
         /// <summary>Lets the drop-down pick several values.</summary>
         public bool FilterMultiSelect { get; set; }
 
+        /// <summary>The list that opens, instead of the text editor, to pick this column's value.</summary>
+        public C1TrueDBDropdown DropDown { get; set; }
+
         internal void SetFilterValues(IEnumerable<string> values)
         {
             FilterValues.Clear();

@@ -66,6 +66,7 @@ namespace C1.Win.C1TrueDBGrid
             View.EditingControlShowing += View_EditingControlShowing;
             View.CellValueNeeded += View_CellValueNeeded;
             View.CellValuePushed += View_CellValuePushed;
+            View.CellBeginEdit += View_CellBeginEdit;
             View.CellValidating += View_CellValidating;
             View.CellEndEdit += View_CellEndEdit;
             View.CurrentCellChanged += View_CurrentCellChanged;
@@ -556,6 +557,16 @@ namespace C1.Win.C1TrueDBGrid
             e.Control.KeyDown += (s, a) => OnKeyDown(a);
             e.Control.KeyUp += (s, a) => OnKeyUp(a);
             e.Control.KeyPress += (s, a) => OnKeyPress(a);
+        }
+
+        // A column with a drop-down list is edited by picking a row of the list.
+        private void View_CellBeginEdit(object sender, DataGridViewCellCancelEventArgs e)
+        {
+            var column = e.ColumnIndex >= 0 && e.ColumnIndex < ColumnList.Count ? ColumnList[e.ColumnIndex] : null;
+            if (column?.DropDown == null) return;
+            e.Cancel = true;
+            if (!View.Columns[e.ColumnIndex].Displayed) View.FirstDisplayedScrollingColumnIndex = e.ColumnIndex;
+            column.DropDown.Open(this, column, View.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, false));
         }
 
         private void View_CellValidating(object sender, DataGridViewCellValidatingEventArgs e)

@@ -304,4 +304,23 @@ Public Class WorkProgressTests
         Assert.Equal({"Pelrerio Info: The database has been modified, do you want to save it ? "}, Messages)
     End Sub
 
+    <Fact>
+    Public Sub Plant_Unit_dropdown_fills_the_unit_and_its_name()
+        Dim p = Cantiere()
+        p.Sql("INSERT INTO TABELLA_PLANT_UNIT (REVISIONE_PU, PU, PU_DESCRIZIONE) VALUES ('A', 'U1', 'Unit one'), ('A', 'U2', 'Unit two')")
+        Dim wp = ApriCavi(p)
+        wp.C1TrueDBGrid1.Row = 1
+        wp.C1TrueDBGrid1.Col = Enumerable.Range(0, wp.C1TrueDBGrid1.Columns.Count).First(Function(i) wp.C1TrueDBGrid1.Columns(i).DataField = "WP_AREA_IMPIANTO")
+        wp.C1TrueDBGrid1.EditActive = True
+        Assert.True(wp.C1TrueDBDropdown1.Visible)
+        ' the user clicks the second unit of the list
+        Dim lista = CType(GetType(C1.Win.C1TrueDBGrid.TrueDBGridBase).GetField("View", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(wp.C1TrueDBDropdown1), DataGridView)
+        lista.CurrentCell = lista(0, 1)
+        lista.GetType().GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lista, {New DataGridViewCellEventArgs(0, 1)})
+        Assert.False(wp.C1TrueDBDropdown1.Visible)
+        wp.ToolStripButton1.PerformClick()
+        Assert.Equal({"C2|U2|Unit two"}, p.Sql("SELECT CAVO, WP_AREA_IMPIANTO, WP_AREA_IMPIANTO_DESCRIZIONE FROM TABELLA_CAVI WHERE WP_AREA_IMPIANTO IS NOT NULL"))
+        Assert.Empty(Messages)
+    End Sub
+
 End Class
