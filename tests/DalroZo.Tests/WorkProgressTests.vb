@@ -87,6 +87,15 @@ Public Class WorkProgressTests
         wp.ToolStripButton1.PerformClick()
         Assert.Equal({"pulled on Monday"}, p.Sql("SELECT NOTE_CAVO FROM TABELLA_CAVI WHERE CAVO = 'C2'"))
         Assert.False(wp.ToolStripButton1.Enabled)
+
+        wp.ToolStripMenuItem1.PerformClick()
+        Assert.True(wp.C1TrueDBGrid1.Columns("CAVO").FilterDropdown)
+        wp.ToolStripMenuItem1.PerformClick()
+        Assert.False(wp.C1TrueDBGrid1.Columns("CAVO").FilterDropdown)
+        wp.Zoom50.PerformClick()
+        Assert.Equal(10, wp.C1TrueDBGrid1.RowHeight)
+        wp.Zoom100.PerformClick()
+        Assert.Equal(20, wp.C1TrueDBGrid1.RowHeight)
         Assert.Empty(Messages)
     End Sub
 
