@@ -1,4 +1,7 @@
-''' <summary>Answers the program's InputBox prompts (a Mono form with a text box and OK) with the given texts, in order.</summary>
+''' <summary>
+''' Answers the program's InputBox prompts (a Mono form with a text box, OK and Cancel) with the given texts, in order;
+''' with no text left a prompt is cancelled, so that no test waits on it.
+''' </summary>
 Public Module InputBoxes
 
     Private ReadOnly Testi As New Queue(Of String)
@@ -16,12 +19,12 @@ Public Module InputBoxes
     End Sub
 
     Private Sub Risponditore_Tick(sender As Object, e As EventArgs) Handles Risponditore.Tick
-        If Testi.Count = 0 Then Exit Sub
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
             If f.GetType() Is GetType(Form) AndAlso f.Visible AndAlso box IsNot Nothing Then
-                box.Text = Testi.Dequeue()
-                f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                Dim ok = Testi.Count > 0
+                If ok Then box.Text = Testi.Dequeue()
+                f.Controls.OfType(Of Button)().First(Function(b) b.Text = If(ok, "OK", "Cancel")).PerformClick()
                 Exit Sub
             End If
         Next
