@@ -7,7 +7,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
 #Region "Code for XLS rechercheEVO & replacementEVO"
 
-    Private Sub SearchWithCTRLFieldToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub SearchWithCTRLFieldToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SearchWithCTRLFieldToolStripMenuItem.Click
         Try
             Application.DoEvents()
             Cursor = Cursors.WaitCursor
@@ -80,7 +80,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
         End Try
     End Sub
 
-    Private Sub ReplaceSelectedCHARToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ReplaceSelectedCHARToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ReplaceSelectedCHARToolStripMenuItem.Click
         Try
             ' Grid columns 1 to 6 are refused. Column 0 and columns from 7 up can be edited.
             If C1TrueDBGrid1.Col = 1 Or C1TrueDBGrid1.Col = 2 Or C1TrueDBGrid1.Col = 3 Or _
@@ -156,7 +156,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
         End Try
     End Sub
 
-    Private Sub ReplaceCTRLFieldWithNothingcurrcolToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ReplaceCTRLFieldWithNothingcurrcolToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ReplaceCTRLFieldWithNothingcurrcolToolStripMenuItem.Click
         Try
             If C1TrueDBGrid1.Col = 1 Or C1TrueDBGrid1.Col = 2 Or C1TrueDBGrid1.Col = 3 Or _
                 C1TrueDBGrid1.Col = 4 Or C1TrueDBGrid1.Col = 5 Or C1TrueDBGrid1.Col = 6 Then
@@ -211,7 +211,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
         End Try
     End Sub
 
-    Private Sub ReplaceCTRLFieldWithSpecificCHARcurrcolToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ReplaceCTRLFieldWithSpecificCHARcurrcolToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ReplaceCTRLFieldWithSpecificCHARcurrcolToolStripMenuItem.Click
         Try
             If C1TrueDBGrid1.Col = 1 Or C1TrueDBGrid1.Col = 2 Or C1TrueDBGrid1.Col = 3 Or _
                 C1TrueDBGrid1.Col = 4 Or C1TrueDBGrid1.Col = 5 Or C1TrueDBGrid1.Col = 6 Then

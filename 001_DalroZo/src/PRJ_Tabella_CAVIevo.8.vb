@@ -1,3 +1,4 @@
+Imports BGA_rep.REPORT_Cavi_evo
 Partial Public Class PRJ_Tabella_CAVIevo
     Inherits System.Windows.Forms.Form
 

@@ -232,7 +232,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             MsgBox(pippo, MsgBoxStyle.Critical, "DalroZo error information ...") : RegistrazioneEVENTO("Error: " & pippo)
         End Try
     End Sub
-    Private Sub ToolStripButton4_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton4_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton4.Click
         Try
             If Active_Interconnection = False Then
                 Active_Interconnection = True
@@ -311,7 +311,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 #End Region
 
 #Region "QR CODE FUNCTION"
-    Private Sub QRCodeAlwaysActiveToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub QRCodeAlwaysActiveToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles QRCodeAlwaysActiveToolStripMenuItem.Click
         If QRCodeAlwaysActiveToolStripMenuItem.Checked Then
             QRCodeAlwaysActiveToolStripMenuItem.Checked = False
             MsgBox("   ATTENTION ..." & vbCrLf & _
