@@ -37,6 +37,7 @@ namespace C1.Win.C1TrueDBGrid
         // The item of the row the cursor is on, and the row being edited in the grid (its edit is ended when left).
         private object currentItem;
         private object editedItem;
+        private int leavingRow = -1;
 
         public TrueDBGridBase()
         {
@@ -174,6 +175,7 @@ namespace C1.Win.C1TrueDBGrid
             get
             {
                 if (source == null) return -1;
+                if (leavingRow >= 0) return leavingRow;
                 if (newRowPending) return source.Count;
                 return source.Position;
             }
@@ -631,7 +633,10 @@ namespace C1.Win.C1TrueDBGrid
             {
                 editedItem = null;
                 var args = new CancelEventArgs();
-                BeforeUpdate?.Invoke(this, args);
+                // While BeforeUpdate runs, Row (and so Columns(..).Value) is still the row being left.
+                leavingRow = source.IndexOf(item);
+                try { BeforeUpdate?.Invoke(this, args); }
+                finally { leavingRow = -1; }
                 if (args.Cancel)
                 {
                     if (inserted) DropNewRow(item);
