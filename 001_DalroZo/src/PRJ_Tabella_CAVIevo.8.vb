@@ -271,8 +271,9 @@ Partial Public Class PRJ_Tabella_CAVIevo
                     'VAIRIABILI TEMP
                     Dim variabile As String
 
-                    ' Setting Row makes the following Columns(...).Value reads return that row.
-                    C1TrueDBGrid1.Row = i
+                    ' Setting Row makes the following Columns(...).Value reads return that row. Each delete
+                    ' moves the next filtered row up to row 0.
+                    C1TrueDBGrid1.Row = 0
 
                     ' The cable name is read before Delete, because the row's values are gone
                     ' afterwards and the two deletes below need the name.

@@ -10,15 +10,17 @@ Public Class CablesTests
         Settings.ProjectNAME = ""
     End Sub
 
-    ''' <summary>A project with revision A of cables and interconnections, two cables of board Q1 (the first with
-    ''' a 3-wire code and two interconnections), and the cable table opened as the Cable item opens it.</summary>
+    ''' <summary>A project with revision A of cables and interconnections, two cables from board Q1 terminal strip X1 (both
+    ''' with a 3-wire code, the first with two interconnections), routed in trays T1 and T2, and the cable table opened as the Cable item opens it.</summary>
     Private Function Open(p As Project) As DalroZo.PRJ_Tabella_CAVIevo
         p.Sql("INSERT INTO CARTIGLIO_TABELLA_CAVI (REVISIONE, DESCRIZIONE, DATA) VALUES ('A', 'first issue', '2026-01-01')")
         p.Sql("INSERT INTO CARTIGLIO_TABELLA_INTERCONNESSIONI (REVISIONE, DESCRIZIONE, DATA) VALUES ('A', 'first issue', '2026-01-01')")
         p.Sql("INSERT INTO ANAGRAFICA_FILI (CODICE_FILO, FILO) VALUES ('W3', '1'), ('W3', '2'), ('W3', 'PE')")
-        p.Sql("INSERT INTO TABELLA_CAVI (REVISIONE_CAVO, CAVO, CODICE_CAVO, CODICE_FILO, DIAMETRO_CAVO, QUADRO_RIFERIMENTO, DA_QUADRO, DA_MORSETTIERA, A_QUADRO, A_MORSETTIERA, LIVELLO_CAVO, LUNGHEZZA_INIZIALE, LUNGHEZZA_FINALE, LUNGHEZZA_TOTALE) VALUES " &
-              "('A', 'Q1-W1001', 'FG7', 'W3', 10, 'Q1', 'Q1', 'X1', 'M1', 'XM', '1', 2, 3, 5), ('A', 'Q1-W1002', 'FG7', 'W3', 12, 'Q1', 'Q1', 'X1', 'M2', 'XM', '1', 1, 1, 2)")
+        p.Sql("INSERT INTO TABELLA_CAVI (REVISIONE_CAVO, CAVO, CODICE_CAVO, SEZIONE_CAVO, CODICE_FILO, DIAMETRO_CAVO, QUADRO_RIFERIMENTO, DA_QUADRO, DA_MORSETTIERA, A_QUADRO, A_MORSETTIERA, LIVELLO_CAVO, LUNGHEZZA_INIZIALE, LUNGHEZZA_FINALE, LUNGHEZZA_TOTALE) VALUES " &
+              "('A', 'Q1-W1001', 'FG7', '3G1.5', 'W3', 10, 'Q1', 'Q1', 'X1', 'M2', 'XM', '1', 2, 3, 5), ('A', 'Q1-W1002', 'N07', '1x6', 'W3', 20, 'Q2', 'Q1', 'X1', 'M1', 'XM', '1', 1, 1, 2)")
         p.Sql("INSERT INTO TABELLA_INTERCONNESSIONI (REVISIONE_CONNESSIONE, CAVO, PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE) VALUES ('A', 'Q1-W1001', '1', '11'), ('A', 'Q1-W1001', '2', '12')")
+        p.Sql("INSERT INTO TABELLA_PERCORSI (REVISIONE_PERCORSO, PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO, DIMENSIONE_PERCORSO, TIPO_PERCORSO) VALUES ('A', 'T1', 10, '1', 100, 'P'), ('A', 'T2', 5, '1', 200, 'P')")
+        p.Sql("INSERT INTO TABELLA_RIEMPIMENTI (REVISIONE_RIEMPIMENTO, CAVO, PERCORSO) VALUES ('A', 'Q1-W1001', 'T1'), ('A', 'Q1-W1001', 'T2'), ('A', 'Q1-W1002', 'T1')")
         p.Main.ApriProgetto(p.Dan)
         Dim f = DalroZo.My.MyProject.Forms.PRJ_Tabella_CAVIevo
         f.MdiParent = p.Main
@@ -48,6 +50,19 @@ Public Class CablesTests
         If column IsNot Nothing Then view.CurrentCell = view(column, row)
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view, {New KeyEventArgs(key)})
         Application.DoEvents()
+    End Sub
+
+    ''' <summary>Types the text into the next InputBox and presses OK (Mono shows it as a plain form with one text box).</summary>
+    Private Shared Sub AnswerInput(text As String)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType() Is GetType(Form) AndAlso f.Visible AndAlso f.Controls.OfType(Of TextBox).Count = 1 AndAlso f.AcceptButton IsNot Nothing)
+                               If box Is Nothing Then Exit Sub
+                               t.Stop()
+                               box.Controls.OfType(Of TextBox).Single().Text = text
+                               CType(box.AcceptButton, Button).PerformClick()
+                           End Sub
+        t.Start()
     End Sub
 
     <Fact>
@@ -99,6 +114,112 @@ Public Class CablesTests
         Type(f.C1TrueDBGrid2, 0, "PARTENZA_CONNESSIONE", "1")
         Press(f.C1TrueDBGrid2, Keys.Down)
         Assert.Contains(Messages, Function(m) m.Contains("double interconnection present FROM terminal") AndAlso m.Contains("Q1-W1001"))
+    End Sub
+
+    <Fact>
+    Public Sub F3_F4_search_sort_chapter_filters_and_View_All()
+        Dim p As New Project()
+        p.Sql("INSERT INTO CAPITOLI_TABELLA_CAVI (CAPITOLO, QUADRO) VALUES (1, 'Q1')")
+        Dim f = Open(p)
+        f.C1TrueDBGrid1.Col = 2
+        AnswerInput("*1002")
+        Press(f.C1TrueDBGrid1, Keys.F3)
+        Assert.Equal({"Q1-W1002"}, Values(f.C1TrueDBGrid1, "CAVO"))
+        Assert.Equal("Q1-W1002", f.RibbonButton4.Text)
+        Assert.Empty(Values(f.C1TrueDBGrid2, "PARTENZA_CONNESSIONE"))
+
+        AnswerInput("M2")
+        Press(f.C1TrueDBGrid1, Keys.F4)
+        Assert.Equal({"Q1-W1001"}, Values(f.C1TrueDBGrid1, "CAVO"))
+
+        f.RibbonComboBox1.SelectedIndex = 2
+        f.ViewAllToolStripMenuItem.PerformClick()
+        Assert.Equal({"Q1-W1002", "Q1-W1001"}, Values(f.C1TrueDBGrid1, "CAVO"))
+
+        f.CableWithChapterToolStripMenuItem.PerformClick()
+        Assert.Equal({"Q1-W1001"}, Values(f.C1TrueDBGrid1, "CAVO"))
+        f.CableWithoutChapterToolStripMenuItem.PerformClick()
+        Assert.Equal({"Q1-W1002"}, Values(f.C1TrueDBGrid1, "CAVO"))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Zoom_levels_scale_the_cable_grid_from_its_opening_size()
+        Dim p As New Project()
+        Dim f = Open(p)
+        Dim altezza = f.C1TrueDBGrid1.RowHeight
+        f.Zoom150.PerformClick()
+        Assert.Equal(CInt(altezza * 1.5), f.C1TrueDBGrid1.RowHeight)
+        f.Zoom50.PerformClick()
+        f.Zoom100.PerformClick()
+        Assert.Equal(altezza, f.C1TrueDBGrid1.RowHeight)
+        Assert.True(f.Zoom100.Checked And Not f.Zoom50.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub Reset_all_check_wires_interconnected_and_Delete_filtered_data()
+        Dim p As New Project()
+        p.Sql("INSERT INTO TABELLA_CAVI (REVISIONE_CAVO, CAVO, CODICE_CAVO, QUADRO_RIFERIMENTO, CHECK_CAVO) VALUES ('A', 'Q3-W1001', 'FG7', 'Q3', 1)")
+        Dim f = Open(p)
+        Answer = DialogResult.Yes
+        f.ResetAllCheckToolStripMenuItem.PerformClick()
+        Assert.Equal({"False"}, p.Sql("SELECT DISTINCT CHECK_CAVO FROM TABELLA_CAVI"))
+
+        f.WiresInterconnectedToolStripMenuItem.PerformClick()
+        Assert.Contains(Messages, Function(m) m.Contains("Total wires interconnected FROM BOARD: 2"))
+
+        f.C1TrueDBGrid1.Col = 2
+        AnswerInput("Q1*")
+        Press(f.C1TrueDBGrid1, Keys.F3)
+        f.DeleteFilteredDataToolStripMenuItem.PerformClick()
+        Assert.Equal({"Q3-W1001"}, p.Sql("SELECT CAVO FROM TABELLA_CAVI"))
+        Assert.Empty(p.Sql("SELECT CAVO FROM TABELLA_INTERCONNESSIONI UNION SELECT CAVO FROM TABELLA_RIEMPIMENTI"))
+    End Sub
+
+    <Fact>
+    Public Sub Insert_search_and_delete_a_dynamic_bridge()
+        Dim p As New Project()
+        Dim f = Open(p)
+        f.C1TrueDBGrid2.Row = 0
+        f.C1TrueDBGrid2.Col = 3
+        f.InsertNewBridgeToolStripMenuItem.PerformClick()
+        Assert.Equal({"1#| Bridge connection on Terminal: Q1 (X1)"}, p.Sql("SELECT PARTENZA_CONNESSIONE, MEMO_CONNESSIONE FROM TABELLA_INTERCONNESSIONI WHERE ID = 1"))
+
+        f.BindingNavigatorMoveNextItem.PerformClick()
+        f.SearchDynamicBridgeToolStripMenuItem.PerformClick()
+        Assert.Equal({"Q1-W1001"}, Values(f.C1TrueDBGrid1, "CAVO"))
+
+        Answer = DialogResult.Yes
+        f.C1TrueDBGrid2.Row = 0
+        f.C1TrueDBGrid2.Col = 3
+        f.DeleteExeistingBridgeToolStripMenuItem.PerformClick()
+        Assert.Equal({"1|"}, p.Sql("SELECT PARTENZA_CONNESSIONE, MEMO_CONNESSIONE FROM TABELLA_INTERCONNESSIONI WHERE ID = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub Paste_the_copied_cable_code_on_the_next_cable_and_recalculate_its_trays()
+        Dim p As New Project()
+        Dim f = Open(p)
+        Settings.REV_tc = "B"
+        Click(f.RibbonButton13)
+        f.BindingNavigatorMoveNextItem.PerformClick()
+        Click(f.RibbonButton21)
+        Assert.Equal({"B|FG7|3G1.5|10"}, p.Sql("SELECT REVISIONE_CAVO, CODICE_CAVO, SEZIONE_CAVO, DIAMETRO_CAVO FROM TABELLA_CAVI WHERE CAVO = 'Q1-W1002'"))
+        Assert.Equal({"T1|20"}, p.Sql("SELECT PERCORSO, RIEMPIMENTO_PERCORSO FROM TABELLA_PERCORSI WHERE RIEMPIMENTO_PERCORSO IS NOT NULL"))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Current_and_all_cable_lengths_from_the_routed_trays()
+        Dim p As New Project()
+        Dim f = Open(p)
+        Settings.REV_tc = "B"
+        f.CurrentCableToolStripMenuItem.PerformClick()
+        Assert.Equal({"Q1-W1001|B|20", "Q1-W1002|A|2"}, p.Sql("SELECT CAVO, REVISIONE_CAVO, LUNGHEZZA_TOTALE FROM TABELLA_CAVI ORDER BY CAVO"))
+
+        Answer = DialogResult.Yes
+        f.AllCablesToolStripMenuItem.PerformClick()
+        Assert.Equal({"Q1-W1001|B|20", "Q1-W1002|B|12"}, p.Sql("SELECT CAVO, REVISIONE_CAVO, LUNGHEZZA_TOTALE FROM TABELLA_CAVI ORDER BY CAVO"))
     End Sub
 
 End Class
