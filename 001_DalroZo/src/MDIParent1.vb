@@ -345,6 +345,89 @@ Partial Public Class MDIParent1
     End Sub
 #End Region
 
+#Region "Cables"
+    ''' <summary>Network REF. Board: the board (or board|terminal strip) the user works on in the network version,
+    ''' refused when another session is active on it, and registered on the user's row, as the cable table does.</summary>
+    Private Sub RibbonButton17_Click(sender As Object, e As EventArgs) Handles RibbonButton17.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            Dim ds As New DataSet
+            Dim da As New OleDbDataAdapter("SELECT DISTINCT QUADRO_RIFERIMENTO FROM TABELLA_CAVI WHERE QUADRO_RIFERIMENTO IS NOT NULL ORDER BY QUADRO_RIFERIMENTO", New OleDbConnection(My.Settings.BGA_PRJ_strConn))
+            da.Fill(ds, "QUADRI")
+            Dim quadri As String = String.Join(", ", ds.Tables("QUADRI").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+            Dim quadro As String = InputBox("Reference BOARD for NETWORK version (BOARD or BOARD|TERMINAL STRIP): " & quadri, "Pelrerio Info", My.Settings.User_NETWORK_board)
+            If quadro = "" Then Exit Sub
+
+            Dim attivi As New DataSet
+            Dim daAttivi As New OleDbDataAdapter("SELECT * FROM NETWORK_USERS WHERE NETWORK_USERS.NETUSER_ACTIVE = TRUE AND NETWORK_USERS.NETUSER_QUADRO_RIFERIMENTO LIKE ? ", New OleDbConnection(My.Settings.BGA_PRJ_strConn))
+            daAttivi.SelectCommand.Parameters.AddWithValue("@QUADRO", quadro & "%")
+            daAttivi.Fill(attivi, "TMP_TABLE")
+            If attivi.Tables("TMP_TABLE").Rows.Count > 0 Then
+                MsgBox("Selected BOARD active in other NETWORK session ...", MsgBoxStyle.Exclamation, "Pelrerio Info")
+                Exit Sub
+            End If
+
+            My.Settings.User_NETWORK_board = quadro
+            ToolStripStatusLabel18.Text = "Ref.BOARD: " & quadro
+            ToolStripStatusLabel18.Visible = True
+            Dim conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
+            conn.Open()
+            Dim cmd As New OleDbCommand("UPDATE NETWORK_USERS SET NETWORK_USERS.NETUSER_QUADRO_RIFERIMENTO = ? WHERE NETWORK_USERS.NETUSER_CODE Like ? AND NETWORK_USERS.NETUSER_DATE like ? AND NETWORK_USERS.NETUSER_TIME like ? ;", conn)
+            cmd.Parameters.AddWithValue("@QUADRO", quadro)
+            cmd.Parameters.AddWithValue("@CODE", If(My.Settings.User_NAME, ""))
+            cmd.Parameters.AddWithValue("@DATE", If(My.Settings.User_DATE_registation, ""))
+            cmd.Parameters.AddWithValue("@TIME", If(My.Settings.User_TIME_registation, ""))
+            cmd.ExecuteNonQuery()
+            conn.Close()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+#If FLYVIEW Then
+    Private Sub RibbonButton19_Click(sender As Object, e As EventArgs) Handles RibbonButton19.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            PRJ_Tabella_CAVIflyview.MdiParent = Me
+            PRJ_Tabella_CAVIflyview.Dock = DockStyle.Fill
+            PRJ_Tabella_CAVIflyview.Show()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+#End If
+
+    ''' <summary>Chapter > Table of cable: the chapter of each reference board.</summary>
+    Private Sub RibbonButton35_Click(sender As Object, e As EventArgs) Handles RibbonButton35.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            PRJ_Capitoli_CAVI.MdiParent = Me
+            PRJ_Capitoli_CAVI.Show()
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+
+    ''' <summary>Project Prints: table of cables, interconnection list, and both together, as PDF files in the project folder.</summary>
+    Private Sub StampeCavi_Click(sender As Object, e As EventArgs) Handles RibbonButton37.Click, RibbonButton38.Click, RibbonButton48.Click
+        Try
+            If Not ProgettoAperto() Then Exit Sub
+            Dim radice As String = My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME
+            If sender Is RibbonButton37 Then BGA_rep.REPORT_Cavi_evo.ReportPDF_TABLEOFCABLE(radice & "_TC.pdf", True)
+            If sender Is RibbonButton38 Then BGA_rep.REPORT_Cavi_evo.ReportPDF_INTERCONNECTIONLIST(radice & "_TI.pdf", True)
+            If sender Is RibbonButton48 Then
+                BGA_rep.MakeREPORT.Report_PDF(radice & "_TCI.pdf", "Cable & Interconnection list",
+                    "SELECT TABELLA_CAVI.REVISIONE_CAVO AS [REV], TABELLA_CAVI.CAVO, TABELLA_CAVI.CODICE_CAVO AS [CODE], TABELLA_CAVI.SEZIONE_CAVO AS [SECTION], " &
+                    "TABELLA_CAVI.DA_QUADRO AS [FROM], TABELLA_CAVI.DA_MORSETTIERA AS [FROM TERM.], TABELLA_CAVI.A_QUADRO AS [TO], TABELLA_CAVI.A_MORSETTIERA AS [TO TERM.], " &
+                    "TABELLA_INTERCONNESSIONI.PARTENZA_CONNESSIONE AS [FROM WIRE], TABELLA_INTERCONNESSIONI.ARRIVO_CONNESSIONE AS [TO WIRE], TABELLA_INTERCONNESSIONI.NOTE_CONNESSIONE AS [NOTE] " &
+                    "FROM TABELLA_CAVI LEFT JOIN TABELLA_INTERCONNESSIONI ON TABELLA_CAVI.CAVO = TABELLA_INTERCONNESSIONI.CAVO ORDER BY TABELLA_CAVI.CAVO, TABELLA_INTERCONNESSIONI.ID", True)
+            End If
+        Catch ex As Exception
+            MostraErrore(ex, New StackFrame().GetMethod().Name)
+        End Try
+    End Sub
+#End Region
+
 #Region "Info"
     Private Sub RibbonButton55_Click(sender As Object, e As EventArgs) Handles RibbonButton55.Click
         MsgBox(My.Application.Info.ProductName & vbCrLf & String.Format("Version {0}", My.Application.Info.Version.ToString) & vbCrLf &

@@ -211,13 +211,15 @@ Partial Public Class PRJ_Tabella_CAVIevo
     End Sub
 
     ''' <summary>After a move to another cable: the interconnections being edited are saved, then the references,
-    ''' the interconnections and the wires of the current cable are shown.</summary>
+    ''' the interconnections, the wires (and the QR code, when always active) of the current cable are shown.</summary>
     Public Sub Aggiorna_Visualizzazione_Globale()
         Try
             Update_DataBASE_TI()
             Aggiorna_Riferimenti_Cavi()
             Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(My.Settings.USER_CABLE, "'", "''") & "' ORDER BY ID ")
             Load_DataBASE_WIRE()
+            ' With "QR Code always Active" the QR code follows the current cable.
+            If QRCodeAlwaysActiveToolStripMenuItem.Checked Then RibbonButton31_Click(Me, EventArgs.Empty)
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             Dim METHOD_NAME As System.Reflection.MethodBase = (New StackFrame()).GetMethod()

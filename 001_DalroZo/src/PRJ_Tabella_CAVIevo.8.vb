@@ -233,6 +233,8 @@ Partial Public Class PRJ_Tabella_CAVIevo
             ' The QR form reads its text from My.Settings.TORMEDOR_QR_Code, so the setting must be
             ' assigned before Show.
             PRJ_QR_Code.Show()
+            ' An open QR form read the setting when it was loaded: it gets the current cable's text.
+            PRJ_QR_Code.TextBox1.Text = My.Settings.TORMEDOR_QR_Code
 
             Me.Cursor = Cursors.Default
 

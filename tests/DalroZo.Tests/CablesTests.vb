@@ -222,4 +222,63 @@ Public Class CablesTests
         Assert.Equal({"Q1-W1001|B|20", "Q1-W1002|B|12"}, p.Sql("SELECT CAVO, REVISIONE_CAVO, LUNGHEZZA_TOTALE FROM TABELLA_CAVI ORDER BY CAVO"))
     End Sub
 
+    <Fact>
+    Public Sub QR_code_of_the_current_cable()
+        Dim p As New Project()
+        Dim f = Open(p)
+        f.BindingNavigatorMoveNextItem.PerformClick()
+        Click(f.RibbonButton31)
+        Dim qr = OpenForm(Of DalroZo.PRJ_QR_Code)()
+        Assert.StartsWith("Cable:Q1-W1002  (Cod.:N07 - Sec.:1x6", qr.TextBox1.Text)
+        Assert.Equal(qr.TextBox1.Text, qr.C1BarCode1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Export_the_table_of_cables_to_Excel_and_PDF()
+        Dim p As New Project()
+        Settings.User_NAME = "USR01"
+        Dim f = Open(p)
+        f.ToolStripMenuItem3.PerformClick()
+        f.ToolStripMenuItem2.PerformClick()
+        Settings.User_NAME = ""
+        Assert.True(File.Exists(Path.Combine(p.Folder, p.Name & " (Project - Table of Cable).xls")))
+        Assert.True(File.Exists(Path.Combine(p.Folder, p.Name & " (Project - Table of Cable).pdf")))
+        Assert.Contains(Messages, Function(m) m.Contains("Export to EXCEL"))
+    End Sub
+
+    <Fact>
+    Public Sub Chapter_editor_of_the_table_of_cable()
+        Dim p As New Project()
+        Click(p.Main.RibbonButton35)
+        Dim c = OpenForm(Of DalroZo.PRJ_Capitoli_CAVI)()
+        c.BindingNavigatorAddNewItem.PerformClick()
+        For Each colonna As DataGridViewColumn In c.DataGridView1.Columns
+            If colonna.DataPropertyName = "CAPITOLO" Then c.DataGridView1(colonna.Index, 0).Value = 3
+            If colonna.DataPropertyName = "QUADRO" Then c.DataGridView1(colonna.Index, 0).Value = "Q1"
+        Next
+        c.ToolStripButton1.PerformClick()
+        Assert.Equal({"3|Q1"}, p.Sql("SELECT CAPITOLO, QUADRO FROM CAPITOLI_TABELLA_CAVI"))
+    End Sub
+
+    <Fact>
+    Public Sub Network_reference_board_is_refused_while_another_session_is_on_it()
+        Dim p As New Project()
+        p.Sql("INSERT INTO TABELLA_CAVI (CAVO, QUADRO_RIFERIMENTO) VALUES ('Q1-W1001', 'Q1'), ('Q2-W1001', 'Q2')")
+        p.Sql("INSERT INTO NETWORK_USERS (NETUSER_CODE, NETUSER_DATE, NETUSER_TIME, NETUSER_QUADRO_RIFERIMENTO, NETUSER_ACTIVE) VALUES ('OTHER', '2026-01-01', '10:00:00', 'Q2', 1), ('ME', '2026-01-02', '11:00:00', '', 1)")
+        Settings.User_NAME = "ME" : Settings.User_DATE_registation = "2026-01-02" : Settings.User_TIME_registation = "11:00:00"
+        Settings.User_NETWORK_board = ""
+        AnswerInput("Q2")
+        Click(p.Main.RibbonButton17)
+        Assert.Contains(Messages, Function(m) m.Contains("Selected BOARD active in other NETWORK session"))
+        Assert.Equal("", Settings.User_NETWORK_board)
+
+        AnswerInput("Q1")
+        Click(p.Main.RibbonButton17)
+        Settings.User_NAME = ""
+        Assert.Equal("Q1", Settings.User_NETWORK_board)
+        Assert.Equal("Ref.BOARD: Q1", p.Main.ToolStripStatusLabel18.Text)
+        Assert.Equal({"ME|Q1", "OTHER|Q2"}, p.Sql("SELECT NETUSER_CODE, NETUSER_QUADRO_RIFERIMENTO FROM NETWORK_USERS ORDER BY NETUSER_CODE"))
+        Settings.User_NETWORK_board = ""
+    End Sub
+
 End Class
