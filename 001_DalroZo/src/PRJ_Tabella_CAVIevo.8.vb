@@ -1,3 +1,4 @@
+Imports BGA_rep.REPORT_Cavi_evo
 Partial Public Class PRJ_Tabella_CAVIevo
     Inherits System.Windows.Forms.Form
 
@@ -232,6 +233,8 @@ Partial Public Class PRJ_Tabella_CAVIevo
             ' The QR form reads its text from My.Settings.TORMEDOR_QR_Code, so the setting must be
             ' assigned before Show.
             PRJ_QR_Code.Show()
+            ' An open QR form read the setting when it was loaded: it gets the current cable's text.
+            PRJ_QR_Code.TextBox1.Text = My.Settings.TORMEDOR_QR_Code
 
             Me.Cursor = Cursors.Default
 
@@ -270,8 +273,9 @@ Partial Public Class PRJ_Tabella_CAVIevo
                     'VAIRIABILI TEMP
                     Dim variabile As String
 
-                    ' Setting Row makes the following Columns(...).Value reads return that row.
-                    C1TrueDBGrid1.Row = i
+                    ' Setting Row makes the following Columns(...).Value reads return that row. Each delete
+                    ' moves the next filtered row up to row 0.
+                    C1TrueDBGrid1.Row = 0
 
                     ' The cable name is read before Delete, because the row's values are gone
                     ' afterwards and the two deletes below need the name.
