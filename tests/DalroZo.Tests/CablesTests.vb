@@ -54,15 +54,7 @@ Public Class CablesTests
 
     ''' <summary>Types the text into the next InputBox and presses OK (Mono shows it as a plain form with one text box).</summary>
     Private Shared Sub AnswerInput(text As String)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               Dim box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType() Is GetType(Form) AndAlso f.Visible AndAlso f.Controls.OfType(Of TextBox).Count = 1 AndAlso f.AcceptButton IsNot Nothing)
-                               If box Is Nothing Then Exit Sub
-                               t.Stop()
-                               box.Controls.OfType(Of TextBox).Single().Text = text
-                               CType(box.AcceptButton, Button).PerformClick()
-                           End Sub
-        t.Start()
+        InputBoxes.Rispondi(text)
     End Sub
 
     <Fact>
