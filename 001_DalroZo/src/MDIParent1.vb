@@ -29,6 +29,7 @@ Partial Public Class MDIParent1
             RibbonCheckBox3.Checked = (My.Settings.BGA_CableRowColorFromCheck = "True")
             RibbonCheckBox5.Checked = (My.Settings.BGA_MinimizeRIBBON = "True")
             RibbonCheckBox6.Checked = My.Settings.ProjectNAME_NETWORK_VERSION
+            AddHandler Me.MdiChildActivate, AddressOf MDIParent1_MdiChildActivate
             AggiornaRecenti(Nothing)
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)

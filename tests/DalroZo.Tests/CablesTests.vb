@@ -11,7 +11,7 @@ Public Class CablesTests
     End Sub
 
     ''' <summary>A project with revision A of cables and interconnections, two cables from board Q1 terminal strip X1 (both
-    ''' with a 3-wire code, the first with two interconnections), routed in trays T1 and T2, and the cable table opened as the Cable item opens it.</summary>
+    ''' with a 3-wire code, the first with two interconnections), routed in trays T1 and T2, and the cable table opened by the Cable item.</summary>
     Private Function Open(p As Project) As DalroZo.PRJ_Tabella_CAVIevo
         p.Sql("INSERT INTO CARTIGLIO_TABELLA_CAVI (REVISIONE, DESCRIZIONE, DATA) VALUES ('A', 'first issue', '2026-01-01')")
         p.Sql("INSERT INTO CARTIGLIO_TABELLA_INTERCONNESSIONI (REVISIONE, DESCRIZIONE, DATA) VALUES ('A', 'first issue', '2026-01-01')")
@@ -22,10 +22,8 @@ Public Class CablesTests
         p.Sql("INSERT INTO TABELLA_PERCORSI (REVISIONE_PERCORSO, PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO, DIMENSIONE_PERCORSO, TIPO_PERCORSO) VALUES ('A', 'T1', 10, '1', 100, 'P'), ('A', 'T2', 5, '1', 200, 'P')")
         p.Sql("INSERT INTO TABELLA_RIEMPIMENTI (REVISIONE_RIEMPIMENTO, CAVO, PERCORSO) VALUES ('A', 'Q1-W1001', 'T1'), ('A', 'Q1-W1001', 'T2'), ('A', 'Q1-W1002', 'T1')")
         p.Main.ApriProgetto(p.Dan)
+        Click(p.Main.RibbonButton3)
         Dim f = DalroZo.My.MyProject.Forms.PRJ_Tabella_CAVIevo
-        f.MdiParent = p.Main
-        f.Dock = DockStyle.Fill
-        f.Show()
         WaitFor(Function() f.RibbonButton4.Text <> "Cable", 3000)
         Return f
     End Function

@@ -123,4 +123,42 @@ Public Class MainWindowTests
         Assert.Contains(Messages, Function(m) m.Contains("not part of this version"))
     End Sub
 
+    <Fact>
+    Public Sub Cable_item_asks_for_the_revisions_and_then_opens_the_cable_table()
+        Dim p As New Project()
+        Click(p.Main.RibbonButton3)
+        Assert.Contains(Messages, Function(m) m.Contains("Insert rev. cable to continue"))
+        p.Sql("INSERT INTO CARTIGLIO_TABELLA_CAVI (REVISIONE, DESCRIZIONE, DATA) VALUES ('A', 'first issue', '2026-01-01')")
+        p.Main.ApriProgetto(p.Dan)
+        Click(p.Main.RibbonButton3)
+        Assert.Contains(Messages, Function(m) m.Contains("Insert rev. interconnection to continue"))
+        Assert.Empty(p.Main.MdiChildren)
+
+        p.Sql("INSERT INTO CARTIGLIO_TABELLA_INTERCONNESSIONI (REVISIONE, DESCRIZIONE, DATA) VALUES ('A', 'first issue', '2026-01-01')")
+        p.Main.ApriProgetto(p.Dan)
+        Click(p.Main.RibbonButton3)
+        Assert.True(WaitFor(Function() OpenForm(Of DalroZo.PRJ_Tabella_CAVIevo)() IsNot Nothing))
+        Assert.False(p.Main.Label1.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub CEvo_Config_items_store_their_choice_and_the_next_start_shows_it()
+        Dim p As New Project()
+        Dim cfg = Path.Combine(ExeDir(), "Pelrerio.cfg")
+        Dim grid = Not p.Main.RibbonCheckBox1.Checked
+        Click(p.Main.RibbonCheckBox1)
+        Assert.Equal(grid.ToString, Settings.BGA_CableGridColorView)
+        Assert.Equal(grid.ToString, File.ReadAllLines(cfg)(2))
+        p.Main.RibbonComboBox2.SelectedIndex = 1
+        Assert.Equal(p.Main.RibbonComboBox2.Text, Settings.BGA_GridSelectionMode)
+        Assert.Equal(Settings.BGA_GridSelectionMode, File.ReadAllLines(cfg)(1))
+        Dim modo = Settings.BGA_GridSelectionMode
+
+        Click(p.Main.RibbonButton9)
+        Dim main = DalroZo.My.MyProject.Forms.MDIParent1
+        main.Show()
+        Assert.Equal(grid, main.RibbonCheckBox1.Checked)
+        Assert.Equal(modo, main.RibbonComboBox2.Text)
+    End Sub
+
 End Class
