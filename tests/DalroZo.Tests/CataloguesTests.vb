@@ -338,11 +338,8 @@ Public Class CataloguesTests
     Public Sub Reel_form_lists_adds_edits_and_deletes_reels()
         Dim p As New Project()
         p.Sql("INSERT INTO ANAGRAFICA_BOBINE (CODICE_BOBINA, DIAMETRO_BOBINA) VALUES ('R1', 1000), ('R2', 1200)")
-        ' As MDIParent1's Reel item (RibbonButton52) opens it.
+        Click(p.Main.RibbonButton52)
         Dim f = DalroZo.My.MyProject.Forms.PRJ_Anag_BOBINE
-        f.MdiParent = p.Main
-        f.Dock = DockStyle.Fill
-        f.Show()
         Dim g = f.C1TrueDBGrid1
         Assert.Equal({"R1", "R2"}, Valori(g, "CODICE_BOBINA"))
 

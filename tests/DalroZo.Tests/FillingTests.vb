@@ -28,14 +28,10 @@ Public Class FillingTests
         Return p
     End Function
 
-    ''' <summary>The cabletray table, opened as the Cabletray item (RibbonButton4) opens it.</summary>
+    ''' <summary>The cabletray table, opened by the Cabletray item (RibbonButton4).</summary>
     Private Shared Function OpenTrays(p As Project) As DalroZo.PRJ_Tabella_PERCORSIevo
-        Dim f = DalroZo.My.MyProject.Forms.PRJ_Tabella_PERCORSIevo
-        f.MdiParent = p.Main
-        f.Dock = DockStyle.Fill
-        f.Show()
-        Application.DoEvents()
-        Return f
+        Click(p.Main.RibbonButton4)
+        Return DalroZo.My.MyProject.Forms.PRJ_Tabella_PERCORSIevo
     End Function
 
     Private Shared Function Values(grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, column As String) As List(Of String)
