@@ -281,4 +281,20 @@ Public Class CablesTests
         Settings.User_NETWORK_board = ""
     End Sub
 
+    <Fact>
+    Public Sub Duplicate_the_current_cable_on_the_first_free_numbers_or_after_the_last_cable_of_its_board()
+        Dim p As New Project()
+        Dim f = Open(p)
+        AnswerInput("2")
+        Click(f.RibbonButton20)
+        Assert.Equal({"Q1-W1003|Q1|X1|M2", "Q1-W1004|Q1|X1|M2"}, p.Sql("SELECT CAVO, DA_QUADRO, DA_MORSETTIERA, A_QUADRO FROM TABELLA_CAVI WHERE ID > 2 ORDER BY CAVO"))
+
+        f.ToolStripMenuItem17.PerformClick()
+        Assert.False(f.ToolStripMenuItem18.Checked)
+        AnswerInput("1")
+        Click(f.RibbonButton20)
+        Assert.Contains("Q1-W1005", p.Sql("SELECT CAVO FROM TABELLA_CAVI"))
+        Assert.Empty(Messages)
+    End Sub
+
 End Class
