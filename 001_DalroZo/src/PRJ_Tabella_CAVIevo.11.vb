@@ -106,7 +106,8 @@ Partial Public Class PRJ_Tabella_CAVIevo
         End Try
     End Sub
 
-    ''' <summary>Offers to save the cables, then the interconnections, when either holds unsaved changes.</summary>
+    ''' <summary>Offers to save the cables, then the interconnections, when either holds unsaved changes; the
+    ''' changes not saved are dropped, so no later save writes them.</summary>
     Public Sub Verifica_Modifiche_DataBASE()
         Try
             Application.DoEvents()
@@ -115,11 +116,15 @@ Partial Public Class PRJ_Tabella_CAVIevo
             If Not IsNothing(TORMEDOR_dataset) AndAlso Not IsNothing(TORMEDOR_dataset.GetChanges()) Then
                 If MessageBox.Show("The CABLE database has been modified, do you want to save it ? ", "Pelrerio Info", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                     Update_DataBASE_TC()
+                Else
+                    TORMEDOR_dataset.RejectChanges()
                 End If
             End If
             If Not IsNothing(TORMEDOR_dataset_db2) AndAlso Not IsNothing(TORMEDOR_dataset_db2.GetChanges()) Then
                 If MessageBox.Show("The INTERCONNECTION database has been modified, do you want to save it ? ", "Pelrerio Info", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                     Update_DataBASE_TI()
+                Else
+                    TORMEDOR_dataset_db2.RejectChanges()
                 End If
             End If
         Catch ex As Exception

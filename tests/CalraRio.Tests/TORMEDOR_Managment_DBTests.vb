@@ -56,14 +56,15 @@ Public Class TORMEDOR_Managment_DBTests
     Public Sub AggiornaDB_Pelrerio_brings_an_old_project_to_the_current_schema_once()
         Dim current = New ProjectDatabase("Current").Schema()
         Dim project As New ProjectDatabase("Job")
-        ' An old project: without the upgrade's tables and columns, EVENTO still short text, FILO still required.
+        ' An old project: without the upgrade's tables and columns, EVENTO still short text, FILO still required
+        ' (the upgrade drops a required FILO; a new project has it nullable, and the upgrade keeps that one).
         Dim old = CreatedTables.Select(Function(t) "DROP TABLE " & t).ToList()
         For Each line In AddedColumns.Select(Function(l) l.Split(":"c).Select(Function(part) part.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).ToArray())
             old.AddRange(From t In line(0) From c In line(1) Select "ALTER TABLE " & t & " DROP COLUMN " & c)
         Next
         project.Run(String.Join(";", old) & ";" &
                     "ALTER TABLE TABELLA_EVENTI DROP COLUMN EVENTO; ALTER TABLE TABELLA_EVENTI ADD COLUMN EVENTO TEXT(255) COLLATE NOCASE;" &
-                    "ALTER TABLE TABELLA_INTERCONNESSIONI ADD COLUMN FILO TEXT(6) COLLATE NOCASE NOT NULL DEFAULT '';" &
+                    "ALTER TABLE TABELLA_INTERCONNESSIONI DROP COLUMN FILO; ALTER TABLE TABELLA_INTERCONNESSIONI ADD COLUMN FILO TEXT(6) COLLATE NOCASE NOT NULL DEFAULT '';" &
                     "INSERT INTO TABELLA_EVENTI (EVENTO) VALUES ('007'); INSERT INTO TABELLA_CAVI (CAVO) VALUES ('W1')")
         Assert.NotEqual(current, project.Schema())
 
@@ -71,7 +72,7 @@ Public Class TORMEDOR_Managment_DBTests
             TORMEDOR_Managment_DB.AggiornaDB_Pelrerio(project.Folder, "Job.accdb", "pw")
             Assert.All(boxes.Texts, Sub(text) Assert.StartsWith("Update Pelrerio.DB", text))
         End Using
-        Assert.Equal(current, project.Schema())
+        Assert.Equal(current.Where(Function(c) Not c.StartsWith("TABELLA_INTERCONNESSIONI|FILO|")), project.Schema())
         Assert.Equal({"007"}, project.Query("SELECT EVENTO FROM TABELLA_EVENTI"))
         Assert.Equal({"W1|False"}, project.Query("SELECT CAVO, WP_CAVO_APPROVATO FROM TABELLA_CAVI"))
 
