@@ -736,7 +736,7 @@ Partial Public Class MDIParent1
     End Sub
 
     ''' <summary>Items that nothing in this version defines (no code, table or file format for them).</summary>
-    Private Sub NonDisponibile_Click(sender As Object, e As EventArgs) Handles RibbonButton6.Click, RibbonButton92.Click, RibbonButton94.Click, RibbonButton25.Click, RibbonButton26.Click, RibbonButton27.Click, RibbonButton93.Click, RibbonButton88.Click, RibbonButton73.Click, RibbonButton74.Click, RibbonButton75.Click, RibbonButton91.Click, RibbonButton96.Click
+    Private Sub NonDisponibile_Click(sender As Object, e As EventArgs) Handles RibbonButton6.Click, RibbonButton36.Click, RibbonButton92.Click, RibbonButton94.Click, RibbonButton25.Click, RibbonButton26.Click, RibbonButton27.Click, RibbonButton93.Click, RibbonButton88.Click, RibbonButton73.Click, RibbonButton74.Click, RibbonButton75.Click, RibbonButton91.Click, RibbonButton96.Click
         MsgBox("This function is not part of this version of DalroZo ...", MsgBoxStyle.Information, "Pelrerio Info")
     End Sub
 #End Region

@@ -30,8 +30,8 @@ Public Class FilesTests
         p.Sql("INSERT INTO TABELLA_CAVI (CAVO, CODICE_CAVO, DA_QUADRO, A_QUADRO) VALUES ('W-101', 'FG7R', 'QE1', 'M12'), ('W-102', 'FROR', 'QE1', 'M13')")
         p.Sql("INSERT INTO TABELLA_INTERCONNESSIONI (CAVO, PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE) VALUES ('W-101', 'X1:4', 'U1')")
         Dim tc = Path.Combine(p.Folder, "Plant_TC.pdf"), ti = Path.Combine(p.Folder, "Plant_TI.pdf")
-        BGA_rep.REPORT_Cavi_evo.ReportPDF_TABLEOFCABLE(tc, True)
-        BGA_rep.REPORT_Cavi_evo.ReportPDF_INTERCONNECTIONLIST(ti, False)
+        Click(p.Main.RibbonButton37)
+        Click(p.Main.RibbonButton38)
         Dim testo = PdfText(tc)
         For Each atteso In {"Table of cables - Plant", "W-101", "FG7R", "M12", "W-102", "M13"}
             Assert.Contains(atteso, testo)
