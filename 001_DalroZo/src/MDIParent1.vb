@@ -376,7 +376,9 @@ Partial Public Class MDIParent1
             Else
                 figlio = PRJ_ReferenceDRAWINGS
             End If
-            MostraFiglio(figlio)
+            figlio.MdiParent = Me
+            figlio.Dock = DockStyle.Fill
+            figlio.Show()
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)
         End Try
@@ -401,7 +403,9 @@ Partial Public Class MDIParent1
             Else
                 figlio = TORMEDOR_SystemINFO
             End If
-            MostraFiglio(figlio)
+            figlio.MdiParent = Me
+            figlio.Dock = DockStyle.Fill
+            figlio.Show()
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)
         End Try
@@ -467,9 +471,9 @@ Partial Public Class MDIParent1
     ''' <summary>C.evo db System: the library catalogues of cabletray, cable and wire types (no project needed).</summary>
     Private Sub RibbonButtonCevo_Click(sender As Object, e As EventArgs) Handles RibbonButton13.Click, RibbonButton14.Click, RibbonButton15.Click
         Try
-            If sender Is RibbonButton13 Then MostraFiglio(Anag_PERCORSIevo)
-            If sender Is RibbonButton14 Then MostraFiglio(Anag_CAVIevo)
-            If sender Is RibbonButton15 Then MostraFiglio(Anag_FILIevo)
+            If sender Is RibbonButton13 Then MostraCatalogo(Anag_PERCORSIevo)
+            If sender Is RibbonButton14 Then MostraCatalogo(Anag_CAVIevo)
+            If sender Is RibbonButton15 Then MostraCatalogo(Anag_FILIevo)
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)
         End Try
@@ -479,19 +483,20 @@ Partial Public Class MDIParent1
     Private Sub RibbonButtonPrj_Click(sender As Object, e As EventArgs) Handles RibbonButton10.Click, RibbonButton11.Click, RibbonButton12.Click, RibbonButton95.Click, RibbonButton22.Click
         Try
             If Not ProgettoAperto() Then Exit Sub
-            If sender Is RibbonButton10 Then MostraFiglio(PRJ_Anag_PERCORSIevo)
-            If sender Is RibbonButton11 Then MostraFiglio(PRJ_Anag_CAVIevo)
-            If sender Is RibbonButton12 Then MostraFiglio(PRJ_Anag_FILIevo)
-            If sender Is RibbonButton95 Then MostraFiglio(PRJ_Anag_CAVI_GLOBALE)
-            If sender Is RibbonButton22 Then MostraFiglio(PRJ_Anag_CAVI_NULLI)
+            If sender Is RibbonButton10 Then MostraCatalogo(PRJ_Anag_PERCORSIevo)
+            If sender Is RibbonButton11 Then MostraCatalogo(PRJ_Anag_CAVIevo)
+            If sender Is RibbonButton12 Then MostraCatalogo(PRJ_Anag_FILIevo)
+            If sender Is RibbonButton95 Then MostraCatalogo(PRJ_Anag_CAVI_GLOBALE)
+            If sender Is RibbonButton22 Then MostraCatalogo(PRJ_Anag_CAVI_NULLI)
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)
         End Try
     End Sub
 
-    ''' <summary>Shows a project window as a child docked in the main window.</summary>
-    Private Sub MostraFiglio(ByVal figlio As Form)
-        MostraFiglio(figlio)
+    Private Sub MostraCatalogo(ByVal catalogo As Form)
+        catalogo.MdiParent = Me
+        catalogo.Dock = DockStyle.Fill
+        catalogo.Show()
     End Sub
 #End Region
 
@@ -501,7 +506,9 @@ Partial Public Class MDIParent1
         Try
             If Not ProgettoAperto() Then Exit Sub
             Dim finestra As Form = If(sender Is RibbonButton20, CType(PRJ_Work_PROGRESSevo, Form), PRJ_Work_PROGRESS_PERCORSIevo)
-            MostraFiglio(finestra)
+            finestra.MdiParent = Me
+            finestra.Dock = DockStyle.Fill
+            finestra.Show()
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)
         End Try
@@ -512,7 +519,9 @@ Partial Public Class MDIParent1
         Try
             If Not ProgettoAperto() Then Exit Sub
             Dim finestra As Form = If(sender Is RibbonButton98, New PRJ_Tabella_SEMPLICE("TABELLA_PLANT_UNIT", "Plant Unit"), New PRJ_Tabella_SEMPLICE("TABELLA_BOBINE", "Reel"))
-            MostraFiglio(finestra)
+            finestra.MdiParent = Me
+            finestra.Dock = DockStyle.Fill
+            finestra.Show()
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)
         End Try
