@@ -646,18 +646,17 @@ Partial Public Class MDIParent1
         End Try
     End Sub
 
-#If FLYVIEW Then
     Private Sub RibbonButton19_Click(sender As Object, e As EventArgs) Handles RibbonButton19.Click
         Try
             If Not ProgettoAperto() Then Exit Sub
+            ' Its designer opens it maximized, which fills the main window already: Dock Fill on a maximized
+            ' MDI child never ends its layout on Mono.
             PRJ_Tabella_CAVIflyview.MdiParent = Me
-            PRJ_Tabella_CAVIflyview.Dock = DockStyle.Fill
             PRJ_Tabella_CAVIflyview.Show()
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)
         End Try
     End Sub
-#End If
 
     ''' <summary>Chapter > Table of cable: the chapter of each reference board.</summary>
     Private Sub RibbonButton35_Click(sender As Object, e As EventArgs) Handles RibbonButton35.Click

@@ -287,4 +287,23 @@ Public Class CablesTests
         Assert.Empty(Messages)
     End Sub
 
+    <Fact>
+    Public Sub Fly_view_shows_the_routing_and_notes_of_the_current_cable_and_moves_the_cable_table_to_it()
+        Dim p As New Project()
+        Dim cavi = Open(p)
+        Click(p.Main.RibbonButton19)
+        Dim f = OpenForm(Of DalroZo.PRJ_Tabella_CAVIflyview)()
+        Assert.Equal({"Q1-W1001", "Q1-W1002"}, Values(f.C1TrueDBGrid1, "CAVO"))
+        Assert.Equal({"T1", "T2"}, f.ListBox1.Items.Cast(Of String)())
+        Assert.StartsWith("NOTE Project: Job", f.RichTextBox1.Text)
+
+        Dim view = f.C1TrueDBGrid1.Controls.OfType(Of DataGridView)().First()
+        view.CurrentCell = view("CAVO", 1)
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view, {New KeyEventArgs(Keys.Down)})
+        Assert.Equal({"T1"}, f.ListBox1.Items.Cast(Of String)())
+        f.Button2.PerformClick()
+        Assert.Equal("Q1-W1002", cavi.RibbonButton4.Text)
+        Assert.Empty(Messages)
+    End Sub
+
 End Class
