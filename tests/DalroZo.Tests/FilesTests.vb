@@ -25,7 +25,7 @@ Public Class FilesTests
     End Function
 
     <Fact>
-    Public Sub Table_of_cables_and_Interconnection_list_PDFs_hold_the_rows()
+    Public Sub Table_of_cables_Interconnection_list_and_both_PDFs_hold_the_rows()
         Dim p As New Project("Plant")
         p.Sql("INSERT INTO TABELLA_CAVI (CAVO, CODICE_CAVO, DA_QUADRO, A_QUADRO) VALUES ('W-101', 'FG7R', 'QE1', 'M12'), ('W-102', 'FROR', 'QE1', 'M13')")
         p.Sql("INSERT INTO TABELLA_INTERCONNESSIONI (CAVO, PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE) VALUES ('W-101', 'X1:4', 'U1')")
@@ -38,6 +38,11 @@ Public Class FilesTests
         Next
         testo = PdfText(ti)
         For Each atteso In {"Interconnection list - Plant", "W-101", "X1:4", "U1"}
+            Assert.Contains(atteso, testo)
+        Next
+        Click(p.Main.RibbonButton48)
+        testo = PdfText(Path.Combine(p.Folder, "Plant_TCI.pdf"))
+        For Each atteso In {"Cable & Interconnection list", "W-101", "X1:4", "W-102", "M13"}
             Assert.Contains(atteso, testo)
         Next
     End Sub
