@@ -42,11 +42,11 @@ Public Class CablesTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Presses a key in a grid (at its current cell, or at the given one).</summary>
-    Private Shared Sub Press(grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, key As Keys, Optional row As Integer = -1, Optional column As String = Nothing)
+    ''' <summary>Presses a key in a grid (at its current cell, or at the given one); with up, lets it go.</summary>
+    Private Shared Sub Press(grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, key As Keys, Optional row As Integer = -1, Optional column As String = Nothing, Optional up As Boolean = False)
         Dim view = grid.Controls.OfType(Of DataGridView)().First()
         If column IsNot Nothing Then view.CurrentCell = view(column, row)
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view, {New KeyEventArgs(key)})
+        GetType(Control).GetMethod(If(up, "OnKeyUp", "OnKeyDown"), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view, {New KeyEventArgs(key)})
         Application.DoEvents()
     End Sub
 
@@ -297,9 +297,7 @@ Public Class CablesTests
         Assert.Equal({"T1", "T2"}, f.ListBox1.Items.Cast(Of String)())
         Assert.StartsWith("NOTE Project: Job", f.RichTextBox1.Text)
 
-        Dim view = f.C1TrueDBGrid1.Controls.OfType(Of DataGridView)().First()
-        view.CurrentCell = view("CAVO", 1)
-        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view, {New KeyEventArgs(Keys.Down)})
+        Press(f.C1TrueDBGrid1, Keys.Down, 1, "CAVO", up:=True)
         Assert.Equal({"T1"}, f.ListBox1.Items.Cast(Of String)())
         f.Button2.PerformClick()
         Assert.Equal("Q1-W1002", cavi.RibbonButton4.Text)
