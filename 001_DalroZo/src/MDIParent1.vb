@@ -29,6 +29,7 @@ Partial Public Class MDIParent1
             RibbonCheckBox3.Checked = (My.Settings.BGA_CableRowColorFromCheck = "True")
             RibbonCheckBox5.Checked = (My.Settings.BGA_MinimizeRIBBON = "True")
             RibbonCheckBox6.Checked = My.Settings.ProjectNAME_NETWORK_VERSION
+            If RibbonCheckBox6.Checked Then ToolStripStatusLabel17.Text = "(Network version)" : Label1.Text = "www.cablevendor.example - Network version"
             AddHandler Me.MdiChildActivate, AddressOf MDIParent1_MdiChildActivate
             AggiornaRecenti(Nothing)
         Catch ex As Exception
@@ -60,7 +61,7 @@ Partial Public Class MDIParent1
             conn.Close()
 
             My.Settings.ProjectNAME_ACCDB_PASS = ""
-            ApriProgetto(cartella & "\" & nome & ".dan")
+            ApriProgetto(Path.Combine(cartella, nome & ".dan"))
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)
@@ -350,8 +351,13 @@ Partial Public Class MDIParent1
     End Sub
 
     Private Sub RibbonButton9_Click(sender As Object, e As EventArgs) Handles RibbonButton9.Click
-        My.Settings.Save()
         Me.Close()
+        My.Settings.Save()
+    End Sub
+
+    ''' <summary>Closing the main window closes the project as File > Close does, so the next one starts with none.</summary>
+    Private Sub MDIParent1_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If Not String.IsNullOrEmpty(My.Settings.ProjectNAME) Then ChiudiProgetto()
     End Sub
 #End Region
 

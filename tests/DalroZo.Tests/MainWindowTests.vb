@@ -35,6 +35,7 @@ Public Class MainWindowTests
         Click(p.Main.RibbonButton8)
         Assert.Equal("Plant", Settings.ProjectNAME)
         Assert.Equal("Plant", p.Main.RibbonButton63.Text)
+        Assert.Single(Settings.Recent_PROJECTS.Cast(Of String), Function(r) r.Contains(p.Folder))
     End Sub
 
     <Fact>
@@ -102,8 +103,19 @@ Public Class MainWindowTests
         Assert.Equal("True", File.ReadAllLines(Path.Combine(ExeDir(), "Pelrerio.cfg"))(5))
         Click(p.Main.RibbonCheckBox5)
 
+        Dim tool = CType(GetType(C1.Win.C1Ribbon.RibbonItem).GetField("Tool", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(p.Main.RibbonButton9), ToolStripItem)
+        Assert.True(tool.Height >= 32 AndAlso tool.Width >= 32)
         Click(p.Main.RibbonButton9)
         Assert.True(p.Main.IsDisposed)
+        Assert.Equal("", Settings.ProjectNAME)
+
+        Settings.ProjectNAME_NETWORK_VERSION = True
+        Dim main = DalroZo.My.MyProject.Forms.MDIParent1
+        main.Show()
+        Settings.ProjectNAME_NETWORK_VERSION = False
+        Assert.Equal("(Network version)", main.ToolStripStatusLabel17.Text)
+        Click(main.RibbonButton8)
+        Assert.Equal("DalroZo - Job", main.Text)
     End Sub
 
     <Fact>
