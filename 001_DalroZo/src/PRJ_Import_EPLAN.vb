@@ -63,6 +63,9 @@ Public Class PRJ_Import_EPLAN
     ''' project. Log #2 gets every processing step, log #3 the records and the lines not imported; #3 is then
     ''' shown in TextBox3.
     ''' </summary>
+    ''' <summary>The cables that the import of Button2 really inserts (an existing cable is refused and not counted).</summary>
+    Private numero_CAVI As Integer
+
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
             If TextBox1.Text = "" OrElse Not File.Exists(TextBox1.Text) Then MsgBox("Select an Eplan file db to continue ...", MsgBoxStyle.Exclamation, "Pelrerio Info") : Exit Sub
@@ -71,7 +74,7 @@ Public Class PRJ_Import_EPLAN
             Dim LOG_Importazione As String = My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME & " (Eplan " & CheckBox1.Text & " IMPORT).txt"
             FileOpen(1, TextBox1.Text, OpenMode.Input) : FileOpen(2, LOG_Elaborazione, OpenMode.Output) : FileOpen(3, LOG_Importazione, OpenMode.Output)
             ProgressBar1.Value = 0 : ProgressBar1.Maximum = CInt(Val(Label3.Text)) : TextBox3.Clear() : CheckBox2.Checked = False
-            Dim DATI_CAVO(100, 9) As Object : Dim riga_CAVO As Integer = 0 : Dim numero_RIGA As Integer = 0 : Dim numero_CAVI As Integer = 0 : Dim righe_SCARTATE As Integer = 0
+            Dim DATI_CAVO(100, 9) As Object : Dim riga_CAVO As Integer = 0 : Dim numero_RIGA As Integer = 0 : numero_CAVI = 0 : Dim righe_SCARTATE As Integer = 0
             Do While Not EOF(1)
                 Dim EPLAN_RIGA As String = LineInput(1) : numero_RIGA = numero_RIGA + 1
                 If ProgressBar1.Value < ProgressBar1.Maximum Then ProgressBar1.Value = ProgressBar1.Value + 1
@@ -84,7 +87,7 @@ Public Class PRJ_Import_EPLAN
                     righe_SCARTATE = righe_SCARTATE + 1 : Continue Do
                 End If
                 ' A new cable name (or a full table) hands the cable read so far to the import, which empties the table.
-                If riga_CAVO > 0 AndAlso (EPLAN_CAMPI(0).Trim <> DATI_CAVO(0, 0) Or riga_CAVO > 100) Then Elaborazione_DatiCAVO(DATI_CAVO) : riga_CAVO = 0 : numero_CAVI = numero_CAVI + 1
+                If riga_CAVO > 0 AndAlso (EPLAN_CAMPI(0).Trim <> DATI_CAVO(0, 0) Or riga_CAVO > 100) Then Elaborazione_DatiCAVO(DATI_CAVO) : riga_CAVO = 0
                 DATI_CAVO(riga_CAVO, 0) = EPLAN_CAMPI(0).Trim
                 DATI_CAVO(riga_CAVO, 1) = Scansione_EPLAN_RECORD_Cavo(EPLAN_CAMPI(0).Trim)
                 Dim EPLAN_DA() As String = (Scansione_EPLAN_RECORD_Quadro(EPLAN_CAMPI(1).Trim) & "|||").Split("|"c)
@@ -94,7 +97,7 @@ Public Class PRJ_Import_EPLAN
                 Next KKK
                 riga_CAVO = riga_CAVO + 1
             Loop
-            If riga_CAVO > 0 Then Elaborazione_DatiCAVO(DATI_CAVO) : numero_CAVI = numero_CAVI + 1
+            If riga_CAVO > 0 Then Elaborazione_DatiCAVO(DATI_CAVO)
             FileClose(1, 2, 3)
             TextBox3.Text = File.ReadAllText(LOG_Importazione)
             CheckBox2.Checked = True
@@ -421,6 +424,7 @@ Public Class PRJ_Import_EPLAN
                 ' part way through leaves the cable and the earlier interconnections already
                 ' stored.
                 ADO_Command.ExecuteNonQuery() : ADO_Connection_INSERIMENTO.Close() : Dim Contatore_TI As Integer = 1
+                numero_CAVI = numero_CAVI + 1
                 For KKK As Integer = 0 To 100 'leggo da tutte le righe del cavo
                     If DATI_CAVO(KKK, 0) <> "" Then
                         '---------------------------------------------------------------------------

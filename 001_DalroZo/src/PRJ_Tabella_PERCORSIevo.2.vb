@@ -235,8 +235,13 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
                 Next
                 Percorso = Corrente("PERCORSO").ToString
             End If
-            Dim Prossimo As String = String_Increment(Percorso)
-            If Prossimo = Percorso AndAlso Percorso <> "" Then Prossimo = Percorso.Substring(0, Percorso.Length - 1) & String_Increment_CHAR(Percorso.Substring(Percorso.Length - 1))
+            ' The next name not yet in the table (back at the current one, the letters have all been taken).
+            Dim Prossimo As String = Percorso
+            Do
+                Dim Precedente As String = Prossimo
+                Prossimo = String_Increment(Precedente)
+                If Prossimo = Precedente AndAlso Precedente <> "" Then Prossimo = Precedente.Substring(0, Precedente.Length - 1) & String_Increment_CHAR(Precedente.Substring(Precedente.Length - 1))
+            Loop While Prossimo <> Percorso AndAlso Tabella.Select().Any(Function(r) String.Equals(r("PERCORSO").ToString, Prossimo, StringComparison.OrdinalIgnoreCase))
             Nuovo("PERCORSO") = Prossimo
             Nuovo("REVISIONE_PERCORSO") = If(Nuovo("TIPO_PERCORSO").ToString.ToUpper = "T", My.Settings.REV_tt, My.Settings.REV_tp)
             Nuovo("RIEMPIMENTO_PERCORSO") = 0

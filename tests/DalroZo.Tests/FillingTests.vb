@@ -68,6 +68,9 @@ Public Class FillingTests
         Settings.REV_tt = "B"
         f.BindingNavigatorAddNewItem.PerformClick()
         Assert.Equal("C002", f.RibbonButton1.Text)
+        f.C1TrueDBGrid1.Row = f.Ricerca_PERCORSO("C001")
+        f.BindingNavigatorAddNewItem.PerformClick()
+        Assert.Equal("C003", f.RibbonButton1.Text)
         f.C1TrueDBGrid1.Row = f.Ricerca_PERCORSO("T003")
         f.BindingNavigatorAddNewItem.PerformClick()
         Assert.Equal("T004", f.RibbonButton1.Text)
@@ -76,7 +79,7 @@ Public Class FillingTests
         f.C1TrueDBGrid1.Row = f.Ricerca_PERCORSO("T002")
         f.BindingNavigatorDeleteItem.PerformClick()
         f.ToolStripButton1.PerformClick()
-        Assert.Equal({"B|C002|TB40|T|40", "A|C001|TB40|T|40", "A|T001|CT100|P|100", "A|T003|CT100|P|100"},
+        Assert.Equal({"B|C002|TB40|T|40", "B|C003|TB40|T|40", "A|C001|TB40|T|40", "A|T001|CT100|P|100", "A|T003|CT100|P|100"},
                      p.Sql("SELECT REVISIONE_PERCORSO, PERCORSO, CODICE_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO FROM TABELLA_PERCORSI ORDER BY REVISIONE_PERCORSO DESC, PERCORSO"))
         Type(f.C1TrueDBGrid1, f.Ricerca_PERCORSO("T003"), "LUNGHEZZA_PERCORSO", "6")
         Assert.True(f.ToolStripButton1.Enabled)

@@ -48,6 +48,11 @@ Public Class ToolsTests
         Assert.Contains("LINE 6 NOT IMPORTED:" & vbTab & "=A1+QA001-W1 without terminals", f.TextBox3.Text)
         Assert.Contains("LINE 6 NOT IMPORTED", File.ReadAllText(Path.Combine(p.Folder, "Job (Eplan CAVI LOG).txt")))
         Assert.Contains(Messages, Function(m) m.Contains("Eplan data imported: 2 cables, 1 lines not imported"))
+
+        ' A second import refuses both cables as existing and counts none.
+        f.Button2.PerformClick()
+        Assert.Contains(Messages, Function(m) m.Contains("Eplan data imported: 0 cables, 1 lines not imported"))
+        Assert.Single(p.Sql("SELECT EVENTO FROM TABELLA_EVENTI WHERE EVENTO LIKE 'IMPORT EPLAN % (0 cables,%'"))
     End Sub
 
     <Fact>
