@@ -125,8 +125,15 @@ namespace StandIns.ReportServer
             byte[] bytes = Encoding.UTF8.GetBytes(reply.ToString(SaveOptions.DisableFormatting));
             response.ContentType = "text/xml; charset=utf-8";
             response.ContentLength64 = bytes.Length;
-            response.OutputStream.Write(bytes, 0, bytes.Length);
-            response.Close();
+            try
+            {
+                response.OutputStream.Write(bytes, 0, bytes.Length);
+                response.Close();
+            }
+            catch (System.IO.IOException)
+            {
+                // The caller hung up (a cancelled request): there is no one to answer.
+            }
         }
 
         bool SignedIn(string authorization)
