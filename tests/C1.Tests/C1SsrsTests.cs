@@ -216,6 +216,16 @@ namespace C1.Tests
 		}
 
 		[Fact]
+		public void GetContent_AfterARefusedRangeOrACancelledRender_TheSessionStillRenders()
+		{
+			session.Open(new ReportAddress("/Sales/Orders"), None);
+			Assert.Throws<ArgumentException>(() => session.GetContent(0, 2, ReportSession.ReportFormat.Rpl, null, null, null, None));
+			Assert.Equal("Page 1 of 2", PageTexts(session, 0).Last());
+			Assert.Throws<OperationCanceledException>(() => session.GetContent(0, 1, ReportSession.ReportFormat.Rpl, null, null, null, new CancellationToken(true)));
+			Assert.Equal("Page 2 of 2", PageTexts(session, 1).Last());
+		}
+
+		[Fact]
 		public void RefusedCredentials_RaiseSecurityExceptionWithThePath()
 		{
 			using (var guarded = new ReportServer("DOMAIN\\alice", "secret"))

@@ -171,8 +171,9 @@ namespace C1.Win.C1Ssrs
 
             /// <summary>
             /// On abort the scope is dropped without Dispose, because disposing a scope on a thread
-            /// other than the one that made it throws. A channel still open is closed, any other is
-            /// aborted: on Mono, aborting a channel also disposes the factory it came from.
+            /// other than the one that made it throws. A channel still open is closed, and so is one
+            /// never opened (opened first, as Mono's Close aborts it); any other is aborted: on Mono,
+            /// aborting a channel also disposes the factory it came from.
             /// </summary>
             void Close(bool abort)
             {
@@ -184,10 +185,14 @@ namespace C1.Win.C1Ssrs
                             _scope.Dispose();
                         _scope = null;
                     }
-                    if (abort || Channel.State != CommunicationState.Opened)
+                    if (abort || Channel.State != CommunicationState.Opened && Channel.State != CommunicationState.Created)
                         ((ICommunicationObject)Channel).Abort();
                     else
+                    {
+                        if (Channel.State == CommunicationState.Created)
+                            Channel.Open();
                         Channel.Close();
+                    }
                     Channel = null;
                 }
             }

@@ -60,8 +60,16 @@ namespace C1.Win.C1Ssrs
                 // dispose already done
                 if (this._reportExecutionFactory == null)
                     return new ChannelWrapper<ReportExecutionServiceSoapChannel>(null); // invalid channel
-                // create actual channel
-                return new ChannelWrapper<ReportExecutionServiceSoapChannel>(this._reportExecutionFactory.CreateChannel());
+                // create actual channel; a factory disposed by an aborted channel (Mono) is made again
+                try
+                {
+                    return new ChannelWrapper<ReportExecutionServiceSoapChannel>(this._reportExecutionFactory.CreateChannel());
+                }
+                catch (ObjectDisposedException)
+                {
+                    this.SetConnectionOptions(this.ReportServer, this.ConnectionOptions);
+                    return new ChannelWrapper<ReportExecutionServiceSoapChannel>(this._reportExecutionFactory.CreateChannel());
+                }
             }
         }
         ChannelWrapper<ReportingService2005SoapChannel> CreateReportingService()
@@ -71,8 +79,16 @@ namespace C1.Win.C1Ssrs
                 // dispose already done
                 if (this._reportingServiceFactory == null)
                     return new ChannelWrapper<ReportingService2005SoapChannel>(null); // invalid channel
-                // create actual channel
-                return new ChannelWrapper<ReportingService2005SoapChannel>(this._reportingServiceFactory.CreateChannel());
+                // create actual channel; a factory disposed by an aborted channel (Mono) is made again
+                try
+                {
+                    return new ChannelWrapper<ReportingService2005SoapChannel>(this._reportingServiceFactory.CreateChannel());
+                }
+                catch (ObjectDisposedException)
+                {
+                    this.SetConnectionOptions(this.ReportServer, this.ConnectionOptions);
+                    return new ChannelWrapper<ReportingService2005SoapChannel>(this._reportingServiceFactory.CreateChannel());
+                }
             }
         }
 
