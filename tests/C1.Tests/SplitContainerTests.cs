@@ -123,12 +123,22 @@ namespace C1.Tests
 
 			Click(sc, sc.Width / 2, p1.Bottom + strip / 2);
 			Assert.False(p1.Visible);
+			Assert.True(p1.Collapsed);
 			Assert.Equal(strip + sc.FixedLineWidth + sc.HeaderHeight, p2.Top);
 			Assert.Equal(sc.ClientSize.Height, p2.Bottom);
 
 			Click(sc, sc.Width / 2, strip / 2);
 			Assert.True(p1.Visible);
 			Assert.Equal(b1, p1.Bounds);
+			Assert.Equal(b2, p2.Bounds);
+
+			// Collapsed set in code does what the handle does.
+			p1.Collapsed = true;
+			Assert.False(p1.Visible);
+			Assert.Equal(strip + sc.FixedLineWidth + sc.HeaderHeight, p2.Top);
+			p1.Collapsed = false;
+			Assert.True(p1.Visible);
+			Assert.False(p1.Collapsed);
 			Assert.Equal(b2, p2.Bounds);
 		}
 

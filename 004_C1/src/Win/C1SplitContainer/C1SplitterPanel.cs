@@ -337,10 +337,10 @@ namespace C1.Win.C1SplitContainer
 		DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		public bool Collapsed
 		{
-			get { return this.Visible; }
+			get { return !this.Visible; }
 			set
 			{
-				this.Visible = value;
+				this.Visible = !value;
 			}
 		}
 
