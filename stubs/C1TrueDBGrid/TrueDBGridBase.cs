@@ -21,8 +21,8 @@ namespace C1.Win.C1TrueDBGrid
         internal readonly List<C1DataColumn> ColumnList = new List<C1DataColumn>();
         internal readonly List<KeyValuePair<Regex, Style>> GridRegexStyles = new List<KeyValuePair<Regex, Style>>();
         private readonly HashSet<Control> hookedEditors = new HashSet<Control>();
-        // The rows the grid started for AllowAddNew, true once something is written in them.
-        private readonly Dictionary<object, bool> newItems = new Dictionary<object, bool>();
+        // The rows added on the add-new row, until the cursor leaves them.
+        private readonly HashSet<object> newItems = new HashSet<object>();
         private BindingSource source;
         private object dataSource;
         private int col;
@@ -145,15 +145,15 @@ namespace C1.Win.C1TrueDBGrid
 
         internal BindingSource Source { get { return source; } }
 
-        /// <summary>Rows of the list, less a new row the grid started while nothing is written in it.</summary>
+        /// <summary>Rows of the list.</summary>
         internal int RowCount
         {
-            get { return source == null ? 0 : source.Count - newItems.Count(n => !n.Value); }
+            get { return source == null ? 0 : source.Count; }
         }
 
         /// <summary>
-        /// Lets the user add rows: Down on the last row (or in an empty grid) starts a new row, kept once something is
-        /// written in it; Splits(0).Rows counts the add-new row.
+        /// Lets the user add rows: Down on the last row (or in an empty grid) shows the add-new row, added to the list once
+        /// something is written in it; Splits(0).Rows counts the add-new row.
         /// </summary>
         internal bool AddNewRowShown
         {
@@ -170,14 +170,14 @@ namespace C1.Win.C1TrueDBGrid
 
         private bool EditorKeys { get { return View.IsCurrentCellInEditMode && View.EditingControl != null; } }
 
-        /// <summary>Index of the current row; the row after the last one while a new row is being started.</summary>
+        /// <summary>Index of the current row; the row after the last one (the add-new row) while a new row is being started or the list is empty.</summary>
         public int Row
         {
             get
             {
                 if (source == null) return -1;
                 if (leavingRow >= 0) return leavingRow;
-                if (newRowPending) return source.Count;
+                if (newRowPending || (allowAddNew && source.Count == 0)) return source.Count;
                 return source.Position;
             }
             set
@@ -261,10 +261,10 @@ namespace C1.Win.C1TrueDBGrid
                 newRowPending = false;
                 source.AddNew();
                 row = source.Position;
+                newItems.Add(source[row]);
             }
             if (source == null || row < 0 || row >= source.Count) throw new ArgumentOutOfRangeException("row");
             var property = FindProperty(column);
-            if (newItems.ContainsKey(source[row])) newItems[source[row]] = true;
             property.SetValue(source[row], ToFieldValue(property.PropertyType, value));
         }
 
@@ -290,6 +290,7 @@ namespace C1.Win.C1TrueDBGrid
             if (newRowPending)
             {
                 newRowPending = false;
+                Reload();
                 return;
             }
             if (source == null || source.Position < 0 || source.Position >= source.Count) return;
@@ -335,8 +336,9 @@ namespace C1.Win.C1TrueDBGrid
                 // A row added through the BindingSource (the grid's or the navigator's Add) becomes the current row, as
                 // AddNew does on .NET; Mono's BindingSource leaves the position where it was.
                 addingNew = false;
-                Reload();
                 source.Position = e.NewIndex;
+                Reload();
+                currentItem = source.Current;
                 return;
             }
             if (e.ListChangedType == ListChangedType.ItemChanged && e.NewIndex >= 0 && e.NewIndex < View.RowCount)
@@ -346,7 +348,7 @@ namespace C1.Win.C1TrueDBGrid
             }
             if (e.ListChangedType == ListChangedType.ItemDeleted)
             {
-                foreach (var item in newItems.Keys.Where(i => source.IndexOf(i) < 0).ToList()) newItems.Remove(item);
+                newItems.RemoveWhere(i => source.IndexOf(i) < 0);
                 if (editedItem != null && source.IndexOf(editedItem) < 0) editedItem = null;
             }
             if (e.ListChangedType == ListChangedType.Reset)
@@ -364,11 +366,11 @@ namespace C1.Win.C1TrueDBGrid
             ShowPosition();
         }
 
-        /// <summary>Makes the columns and rows match the list and puts the cursor on its current row.</summary>
+        /// <summary>Makes the columns and rows match the list (and the add-new row while it is started) and puts the cursor on its current row.</summary>
         private void Reload()
         {
             SyncColumns();
-            int count = source == null || View.Columns.Count == 0 ? 0 : source.Count;
+            int count = source == null || View.Columns.Count == 0 ? 0 : source.Count + (newRowPending ? 1 : 0);
             if (View.RowCount != count)
             {
                 moving = true;
@@ -383,7 +385,7 @@ namespace C1.Win.C1TrueDBGrid
         /// <summary>Moves the grid's current cell to the BindingSource's current row.</summary>
         private void ShowPosition()
         {
-            int row = source == null ? -1 : source.Position;
+            int row = source == null ? -1 : newRowPending ? source.Count : source.Position;
             if (row < 0 || row >= View.RowCount || View.Columns.Count == 0) return;
             int column = col >= 0 && col < View.Columns.Count && View.Columns[col].Visible ? col : FirstVisibleColumn();
             if (column < 0) return;
@@ -517,14 +519,19 @@ namespace C1.Win.C1TrueDBGrid
         /// <summary>An edit of the user: the row's edit is begun (ended when the row is left) and the value written.</summary>
         private void View_CellValuePushed(object sender, DataGridViewCellValueEventArgs e)
         {
-            if (rejectEdit || source == null || e.RowIndex >= source.Count) return;
+            if (rejectEdit || source == null) return;
+            if (e.RowIndex == source.Count)
+            {
+                source.AddNew();
+                newItems.Add(source.Current);
+            }
+            if (e.RowIndex >= source.Count) return;
             var item = source[e.RowIndex];
             if (item != editedItem)
             {
                 editedItem = item;
                 (item as IEditableObject)?.BeginEdit();
             }
-            if (newItems.ContainsKey(item)) newItems[item] = true;
             var column = ColumnList.First(c => c.GridColumn.Index == e.ColumnIndex);
             var property = FindProperty(column);
             property.SetValue(item, ToFieldValue(property.PropertyType, e.Value));
@@ -541,15 +548,13 @@ namespace C1.Win.C1TrueDBGrid
                 e.Handled = true;
                 return;
             }
-            if (e.KeyCode != Keys.Down || !allowAddNew) return;
-            bool touched;
-            bool atEnd = source.Count == 0 || (source.Position == source.Count - 1 && (!newItems.TryGetValue(source.Current, out touched) || touched));
-            if (!atEnd) return;
+            if (e.KeyCode != Keys.Down || !allowAddNew || newRowPending || source.Position < source.Count - 1) return;
             var args = new CancelEventArgs();
             BeforeInsert?.Invoke(this, args);
             if (args.Cancel) return;
-            source.AddNew();
-            newItems[source.Current] = false;
+            // The add-new row is shown; the list gets a row once something is written in it.
+            newRowPending = true;
+            Reload();
             e.Handled = true;
         }
 
@@ -609,10 +614,11 @@ namespace C1.Win.C1TrueDBGrid
             if (cell == null) return;
             col = cell.ColumnIndex;
             if (moving) return;
-            if (source != null && cell.RowIndex < source.Count && source.Position != cell.RowIndex)
+            if (source != null)
             {
-                newRowPending = false;
-                source.Position = cell.RowIndex;
+                // The row after the list's rows is the add-new row.
+                newRowPending = cell.RowIndex >= source.Count;
+                if (!newRowPending && source.Position != cell.RowIndex) source.Position = cell.RowIndex;
             }
             RowChanged();
         }
@@ -620,26 +626,23 @@ namespace C1.Win.C1TrueDBGrid
         /// <summary>Ends the edit of a row the cursor left, then raises RowColChange.</summary>
         private void RowChanged()
         {
-            var item = source != null && source.Position >= 0 && source.Position < source.Count ? source.Current : null;
+            var item = source != null && !newRowPending && source.Position >= 0 && source.Position < source.Count ? source.Current : null;
             if (currentItem != null && currentItem != item) LeaveRow(currentItem);
             currentItem = item;
             RowColChange?.Invoke(this, new RowColChangeEventArgs());
         }
 
         /// <summary>
-        /// BeforeUpdate may cancel the row's edit; an untouched new row is dropped; a kept new row raises AfterInsert. Both
+        /// BeforeUpdate may cancel the row's edit (a new row is then dropped); a kept new row raises AfterInsert. Both
         /// happen once the cursor move is done: the handlers may save and reload the list.
         /// </summary>
         private void LeaveRow(object item)
         {
             var editable = item as IEditableObject;
-            bool touched;
-            bool inserted = newItems.TryGetValue(item, out touched);
-            if (inserted && !touched)
-            {
-                DropNewRow(item);
-                return;
-            }
+            bool inserted = newItems.Contains(item);
+            // A row whose edit the form has ended (its save commits the BindingSource) is not being edited any more.
+            var row = item as System.Data.DataRowView;
+            if (item == editedItem && row != null && !row.IsEdit && !row.IsNew) editedItem = null;
             if (item == editedItem)
             {
                 editedItem = null;

@@ -107,6 +107,19 @@ Public Class CablesTests
     End Sub
 
     <Fact>
+    Public Sub Exp_Int_and_Imp_Int_copy_the_interconnections_onto_a_cable_without_any()
+        Dim p As New Project()
+        Dim f = Open(p)
+        f.ToolStripButton4.PerformClick()
+        Click(f.RibbonButton18)
+        f.BindingNavigatorMoveNextItem.PerformClick()
+        Click(f.RibbonButton19)
+        Assert.Equal({"1|11", "2|12"}, p.Sql("SELECT PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE FROM TABELLA_INTERCONNESSIONI WHERE CAVO = 'Q1-W1002' AND PARTENZA_CONNESSIONE <> '' ORDER BY ID"))
+        Assert.False(Settings.Funzione_Importazione_Connessioni_ATTIVA)
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
+    End Sub
+
+    <Fact>
     Public Sub F3_F4_search_sort_chapter_filters_and_View_All()
         Dim p As New Project()
         p.Sql("INSERT INTO CAPITOLI_TABELLA_CAVI (CAPITOLO, QUADRO) VALUES (1, 'Q1')")
