@@ -72,9 +72,16 @@ Partial Public Class PRJ_Tabella_CAVIevo
         Try
             BindingSource1.EndEdit()
             If Not IsNothing(TORMEDOR_dataset.GetChanges()) Then
+                ' Cables just inserted take their ID from the database: then the saved cables are shown, on the same cable.
+                Dim nuovi As Boolean = Not IsNothing(TORMEDOR_dataset.GetChanges(DataRowState.Added))
+                Dim cavo As String = C1TrueDBGrid1.Columns("CAVO").Value.ToString
                 TORMEDOR_dataadapter.AcceptChangesDuringUpdate = True
                 TORMEDOR_dataadapter.Update(TORMEDOR_dataset, "TABELLA_CAVI")
                 TORMEDOR_dataadapter.UpdateCommand = TORMEDOR_builder.GetUpdateCommand
+                If nuovi Then
+                    Load_DataBASE_TC(QRY_LAST_Query_TabellaCavi)
+                    C1TrueDBGrid1.Row = Ricerca_CAVO(cavo)
+                End If
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -94,6 +101,10 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 TORMEDOR_dataadapter_db2.AcceptChangesDuringUpdate = True
                 TORMEDOR_dataadapter_db2.Update(TORMEDOR_dataset_db2, "TABELLA_INTERCONNESSIONI")
                 TORMEDOR_dataadapter_db2.UpdateCommand = TORMEDOR_builder_db2.GetUpdateCommand
+                ' The rows just inserted take their ID from the database: the saved rows are shown, on the same row.
+                Dim riga As Integer = C1TrueDBGrid2.Row
+                Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(My.Settings.USER_CABLE, "'", "''") & "' ORDER BY ID ")
+                C1TrueDBGrid2.Row = riga
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default

@@ -79,10 +79,18 @@ Public Class CablesTests
         f.ToolStripButton1.PerformClick()
         Assert.Equal({"B|3G2.5"}, p.Sql("SELECT REVISIONE_CAVO, SEZIONE_CAVO FROM TABELLA_CAVI WHERE CAVO = 'C.EVO-W2000'"))
 
+        ' A cable typed on the add-new row, saved, then edited and saved again.
+        Press(f.C1TrueDBGrid1, Keys.Down)
+        Type(f.C1TrueDBGrid1, 1, "CAVO", "C.EVO-W2001")
+        f.ToolStripButton1.PerformClick()
+        Type(f.C1TrueDBGrid1, 1, "SEZIONE_CAVO", "1x6")
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal({"B|1x6"}, p.Sql("SELECT REVISIONE_CAVO, SEZIONE_CAVO FROM TABELLA_CAVI WHERE CAVO = 'C.EVO-W2001'"))
+
         Answer = DialogResult.Yes
         f.BindingNavigatorDeleteItem.PerformClick()
-        Assert.Empty(p.Sql("SELECT ID FROM TABELLA_CAVI WHERE CAVO = 'C.EVO-W2000'"))
-        Assert.Equal(2, p.Sql("SELECT ID FROM TABELLA_CAVI").Count)
+        Assert.Empty(p.Sql("SELECT ID FROM TABELLA_CAVI WHERE CAVO = 'C.EVO-W2001'"))
+        Assert.Equal(3, p.Sql("SELECT ID FROM TABELLA_CAVI").Count)
         Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
     End Sub
 
@@ -97,6 +105,13 @@ Public Class CablesTests
         Type(f.C1TrueDBGrid2, 2, "PARTENZA_CONNESSIONE", "PE")
         f.ToolStripButton1.PerformClick()
         Assert.Equal({"A|1|11", "B|2|13", "B|PE|"}, p.Sql("SELECT REVISIONE_CONNESSIONE, PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE FROM TABELLA_INTERCONNESSIONI WHERE CAVO = 'Q1-W1001' ORDER BY ID"))
+        ' The row just saved is edited again; the add-new row, left blank, is not saved.
+        Messages.Clear()
+        Type(f.C1TrueDBGrid2, 2, "ARRIVO_CONNESSIONE", "14")
+        Press(f.C1TrueDBGrid2, Keys.Down, 2, "PARTENZA_CONNESSIONE")
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal({"A|1|11", "B|2|13", "B|PE|14"}, p.Sql("SELECT REVISIONE_CONNESSIONE, PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE FROM TABELLA_INTERCONNESSIONI ORDER BY ID"))
+        Assert.Empty(Messages)
 
         f.BindingNavigatorMoveNextItem.PerformClick()
         Assert.Equal("Q1-W1002", f.RibbonButton4.Text)
