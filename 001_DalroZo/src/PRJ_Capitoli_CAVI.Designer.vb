@@ -32,11 +32,11 @@ Partial Class PRJ_Capitoli_CAVI
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton2 = New System.Windows.Forms.ToolStripButton()
-        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.C1TrueDBGrid1 = New C1.Win.C1TrueDBGrid.C1TrueDBGrid()
         CType(Me.BindingSource1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.BindingNavigator1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.BindingNavigator1.SuspendLayout()
-        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.C1TrueDBGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'BindingNavigator1
@@ -64,18 +64,15 @@ Partial Class PRJ_Capitoli_CAVI
         Me.ToolStripButton1.Text = "&Save"
         Me.ToolStripButton2.Text = "&Exit"
         '
-        'DataGridView1
+        'C1TrueDBGrid1
         '
-        Me.DataGridView1.AllowUserToAddRows = False
-        Me.DataGridView1.AutoGenerateColumns = True
-        Me.DataGridView1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
-        Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.DataGridView1.Name = "DataGridView1"
+        Me.C1TrueDBGrid1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.C1TrueDBGrid1.Name = "C1TrueDBGrid1"
         '
         'PRJ_Capitoli_CAVI
         '
         Me.ClientSize = New System.Drawing.Size(420, 480)
-        Me.Controls.Add(Me.DataGridView1)
+        Me.Controls.Add(Me.C1TrueDBGrid1)
         Me.Controls.Add(Me.BindingNavigator1)
         Me.Name = "PRJ_Capitoli_CAVI"
         Me.Text = "Project - Table of cable CHAPTER"
@@ -83,7 +80,7 @@ Partial Class PRJ_Capitoli_CAVI
         CType(Me.BindingNavigator1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.BindingNavigator1.ResumeLayout(False)
         Me.BindingNavigator1.PerformLayout()
-        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.C1TrueDBGrid1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub
@@ -101,5 +98,5 @@ Partial Class PRJ_Capitoli_CAVI
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents C1TrueDBGrid1 As C1.Win.C1TrueDBGrid.C1TrueDBGrid
 End Class

@@ -24,8 +24,8 @@ Public Class PRJ_Capitoli_CAVI
 
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "CAPITOLI_TABELLA_CAVI"
-            DataGridView1.DataSource = BindingSource1
-            DataGridView1.Columns("ID").Visible = False
+            C1TrueDBGrid1.SetDataBinding(BindingSource1, "CAPITOLI_TABELLA_CAVI", True)
+            C1TrueDBGrid1.Splits(0).DisplayColumns("ID").Visible = False
             RegistrazioneEVENTO("OPEN " & Me.Text)
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod())
@@ -35,7 +35,7 @@ Public Class PRJ_Capitoli_CAVI
     ''' <summary>Save: the added, changed and deleted chapters.</summary>
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Try
-            DataGridView1.EndEdit()
+            C1TrueDBGrid1.EditActive = False
             BindingSource1.EndEdit()
             If Not IsNothing(BGA_dataset.GetChanges()) Then
                 BGA_dataadapter.AcceptChangesDuringUpdate = True
@@ -53,7 +53,7 @@ Public Class PRJ_Capitoli_CAVI
     ''' <summary>Closing offers to save the changes not saved yet.</summary>
     Private Sub PRJ_Capitoli_CAVI_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Try
-            DataGridView1.EndEdit()
+            C1TrueDBGrid1.EditActive = False
             BindingSource1.EndEdit()
             If Not IsNothing(BGA_dataset) AndAlso Not IsNothing(BGA_dataset.GetChanges()) Then
                 If MessageBox.Show("The CHAPTER database has been modified, do you want to save it ? ", "Pelrerio Info", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
@@ -64,10 +64,6 @@ Public Class PRJ_Capitoli_CAVI
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod())
         End Try
-    End Sub
-
-    Private Sub DataGridView1_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles DataGridView1.DataError
-        MsgBox("Chapter not valid: " & e.Exception.Message, MsgBoxStyle.Exclamation, "Pelrerio Info")
     End Sub
 
     Private Sub MostraErrore(ByVal ex As Exception, ByVal metodo As MethodBase)

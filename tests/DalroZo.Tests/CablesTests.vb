@@ -269,13 +269,15 @@ Public Class CablesTests
         Dim p As New Project()
         Click(p.Main.RibbonButton35)
         Dim c = OpenForm(Of DalroZo.PRJ_Capitoli_CAVI)()
-        c.BindingNavigatorAddNewItem.PerformClick()
-        For Each colonna As DataGridViewColumn In c.DataGridView1.Columns
-            If colonna.DataPropertyName = "CAPITOLO" Then c.DataGridView1(colonna.Index, 0).Value = 3
-            If colonna.DataPropertyName = "QUADRO" Then c.DataGridView1(colonna.Index, 0).Value = "Q1"
+        For Each capitolo In {"1|Q1", "2|Q2"}
+            c.BindingNavigatorAddNewItem.PerformClick()
+            Type(c.C1TrueDBGrid1, c.C1TrueDBGrid1.Row, "QUADRO", capitolo.Split("|"c)(1))
+            Type(c.C1TrueDBGrid1, c.C1TrueDBGrid1.Row, "CAPITOLO", capitolo.Split("|"c)(0))
         Next
         c.ToolStripButton1.PerformClick()
-        Assert.Equal({"3|Q1"}, p.Sql("SELECT CAPITOLO, QUADRO FROM CAPITOLI_TABELLA_CAVI"))
+        Assert.Equal({"1|Q1", "2|Q2"}, p.Sql("SELECT CAPITOLO, QUADRO FROM CAPITOLI_TABELLA_CAVI ORDER BY CAPITOLO"))
+        Assert.Equal({"Q1", "Q2"}, Values(c.C1TrueDBGrid1, "QUADRO"))
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>
