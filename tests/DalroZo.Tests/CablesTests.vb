@@ -79,10 +79,18 @@ Public Class CablesTests
         f.ToolStripButton1.PerformClick()
         Assert.Equal({"B|3G2.5"}, p.Sql("SELECT REVISIONE_CAVO, SEZIONE_CAVO FROM TABELLA_CAVI WHERE CAVO = 'C.EVO-W2000'"))
 
+        ' A cable typed on the add-new row, saved, then edited and saved again.
+        Press(f.C1TrueDBGrid1, Keys.Down)
+        Type(f.C1TrueDBGrid1, 1, "CAVO", "C.EVO-W2001")
+        f.ToolStripButton1.PerformClick()
+        Type(f.C1TrueDBGrid1, 1, "SEZIONE_CAVO", "1x6")
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal({"B|1x6"}, p.Sql("SELECT REVISIONE_CAVO, SEZIONE_CAVO FROM TABELLA_CAVI WHERE CAVO = 'C.EVO-W2001'"))
+
         Answer = DialogResult.Yes
         f.BindingNavigatorDeleteItem.PerformClick()
-        Assert.Empty(p.Sql("SELECT ID FROM TABELLA_CAVI WHERE CAVO = 'C.EVO-W2000'"))
-        Assert.Equal(2, p.Sql("SELECT ID FROM TABELLA_CAVI").Count)
+        Assert.Empty(p.Sql("SELECT ID FROM TABELLA_CAVI WHERE CAVO = 'C.EVO-W2001'"))
+        Assert.Equal(3, p.Sql("SELECT ID FROM TABELLA_CAVI").Count)
         Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
     End Sub
 
@@ -97,6 +105,13 @@ Public Class CablesTests
         Type(f.C1TrueDBGrid2, 2, "PARTENZA_CONNESSIONE", "PE")
         f.ToolStripButton1.PerformClick()
         Assert.Equal({"A|1|11", "B|2|13", "B|PE|"}, p.Sql("SELECT REVISIONE_CONNESSIONE, PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE FROM TABELLA_INTERCONNESSIONI WHERE CAVO = 'Q1-W1001' ORDER BY ID"))
+        ' The row just saved is edited again; the add-new row, left blank, is not saved.
+        Messages.Clear()
+        Type(f.C1TrueDBGrid2, 2, "ARRIVO_CONNESSIONE", "14")
+        Press(f.C1TrueDBGrid2, Keys.Down, 2, "PARTENZA_CONNESSIONE")
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal({"A|1|11", "B|2|13", "B|PE|14"}, p.Sql("SELECT REVISIONE_CONNESSIONE, PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE FROM TABELLA_INTERCONNESSIONI ORDER BY ID"))
+        Assert.Empty(Messages)
 
         f.BindingNavigatorMoveNextItem.PerformClick()
         Assert.Equal("Q1-W1002", f.RibbonButton4.Text)
@@ -104,6 +119,19 @@ Public Class CablesTests
         Type(f.C1TrueDBGrid2, 0, "PARTENZA_CONNESSIONE", "1")
         Press(f.C1TrueDBGrid2, Keys.Down)
         Assert.Contains(Messages, Function(m) m.Contains("double interconnection present FROM terminal") AndAlso m.Contains("Q1-W1001"))
+    End Sub
+
+    <Fact>
+    Public Sub Exp_Int_and_Imp_Int_copy_the_interconnections_onto_a_cable_without_any()
+        Dim p As New Project()
+        Dim f = Open(p)
+        f.ToolStripButton4.PerformClick()
+        Click(f.RibbonButton18)
+        f.BindingNavigatorMoveNextItem.PerformClick()
+        Click(f.RibbonButton19)
+        Assert.Equal({"1|11", "2|12"}, p.Sql("SELECT PARTENZA_CONNESSIONE, ARRIVO_CONNESSIONE FROM TABELLA_INTERCONNESSIONI WHERE CAVO = 'Q1-W1002' AND PARTENZA_CONNESSIONE <> '' ORDER BY ID"))
+        Assert.False(Settings.Funzione_Importazione_Connessioni_ATTIVA)
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
     End Sub
 
     <Fact>
@@ -241,13 +269,15 @@ Public Class CablesTests
         Dim p As New Project()
         Click(p.Main.RibbonButton35)
         Dim c = OpenForm(Of DalroZo.PRJ_Capitoli_CAVI)()
-        c.BindingNavigatorAddNewItem.PerformClick()
-        For Each colonna As DataGridViewColumn In c.DataGridView1.Columns
-            If colonna.DataPropertyName = "CAPITOLO" Then c.DataGridView1(colonna.Index, 0).Value = 3
-            If colonna.DataPropertyName = "QUADRO" Then c.DataGridView1(colonna.Index, 0).Value = "Q1"
+        For Each capitolo In {"1|Q1", "2|Q2"}
+            c.BindingNavigatorAddNewItem.PerformClick()
+            Type(c.C1TrueDBGrid1, c.C1TrueDBGrid1.Row, "QUADRO", capitolo.Split("|"c)(1))
+            Type(c.C1TrueDBGrid1, c.C1TrueDBGrid1.Row, "CAPITOLO", capitolo.Split("|"c)(0))
         Next
         c.ToolStripButton1.PerformClick()
-        Assert.Equal({"3|Q1"}, p.Sql("SELECT CAPITOLO, QUADRO FROM CAPITOLI_TABELLA_CAVI"))
+        Assert.Equal({"1|Q1", "2|Q2"}, p.Sql("SELECT CAPITOLO, QUADRO FROM CAPITOLI_TABELLA_CAVI ORDER BY CAPITOLO"))
+        Assert.Equal({"Q1", "Q2"}, Values(c.C1TrueDBGrid1, "QUADRO"))
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>
