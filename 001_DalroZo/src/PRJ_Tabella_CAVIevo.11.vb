@@ -41,13 +41,14 @@ Partial Public Class PRJ_Tabella_CAVIevo
         End Try
     End Sub
 
-    ''' <summary>Fills the interconnections (always those of one cable) for the lower grid.</summary>
-    Public Sub Load_DataBASE_TI(ByVal QRY_STRING As String)
+    ''' <summary>Fills the interconnections (always those of one cable) for the lower grid; CAVO is the value of the query's "?", if it has one.</summary>
+    Public Sub Load_DataBASE_TI(ByVal QRY_STRING As String, Optional ByVal CAVO As String = Nothing)
         Try
             TORMEDOR_connection_db2 = New OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             TORMEDOR_connection_db2.Open()
             TORMEDOR_dataset_db2 = New DataSet
             TORMEDOR_dataadapter_db2 = New OleDb.OleDbDataAdapter(QRY_STRING, TORMEDOR_connection_db2)
+            If CAVO IsNot Nothing Then TORMEDOR_dataadapter_db2.SelectCommand.Parameters.AddWithValue("?", CAVO)
             TORMEDOR_builder_db2 = New OleDb.OleDbCommandBuilder(TORMEDOR_dataadapter_db2)
             TORMEDOR_dataadapter_db2.Fill(TORMEDOR_dataset_db2, "TABELLA_INTERCONNESSIONI")
 
@@ -103,7 +104,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 TORMEDOR_dataadapter_db2.UpdateCommand = TORMEDOR_builder_db2.GetUpdateCommand
                 ' The rows just inserted take their ID from the database: the saved rows are shown, on the same row.
                 Dim riga As Integer = C1TrueDBGrid2.Row
-                Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(My.Settings.USER_CABLE, "'", "''") & "' ORDER BY ID ")
+                Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE ? ORDER BY ID ", My.Settings.USER_CABLE)
                 C1TrueDBGrid2.Row = riga
             End If
         Catch ex As Exception
