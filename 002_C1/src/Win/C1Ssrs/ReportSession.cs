@@ -60,16 +60,21 @@ namespace C1.Win.C1Ssrs
                 // dispose already done
                 if (this._reportExecutionFactory == null)
                     return new ChannelWrapper<ReportExecutionServiceSoapChannel>(null); // invalid channel
-                // create actual channel; a factory disposed by an aborted channel (Mono) is made again
-                try
-                {
-                    return new ChannelWrapper<ReportExecutionServiceSoapChannel>(this._reportExecutionFactory.CreateChannel());
-                }
-                catch (ObjectDisposedException)
-                {
-                    this.SetConnectionOptions(this.ReportServer, this.ConnectionOptions);
-                    return new ChannelWrapper<ReportExecutionServiceSoapChannel>(this._reportExecutionFactory.CreateChannel());
-                }
+                // create actual channel
+                return new ChannelWrapper<ReportExecutionServiceSoapChannel>(CreateChannel(() => this._reportExecutionFactory));
+            }
+        }
+        /// <summary>A channel of the factory; a factory disposed by an aborted channel (Mono) is made again.</summary>
+        T CreateChannel<T>(Func<ChannelFactory<T>> factory)
+        {
+            try
+            {
+                return factory().CreateChannel();
+            }
+            catch (ObjectDisposedException)
+            {
+                this.SetConnectionOptions(this.ReportServer, this.ConnectionOptions);
+                return factory().CreateChannel();
             }
         }
         ChannelWrapper<ReportingService2005SoapChannel> CreateReportingService()
@@ -79,16 +84,8 @@ namespace C1.Win.C1Ssrs
                 // dispose already done
                 if (this._reportingServiceFactory == null)
                     return new ChannelWrapper<ReportingService2005SoapChannel>(null); // invalid channel
-                // create actual channel; a factory disposed by an aborted channel (Mono) is made again
-                try
-                {
-                    return new ChannelWrapper<ReportingService2005SoapChannel>(this._reportingServiceFactory.CreateChannel());
-                }
-                catch (ObjectDisposedException)
-                {
-                    this.SetConnectionOptions(this.ReportServer, this.ConnectionOptions);
-                    return new ChannelWrapper<ReportingService2005SoapChannel>(this._reportingServiceFactory.CreateChannel());
-                }
+                // create actual channel
+                return new ChannelWrapper<ReportingService2005SoapChannel>(CreateChannel(() => this._reportingServiceFactory));
             }
         }
 
