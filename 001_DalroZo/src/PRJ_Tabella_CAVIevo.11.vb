@@ -233,7 +233,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
         Try
             Update_DataBASE_TI()
             Aggiorna_Riferimenti_Cavi()
-            Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(My.Settings.USER_CABLE, "'", "''") & "' ORDER BY ID ")
+            Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE ? ORDER BY ID ", My.Settings.USER_CABLE)
             Load_DataBASE_WIRE()
             ' With "QR Code always Active" the QR code follows the current cable.
             If QRCodeAlwaysActiveToolStripMenuItem.Checked Then RibbonButton31_Click(Me, EventArgs.Empty)
