@@ -54,6 +54,9 @@ Public Class PRJ_Import_EPLAN
         End Try
     End Sub
 
+    ''' <summary>The cables that the import of Button2 really inserts (an existing cable is refused and not counted).</summary>
+    Private numero_CAVI As Integer
+
     ''' <summary>
     ''' Imports the chosen EPLAN export, read line by line. Each line is one wire: cable designation;
     ''' from terminal; to terminal (";"-separated, further columns ignored), e.g.
@@ -63,9 +66,6 @@ Public Class PRJ_Import_EPLAN
     ''' project. Log #2 gets every processing step, log #3 the records and the lines not imported; #3 is then
     ''' shown in TextBox3.
     ''' </summary>
-    ''' <summary>The cables that the import of Button2 really inserts (an existing cable is refused and not counted).</summary>
-    Private numero_CAVI As Integer
-
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
             If TextBox1.Text = "" OrElse Not File.Exists(TextBox1.Text) Then MsgBox("Select an Eplan file db to continue ...", MsgBoxStyle.Exclamation, "Pelrerio Info") : Exit Sub
