@@ -364,7 +364,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
     '    DOWNLOAD DATABASE DATA FROM THE WEB
     '-------------------------------------------------------------------------------------------------------------------------
     Private Sub ImportDataFromWEBToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportDataFromWEBToolStripMenuItem.Click
-        MsgBox("This function is not part of this version of DalroZo ...", MsgBoxStyle.Information, "Pelrerio Info")
+
     End Sub
 
 #End Region

@@ -176,8 +176,6 @@ Public Class WorkProgressTests
         Assert.Equal({";C1;1;A;X1;Y1;n", ";C1;2;;;;"}, csv("TI").Where(Function(l) l.StartsWith(";C1;")))
         Assert.Equal({";A;C1;A;T-0001-A;P100;12;;;;"}, csv("TP"))
 
-        wp.ImportDataFromWEBToolStripMenuItem.PerformClick()
-        Assert.Contains(Messages, Function(m) m.Contains("not part of this version"))
         Dim txt = Path.Combine(p.Folder, "dump.txt")
         Dim campi = Enumerable.Repeat("", 30).ToArray()
         campi(3) = "C2" : campi(16) = "7" : campi(20) = "1" : campi(21) = "ok" : campi(22) = "0"
