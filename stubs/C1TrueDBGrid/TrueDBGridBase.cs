@@ -552,7 +552,11 @@ namespace C1.Win.C1TrueDBGrid
             var args = new CancelEventArgs();
             BeforeInsert?.Invoke(this, args);
             if (args.Cancel) return;
-            // The add-new row is shown; the list gets a row once something is written in it.
+            // The row left ends its edit first (a new row, once kept, moves in the list), then the add-new row is shown;
+            // the list gets a row once something is written in it.
+            var left = currentItem;
+            currentItem = null;
+            if (left != null) LeaveRow(left);
             newRowPending = true;
             Reload();
             e.Handled = true;
