@@ -193,6 +193,8 @@ Partial Public Class MDIParent1
             While My.Settings.Recent_PROJECTS.Count > 4
                 My.Settings.Recent_PROJECTS.RemoveAt(4)
             End While
+            ' Assigned again, so that Save writes the list changed in place (Mono writes an unassigned setting as its default).
+            My.Settings.Recent_PROJECTS = My.Settings.Recent_PROJECTS
         End If
         Dim voci() As C1.Win.C1Ribbon.RibbonButton = {RibbonButton63, RibbonButton64, RibbonButton65, RibbonButton66}
         For i As Integer = 0 To voci.Length - 1

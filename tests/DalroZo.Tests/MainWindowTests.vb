@@ -31,10 +31,14 @@ Public Class MainWindowTests
         Assert.Equal("A", p.Main.ToolStripStatusLabel6.Text)
         Assert.Equal("**", p.Main.ToolStripStatusLabel8.Text)
 
-        Click(p.Main.RibbonButton67)
-        Click(p.Main.RibbonButton8)
+        ' Exit, then the next start (Reload reads the settings as a restart does) reopens the project.
+        Click(p.Main.RibbonButton9)
+        Settings.Reload()
+        Dim main = DalroZo.My.MyProject.Forms.MDIParent1
+        main.Show()
+        Assert.Equal("Plant", main.RibbonButton63.Text)
+        Click(main.RibbonButton8)
         Assert.Equal("Plant", Settings.ProjectNAME)
-        Assert.Equal("Plant", p.Main.RibbonButton63.Text)
         Assert.Single(Settings.Recent_PROJECTS.Cast(Of String), Function(r) r.Contains(p.Folder))
     End Sub
 
