@@ -40,6 +40,9 @@ Public Class PRJ_Capitoli_CAVI
             If Not IsNothing(BGA_dataset.GetChanges()) Then
                 BGA_dataadapter.AcceptChangesDuringUpdate = True
                 BGA_dataadapter.Update(BGA_dataset, "CAPITOLI_TABELLA_CAVI")
+                ' The saved rows are shown again (a chapter just added takes its ID), so a later edit of them saves.
+                BGA_dataset.Tables("CAPITOLI_TABELLA_CAVI").Clear()
+                BGA_dataadapter.Fill(BGA_dataset, "CAPITOLI_TABELLA_CAVI")
             End If
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod())

@@ -52,6 +52,9 @@ Public Class PRJ_Tabella_SEMPLICE
             Me.Cursor = Cursors.WaitCursor
             BindingSource1.EndEdit()
             If Not IsNothing(BGA_dataset.GetChanges) Then BGA_dataadapter.Update(BGA_dataset, TABELLA)
+            ' The saved rows are shown again (a row just added takes its ID), so a later edit of them saves.
+            BGA_dataset.Tables(TABELLA).Clear()
+            BGA_dataadapter.Fill(BGA_dataset, TABELLA)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Errore(ex, New StackFrame().GetMethod().Name)

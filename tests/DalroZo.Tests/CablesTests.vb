@@ -119,6 +119,10 @@ Public Class CablesTests
         Type(f.C1TrueDBGrid2, 0, "PARTENZA_CONNESSIONE", "1")
         Press(f.C1TrueDBGrid2, Keys.Down)
         Assert.Contains(Messages, Function(m) m.Contains("double interconnection present FROM terminal") AndAlso m.Contains("Q1-W1001"))
+        ' Down after the row just typed shows the add-new row below it: both rows are kept.
+        Type(f.C1TrueDBGrid2, 1, "PARTENZA_CONNESSIONE", "22")
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal({"1", "22"}, p.Sql("SELECT PARTENZA_CONNESSIONE FROM TABELLA_INTERCONNESSIONI WHERE CAVO = 'Q1-W1002' ORDER BY ID"))
     End Sub
 
     <Fact>
@@ -277,6 +281,10 @@ Public Class CablesTests
         c.ToolStripButton1.PerformClick()
         Assert.Equal({"1|Q1", "2|Q2"}, p.Sql("SELECT CAPITOLO, QUADRO FROM CAPITOLI_TABELLA_CAVI ORDER BY CAPITOLO"))
         Assert.Equal({"Q1", "Q2"}, Values(c.C1TrueDBGrid1, "QUADRO"))
+        ' A chapter added and saved in this window is edited and saved again.
+        Type(c.C1TrueDBGrid1, 0, "QUADRO", "Q1b")
+        c.ToolStripButton1.PerformClick()
+        Assert.Equal({"1|Q1b", "2|Q2"}, p.Sql("SELECT CAPITOLO, QUADRO FROM CAPITOLI_TABELLA_CAVI ORDER BY CAPITOLO"))
         Assert.Empty(Messages)
     End Sub
 

@@ -295,12 +295,22 @@ Public Class WorkProgressTests
         Assert.Equal("Plant Unit", pu.Text)
         Assert.Equal({"U1", "U9"}, Colonna(pu.C1TrueDBGrid1, "PU"))
         Scrivi(pu.C1TrueDBGrid1, 0, "PU_DESCRIZIONE", "Unit one")
-        pu.C1TrueDBGrid1(2, "REVISIONE_PU") = "A"
-        pu.C1TrueDBGrid1(2, "PU") = "U2"
+        ' Rows typed one after another, Down after each.
+        pu.C1TrueDBGrid1.Row = 1
+        For Each unita In {"U2", "U3"}
+            Tasto(pu.C1TrueDBGrid1, Keys.Down)
+            Catalogues.Scrivi(pu.C1TrueDBGrid1, "REVISIONE_PU", "A")
+            Catalogues.Scrivi(pu.C1TrueDBGrid1, "PU", unita)
+        Next
+        Tasto(pu.C1TrueDBGrid1, Keys.Down)
         pu.C1TrueDBGrid1.Row = 1
         pu.C1TrueDBGrid1.Delete()
         pu.ToolStripButton1.PerformClick()
-        Assert.Equal({"U1|Unit one", "U2|"}, p.Sql("SELECT PU, PU_DESCRIZIONE FROM TABELLA_PLANT_UNIT ORDER BY PU"))
+        ' A row added and saved in this window is edited and saved again.
+        pu.C1TrueDBGrid1.Row = 1
+        Catalogues.Scrivi(pu.C1TrueDBGrid1, "PU_DESCRIZIONE", "Unit two")
+        pu.ToolStripButton1.PerformClick()
+        Assert.Equal({"U1|Unit one", "U2|Unit two", "U3|"}, p.Sql("SELECT PU, PU_DESCRIZIONE FROM TABELLA_PLANT_UNIT ORDER BY PU"))
         pu.Close()
 
         Click(p.Main.RibbonButton21)
