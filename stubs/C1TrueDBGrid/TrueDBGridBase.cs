@@ -638,7 +638,8 @@ namespace C1.Win.C1TrueDBGrid
 
         /// <summary>
         /// BeforeUpdate may cancel the row's edit (a new row is then dropped); a kept new row raises AfterInsert. Both
-        /// happen once the cursor move is done: the handlers may save and reload the list.
+        /// happen once the cursor move is done (Down onto the add-new row: BeforeUpdate before it is shown): the handlers
+        /// may save and reload the list.
         /// </summary>
         private void LeaveRow(object item)
         {
