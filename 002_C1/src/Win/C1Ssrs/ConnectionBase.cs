@@ -50,13 +50,16 @@ namespace C1.Win.C1Ssrs
 		}
 
 		/// <summary>
-		/// Every exchange uses TransportCredentialOnly, so credentials travel over plain HTTP
-		/// unless the server address itself is HTTPS.
+		/// HTTP addresses use TransportCredentialOnly, so credentials travel over plain HTTP;
+		/// HTTPS addresses use Transport security.
 		/// </summary>
 		internal Binding CreateBinding()
 		{
 			BasicHttpBinding binding = new BasicHttpBinding();
-			binding.Security.Mode = BasicHttpSecurityMode.TransportCredentialOnly;
+			if (_reportServer != null && _reportServer.Trim().StartsWith(Uri.UriSchemeHttps + ":", StringComparison.OrdinalIgnoreCase))
+				binding.Security.Mode = BasicHttpSecurityMode.Transport;
+			else
+				binding.Security.Mode = BasicHttpSecurityMode.TransportCredentialOnly;
 			switch (_connectionOptions.AuthenticationType)
 			{
 			case AuthenticationType.Basic:
