@@ -39,7 +39,8 @@ namespace C1.Win.C1Ssrs
 
 		~ReaderBase()
 		{
-			Dispose();
+			// The stream belongs to the caller; only the reference to the reader is dropped here.
+			m_Br = null;
 		}
 		#endregion
 
