@@ -169,6 +169,10 @@ namespace C1.Tests
 				Assert.Equal("/Sales/Order Detail", target.ReportPath);
 				Assert.NotEqual(session.ExecutionID, target.ExecutionID);
 				Assert.Equal(new[] { "Order 2 of Contoso", "Page 1 of 1" }, PageTexts(target, 0));
+
+				// Customer, the hidden parameter with no prompt, stays out of the list after new values too.
+				target.ApplyParameterValues(new[] { Value("Order", "3") }, None);
+				Assert.Equal(new[] { "Order" }, target.Parameters.Select(p => p.Name));
 			}
 		}
 

@@ -479,9 +479,9 @@ namespace C1.Win.C1Ssrs
                     throw;
                 }
             }
-            // Replaces the list with the server's full parameter set from the execution info,
-            // without the prompt filter Open applies.
-            _parameters = parameters;
+            // Replaces the list with the server's parameter set from the execution info,
+            // with the same prompt filter Open applies.
+            _parameters = parameters == null ? null : parameters.Where(p => !string.IsNullOrEmpty(p.Prompt)).ToList();
         }
         /// <summary>
         /// Gets content of report as bytearray.
