@@ -33,12 +33,12 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
 				PageLayoutStart.RecType = type;
 				PageLayoutStart.ReadRec(rr);
 				Children.Add(PageLayoutStart);
+				type = rr.ReadByte();
 			}
 			// Sections repeat until a byte that is not a section; that byte is kept in type and
 			// checked by the steps below.
 			while (!rr.Eof)
 			{
-				type = rr.ReadByte();
 				if (type == c_Section)
 				{
 					Section sec = new Section();
@@ -46,6 +46,7 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
 					sec.ReadRec(rr);
 					Sections.Add(sec);
 					Children.Add(sec);
+					type = rr.ReadByte();
 				}
 				else
 				{
