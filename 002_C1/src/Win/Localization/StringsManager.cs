@@ -87,7 +87,7 @@ namespace C1.Win.Localization
 
             foreach (Type classType in types)
             {
-                if (classType.IsClass && classType.Name == c_StringsClassName)
+                if (classType != null && classType.IsClass && classType.Name == c_StringsClassName)
                 {
                     s_ResourceManagerPI = classType.GetProperty(c_ResourceManagerPropertyName,
                         BindingFlags.Static | BindingFlags.Public);
