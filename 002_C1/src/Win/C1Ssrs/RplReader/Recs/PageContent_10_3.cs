@@ -16,7 +16,7 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
 			ChildTable.Add(PageContent_10_3.c_BodyAreaElement, delegate() { return new BodyAreaElement(); }, null);
 			ChildTable.Add(PageContent_10_3.c_Page, delegate() { return new Page(); }, null);
 			// Type 16 is a Measurements record, the same code the other readers use for it.
-			ChildTable.Add(16, delegate() { return new Measurements(); }, null);
+			ChildTable.Add(c_Measurements, delegate() { return new Measurements(); }, null);
 		}
 
 		protected override RecTable Table

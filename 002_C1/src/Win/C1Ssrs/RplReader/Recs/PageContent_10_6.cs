@@ -55,12 +55,12 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
 			}
 			// Measurements may come straight as type 16 or behind a 0xff terminator; after 0xff
 			// anything but 16 is a parse error.
-			if (type == 0xff || type == 16)
+			if (type == 0xff || type == c_Measurements)
 			{
 				if (type == 0xff)
 				{
 					type = rr.ReadByte();
-					if (type != 16)
+					if (type != c_Measurements)
 					{
 						throw new RplParsingException();
 					}
@@ -81,7 +81,7 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
 			}
 			// Only 0xfe may start the end record; any other leftover byte means the stream is out
 			// of step.
-			if (type != 0xfe)
+			if (type != c_ReportElementEnd)
 			{
 				throw new RplParsingException();
 			}

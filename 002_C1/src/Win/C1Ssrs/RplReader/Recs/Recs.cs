@@ -603,7 +603,7 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
             ChildTable.Add(ReportItem.m_Table);
             ChildTable.Add(15, () => new SubReportProperties(), null);
             ChildTable.Add(c_BodyElement, () => new BodyElement(), null);
-            ChildTable.Add(16, () => new Measurements(), null);
+            ChildTable.Add(c_Measurements, () => new Measurements(), null);
         }
         #endregion
 

@@ -313,7 +313,7 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
 			ChildTable.Add(14, delegate() { return new GaugePanel(); }, null);
 			ChildTable.Add(12, delegate() { return new SubReport(); }, null);
 			ChildTable.Add(13, delegate() { return new Tablix(); }, null);
-			ChildTable.Add(16, delegate() { return new Measurements(); }, null);
+			ChildTable.Add(c_Measurements, delegate() { return new Measurements(); }, null);
 		}
 
 		protected override RecTable Table

@@ -48,16 +48,16 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
         {
             m_Table = new RecTable();
 
-            m_Table.Add(0x08, () => { return new Line(); }, null);
-            m_Table.Add(0x09, () => { return new Image(); }, null);
-            m_Table.Add(0x0a, () => { return new Rectangle(); }, null);
-            m_Table.Add(0x07, () => { return new RichTextBox(); }, null);
-            m_Table.Add(0x0b, () => { return new NotSupportedRec(); }, null);
-            m_Table.Add(0x15, () => { return new NotSupportedRec(); }, null);
-            m_Table.Add(0x0e, () => { return new NotSupportedRec(); }, null);
-            m_Table.Add(0x0c, () => { return new NotSupportedRec(); }, null);
-            m_Table.Add(0x0d, () => { return new NotSupportedRec(); }, null);
-            m_Table.Add(0x10, () => { return new Measurements(); }, null);
+            m_Table.Add(c_Line, () => { return new Line(); }, null);
+            m_Table.Add(c_Image, () => { return new Image(); }, null);
+            m_Table.Add(c_Rectangle, () => { return new Rectangle(); }, null);
+            m_Table.Add(c_RichTextBox, () => { return new RichTextBox(); }, null);
+            m_Table.Add(c_Chart, () => { return new NotSupportedRec(); }, null);
+            m_Table.Add(c_Map, () => { return new NotSupportedRec(); }, null);
+            m_Table.Add(c_GaugePanel, () => { return new NotSupportedRec(); }, null);
+            m_Table.Add(c_SubReport, () => { return new NotSupportedRec(); }, null);
+            m_Table.Add(c_Tablix, () => { return new NotSupportedRec(); }, null);
+            m_Table.Add(c_Measurements, () => { return new Measurements(); }, null);
         }
 
         public SectionElementProperties GetProperties()
@@ -104,7 +104,7 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
             ChildTable = new RecTable();
 
             ChildTable.Add(c_BodyElement, () => { return new BodyElement(); }, null);
-            ChildTable.Add(0x10, () => { return new Measurements(); }, null);
+            ChildTable.Add(c_Measurements, () => { return new Measurements(); }, null);
         }
     }
 
@@ -334,7 +334,7 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
             ChildTable.Add(c_BodyAreaElement, () => { return new BodyAreaElement(); }, null);
             ChildTable.Add(c_PageFooterElement, () => { return new PageFooterElement(); }, null);
             ChildTable.Add(c_PageHeaderElement, () => { return new PageHeaderElement(); }, null);
-            ChildTable.Add(0x10, () => { return new Measurements(); }, null);
+            ChildTable.Add(c_Measurements, () => { return new Measurements(); }, null);
             ChildTable.Add(c_Section, () => { return new Section(); }, null);
         }
 
@@ -354,7 +354,7 @@ namespace C1.Win.C1Ssrs.RplReader.Recs
                 if (rt == 0xff)
                 {
                     rt = rr.ReadByte();
-                    if (rt != 0x10)
+                    if (rt != c_Measurements)
                     {
                         throw new RplParsingException();
                     }
