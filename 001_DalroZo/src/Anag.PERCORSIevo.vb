@@ -56,15 +56,18 @@ Public Class Anag_PERCORSIevo
 
             BGA_connection = New OleDb.OleDbConnection(My.Settings.BGA_ANAG_strConn)
             BGA_connection.Open()
-            BGA_dataset = New DataSet
-            BGA_dataadapter = New OleDbDataAdapter(strSql, BGA_connection)
+            Dim new_dataset As New DataSet
+            Dim new_dataadapter As New OleDbDataAdapter(strSql, BGA_connection)
             ' The builder can only generate update, insert and delete commands when the query
             ' reads one table that returns a primary key or unique column. Every query passed here
             ' selects * from ANAGRAFICA_PERCORSI.
-            BGA_builder = New OleDbCommandBuilder(BGA_dataadapter)
+            Dim new_builder As New OleDbCommandBuilder(new_dataadapter)
             ' The table name must match the DataMember below and the name used by every Update
             ' call.
-            BGA_dataadapter.Fill(BGA_dataset, "ANAGRAFICA_PERCORSI")
+            new_dataadapter.Fill(new_dataset, "ANAGRAFICA_PERCORSI")
+            BGA_dataset = new_dataset
+            BGA_dataadapter = new_dataadapter
+            BGA_builder = new_builder
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "ANAGRAFICA_PERCORSI"
             C1TrueDBGrid1.DataSource = BindingSource1
@@ -86,6 +89,8 @@ Public Class Anag_PERCORSIevo
             Clipboard.Clear()
             Clipboard.SetText(EventError)
 
+        Finally
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
 
         End Try
 
@@ -589,7 +594,8 @@ Public Class Anag_PERCORSIevo
 
             Dim BGA_Query_temp As String
 
-            ' Reloads the whole table ordered by ID. No save prompt is shown first.
+            ' Reloads the whole table ordered by ID, after offering to save pending edits.
+            Verifica_Modifiche_DataBASE()
             BGA_Query_temp = "Select * From ANAGRAFICA_PERCORSI ORDER BY ID"
             Load_DataBASE(BGA_Query_temp)
 
@@ -939,7 +945,7 @@ Public Class Anag_PERCORSIevo
                 Dim i As Integer
                 ' Each row is saved to the database right after it is deleted. If an error stops
                 ' the loop, the rows already processed stay deleted.
-                For i = -1 To C1TrueDBGrid1.Splits(0).Rows.Count - 2 Step 1
+                For i = C1TrueDBGrid1.Splits(0).Rows.Count - 1 To 0 Step -1
                     REM From the current line 
                     C1TrueDBGrid1.Row = i
                     REM Delete the current row
@@ -1004,6 +1010,7 @@ Public Class Anag_PERCORSIevo
             REM
             Dim BGA_Query_temp As String
             REM
+            Verifica_Modifiche_DataBASE()
             BGA_Query_temp = "Select * From " & "ANAGRAFICA_PERCORSI" & " WHERE GRUPPO_PERCORSO LIKE '" & Replace(C1TrueDBGrid1.Columns("GRUPPO_PERCORSO").Value.ToString, "'", "''") & "' ORDER BY ID"
             Load_DataBASE(BGA_Query_temp)
             REM
@@ -1063,8 +1070,11 @@ rem -----------------------------------------------------------------
             BGNK_PROJECT_connection.Open()
             BGNK_PROJECT_dataset = New DataSet
             Dim BGNK_PROJECT_dataadapter As New OleDbDataAdapter(BGA_Query_temp, BGNK_PROJECT_connection)
-            BGNK_PROJECT_dataadapter.Fill(BGNK_PROJECT_dataset, "ANAGRAFICA_PERCORSI")
-            BGNK_PROJECT_connection.Close()
+            Try
+                BGNK_PROJECT_dataadapter.Fill(BGNK_PROJECT_dataset, "ANAGRAFICA_PERCORSI")
+            Finally
+                BGNK_PROJECT_connection.Close()
+            End Try
 
             ' Count - 1, so -1 means the project has no rows for this group.
             Dim KKK As Integer = BGNK_PROJECT_dataset.Tables("ANAGRAFICA_PERCORSI").Rows.Count - 1
@@ -1092,8 +1102,11 @@ rem nel caso lo voglia fare per accodarlo senza sovrascriverlo
             MAG_command = New OleDbCommand(MAG_Stringa, MAG_connection)
             ' The insert runs on the source connection, and Access writes the rows into the
             ' external project file named in the statement.
-            MAG_command.ExecuteNonQuery()
-            MAG_connection.Close()
+            Try
+                MAG_command.ExecuteNonQuery()
+            Finally
+                MAG_connection.Close()
+            End Try
 
             MsgBox("Group Successfully exported to the database project ... ", vbInformation + vbOKOnly, "Pelrerio Info")
 
