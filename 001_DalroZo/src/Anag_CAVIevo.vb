@@ -21,17 +21,19 @@ Public Class Anag_CAVIevo
 
             BGA_connection = New OleDbConnection(My.Settings.BGA_ANAG_strConn)
             BGA_connection.Open()
-            ' The dataset and adapter are replaced before Fill. If Fill throws, these fields
-            ' already hold the new, empty objects while the grid stays bound to the previous
-            ' dataset.
-            BGA_dataset = New DataSet()
+            ' The dataset and adapter are built in locals and stored in the fields only after Fill
+            ' succeeds. If Fill throws, the fields still match the dataset the grid is bound to.
+            Dim newDataset As DataSet = New DataSet()
             ' The command builder derives INSERT, UPDATE and DELETE from this SELECT. The query
             ' must therefore read a single table whose key column is included, or saving fails.
-            BGA_dataadapter = New OleDbDataAdapter(DBSQL, BGA_connection)
-            BGA_builder = New OleDbCommandBuilder(BGA_dataadapter)
+            Dim newAdapter As OleDbDataAdapter = New OleDbDataAdapter(DBSQL, BGA_connection)
+            Dim newBuilder As OleDbCommandBuilder = New OleDbCommandBuilder(newAdapter)
             ' "ANAGRAFICA_CAVI" must match the DataMember below and the table name passed to every
             ' Update call.
-            BGA_dataadapter.Fill(BGA_dataset, "ANAGRAFICA_CAVI")
+            newAdapter.Fill(newDataset, "ANAGRAFICA_CAVI")
+            BGA_dataset = newDataset
+            BGA_dataadapter = newAdapter
+            BGA_builder = newBuilder
 
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "ANAGRAFICA_CAVI"
@@ -44,6 +46,7 @@ Public Class Anag_CAVIevo
             BGA_connection.Close()
 
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Me.Cursor = Cursors.Default
             Dim st As New StackFrame
             Dim sf As System.Reflection.MethodBase = st.GetMethod
@@ -533,6 +536,16 @@ Public Class Anag_CAVIevo
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            Dim st As New StackFrame
+            Dim sf As System.Reflection.MethodBase = st.GetMethod
+            Dim currentMethodName As String = sf.Name
+            Dim ErrResponse As Integer
+            Dim MsgTitle As String = "DalroZo error information ..."
+            Dim MsgText As String = ex.Message + vbCrLf + "(" + Me.Name + " - " + currentMethodName + ")"
+            ErrResponse = MsgBox(MsgText, MsgBoxStyle.Critical, MsgTitle)
+            Clipboard.Clear()
+            Clipboard.SetText(MsgText)
         End Try
     End Sub
     ' *************************************************************************************************************
@@ -827,7 +840,7 @@ Public Class Anag_CAVIevo
                     ' Each pass deletes the row under the cursor and saves at once through
                     ' SaveDBbutton_Click. Rows already removed stay removed in the database even
                     ' if a later pass fails. Rows.Count is read once, when the loop starts.
-                    C1TrueDBGrid1.Row = i - 1
+                    C1TrueDBGrid1.Row = 0
                     C1TrueDBGrid1.Delete()
                     SaveDBbutton_Click(sender, e)
                 Next i
@@ -929,9 +942,12 @@ Public Class Anag_CAVIevo
             Dim bgConnection As OleDbConnection = New OleDbConnection(strConn)
             bgConnection.Open()
             Dim bgDs As DataSet = New DataSet
-            Dim bgDataAdapter As OleDbDataAdapter = New OleDbDataAdapter(DBSQL, bgConnection)
-            bgDataAdapter.Fill(bgDs, "ANAGRAFICA_CAVI")
-            bgConnection.Close()  ' Close DB Connection here
+            Try
+                Dim bgDataAdapter As OleDbDataAdapter = New OleDbDataAdapter(DBSQL, bgConnection)
+                bgDataAdapter.Fill(bgDs, "ANAGRAFICA_CAVI")
+            Finally
+                bgConnection.Close()  ' Close DB Connection here
+            End Try
             ' Count - 1 is -1 only when the project has no row of this group. For example, 3
             ' matching rows give 2, and the export stops.
             Dim DBS_COUNT = bgDs.Tables("ANAGRAFICA_CAVI").Rows.Count - 1
@@ -949,9 +965,12 @@ Public Class Anag_CAVIevo
             Dim DBSQL2 As String = "INSERT INTO [" + My.Settings.ProjectNAME_FOLDER + "\" + My.Settings.ProjectNAME_ACCDB + ";pwd=" + "<PROJECT_DB_PASSWORD>" + "].ANAGRAFICA_CAVI( GRUPPO_CAVO, CODICE_CAVO, SEZIONE_CAVO, TIPO_CAVO, DIAMETRO_CAVO, CODICE_FILO, DESCRIZIONE_CAVO1, DESCRIZIONE_CAVO2, DESCRIZIONE_CAVO3, GRUPPO_PREFERITO, VOLTS_RATING, TEMP_C, COLOR_CODE, INSULATION, JACKET, WP_TIPO_CAVO, WP_TIPOLOGIA_CAVO, WP_GRUPPO_PER_SEZIONE, WP_FILI_CAVO ) SELECT ANAGRAFICA_CAVI.GRUPPO_CAVO, ANAGRAFICA_CAVI.CODICE_CAVO, ANAGRAFICA_CAVI.SEZIONE_CAVO, ANAGRAFICA_CAVI.TIPO_CAVO, ANAGRAFICA_CAVI.DIAMETRO_CAVO, ANAGRAFICA_CAVI.CODICE_FILO, ANAGRAFICA_CAVI.DESCRIZIONE_CAVO1, ANAGRAFICA_CAVI.DESCRIZIONE_CAVO2, ANAGRAFICA_CAVI.DESCRIZIONE_CAVO3 ,ANAGRAFICA_CAVI.GRUPPO_PREFERITO, ANAGRAFICA_CAVI.VOLTS_RATING, ANAGRAFICA_CAVI.TEMP_C, ANAGRAFICA_CAVI.COLOR_CODE, ANAGRAFICA_CAVI.INSULATION, ANAGRAFICA_CAVI.JACKET, ANAGRAFICA_CAVI.WP_TIPO_CAVO, ANAGRAFICA_CAVI.WP_TIPOLOGIA_CAVO, ANAGRAFICA_CAVI.WP_GRUPPO_PER_SEZIONE, ANAGRAFICA_CAVI.WP_FILI_CAVO FROM ANAGRAFICA_CAVI WHERE (((ANAGRAFICA_CAVI.GRUPPO_CAVO)='" + Replace(C1TrueDBGrid1.Columns("GRUPPO_CAVO").Value.ToString, "'", "''") + "'));"
             Dim CNcorrente2 As New OleDbConnection(strConn2)
             CNcorrente2.Open()
-            Dim CMDcorrente2 As New OleDbCommand(DBSQL2, CNcorrente2)
-            CMDcorrente2.ExecuteNonQuery()
-            CNcorrente2.Close()
+            Try
+                Dim CMDcorrente2 As New OleDbCommand(DBSQL2, CNcorrente2)
+                CMDcorrente2.ExecuteNonQuery()
+            Finally
+                CNcorrente2.Close()
+            End Try
 
             MsgBox("Group Successfully exported to the database project ... ", MsgBoxStyle.Information, "Pelrerio Info")
             ' Disabled after a successful copy, so the same group cannot be sent again until Sel.
