@@ -4,7 +4,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 Imports System.IO
 
 Public Class Anag_REPORT
-    Private Sub Anag_REPORT_GotFocus(sender As Object, e As System.EventArgs) Handles Me.GotFocus
+    Private Sub Anag_REPORT_FormClosed(sender As Object, e As System.EventArgs) Handles Me.FormClosed
         Try
             Call RegistrazioneEVENTO("CLOSE " & Me.Text)
         Catch ex As Exception
@@ -26,7 +26,7 @@ Public Class Anag_REPORT
             Me.Cursor = Cursors.WaitCursor
 
 
-            Dim cn As New OleDb.OleDbConnection(My.Settings.TORMEDOR_ANAG_strConn)
+            Using cn As New OleDb.OleDbConnection(My.Settings.TORMEDOR_ANAG_strConn)
 
             cn.Open()
 
@@ -81,6 +81,7 @@ Public Class Anag_REPORT
 
             Call RegistrazioneEVENTO("OPEN " & Me.Text)
             Me.Cursor = Cursors.Default
+            End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default ' ALT-31
             Clipboard.Clear()
