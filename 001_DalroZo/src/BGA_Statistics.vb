@@ -144,9 +144,8 @@ Public Class BGA_Statistics
                 Dim I As Integer
                 For I = 0 To Me.DataGridView1.Rows.Count - 1
                     BindingSource1.Position = I
-                    ' Writing the decrypted text marks the row as modified, so a later Save stores
-                    ' the decrypted text in the table. A null cell makes CStr throw, which ends
-                    ' the loop at that row.
+                    ' Writing the decrypted text marks the row as modified; Save puts such rows back
+                    ' to the stored text. A null cell makes CStr throw, which ends the loop at that row.
                     DataGridView1.CurrentRow.Cells("STATISTICS_INFO").Value = BGA_cry.BGA_Crypto.Decrypt(CStr(DataGridView1.CurrentRow.Cells("STATISTICS_INFO").Value), My.Settings.BGA_CryptoKEY)
                 Next
             End If
@@ -169,6 +168,11 @@ Public Class BGA_Statistics
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Try
             BindingSource1.EndEdit()
+            ' Rows changed only by Decrypt get their stored text back, so Save never writes the
+            ' decrypted text; deleted rows keep the stored text their DELETE compares with.
+            For Each BGA_row As DataRow In BGA_dataset.Tables("STATISTICS_USERS").Rows
+                If BGA_row.RowState = DataRowState.Modified AndAlso CStr(BGA_row("STATISTICS_INFO")) = BGA_cry.BGA_Crypto.Decrypt(CStr(BGA_row("STATISTICS_INFO", DataRowVersion.Original)), My.Settings.BGA_CryptoKEY) Then BGA_row.RejectChanges()
+            Next
             Dim BGA_builder As New OleDbCommandBuilder(BGA_dataadapter)
 
             ' GetChanges returns Nothing when no row was added, edited or deleted, so no database

@@ -86,6 +86,13 @@ Public Class ToolsTests
         Assert.DoesNotContain("Working AREA", CStr(cella.Value))
         f.Button1.PerformClick()
         Assert.Contains("| Working AREA: Import project | Working TIME minutes: ", CStr(cella.Value))
+        ' Save keeps the stored text encrypted, and a decrypted row can still be deleted.
+        f.Button2.PerformClick()
+        Assert.DoesNotContain("Working AREA", p.Sql("SELECT STATISTICS_INFO FROM STATISTICS_USERS")(0))
+        f.Button1.PerformClick()
+        f.BindingSource1.RemoveCurrent()
+        f.Button2.PerformClick()
+        Assert.Empty(p.Sql("SELECT STATISTICS_INFO FROM STATISTICS_USERS"))
     End Sub
 
     <Fact>
