@@ -2,6 +2,7 @@ Public Class Login
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
 
 Try
+            Dim login_OK As Boolean = False
             FileOpen(1, My.Application.Info.DirectoryPath & "\" & "User.lic", OpenMode.Input)
             While (Not EOF(1))
                 My.Settings.User_NAME = LineInput(1)
@@ -10,15 +11,21 @@ Try
                 My.Settings.User_PASS = BGA_cry.BGA_Crypto.Decrypt(My.Settings.User_PASS, My.Settings.BGA_CryptoKEY)
                 If User.Text = My.Settings.User_NAME And Pass.Text = My.Settings.User_PASS Then
                     FileClose()
+                    login_OK = True
                     MDIParent1.Show()
                     MDIParent1.ToolStripStatusLabel3.Text = My.Settings.User_NAME
                     Exit While
                 End If
             End While
             FileClose()
-            Me.Close()
+            If login_OK Then
+                Me.Close()
+            Else
+                MsgBox("User name or password not valid.", MsgBoxStyle.Exclamation, "Login")
+            End If
 
         Catch ex As Exception
+            FileClose()
             Me.Cursor = System.Windows.Forms.Cursors.Default
             Clipboard.Clear()
             Dim methodInfo As System.Reflection.MethodBase = New System.Diagnostics.StackFrame().GetMethod()

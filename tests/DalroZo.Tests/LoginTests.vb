@@ -41,7 +41,8 @@ Public Class LoginTests
         f.User.Text = "ADMIN"
         f.Pass.Text = "wrong"
         f.OK.PerformClick()
-        Assert.True(f.IsDisposed)
+        Assert.False(f.IsDisposed)
+        Assert.Contains("Login: User name or password not valid.", Messages)
         Assert.Null(OpenForm(Of DalroZo.MDIParent1)())
 
         f = New DalroZo.Login
