@@ -231,6 +231,7 @@ Partial Public Class MDIParent1
                 End If
             Else
                 MsgBox("To change version of DalroZo, close current job ...", MsgBoxStyle.Exclamation, "Pelrerio Info")
+                RibbonCheckBox6.Checked = My.Settings.ProjectNAME_NETWORK_VERSION
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
