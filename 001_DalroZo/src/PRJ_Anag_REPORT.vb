@@ -7,12 +7,13 @@ Public Class PRJ_Anag_REPORT
 
     Private Sub Form1report_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        Dim cn As OleDbConnection = Nothing
         Try
             Application.DoEvents()
             Cursor = Windows.Forms.Cursors.WaitCursor
 
 
-            Dim cn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
+            cn = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             cn.Open()
 
 
@@ -36,6 +37,7 @@ Public Class PRJ_Anag_REPORT
             ' A missing report file ends the load here with a message instead of raising an error.
             If Not IO.File.Exists(reportFileName) Then
                 MsgBox("Unable to locate report file:" & vbCrLf & reportFileName)
+                Cursor = Cursors.Default
                 Exit Sub
             End If
 
@@ -70,6 +72,8 @@ Public Class PRJ_Anag_REPORT
 
             RegistrazioneEVENTO("Error: " & strMsg)
 
+        Finally
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
 
     End Sub
