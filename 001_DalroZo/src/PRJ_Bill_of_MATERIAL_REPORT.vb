@@ -7,7 +7,7 @@ Public Class PRJ_Bill_of_MATERIAL_REPORT
         Try
             Application.DoEvents()
 
-            Dim conn1 As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
+            Using conn1 As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             conn1.Open()
 
             Dim strSQL As String = "Select * From TABELLA_BILL_OF_MATERIAL ORDER BY ID"
@@ -50,6 +50,7 @@ Public Class PRJ_Bill_of_MATERIAL_REPORT
 
             ' The flags are combined with Or, so only PDF and Excel record export are offered.
             CrystalReportViewer1.AllowedExportFormats = CrystalDecisions.Shared.ViewerExportFormats.PdfFormat Or CrystalDecisions.Shared.ViewerExportFormats.ExcelRecordFormat
+            End Using
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
