@@ -386,9 +386,9 @@ Public Class PRJ_Import_EPLAN
             '---------------------------------------------------------------------------
             Dim connString_Travel As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & My.Settings.ProjectNAME_ACCDB_PASS
             Application.DoEvents()
-            ' Existence is checked on row 0's cable name only. LIKE without wildcards matches the
-            ' whole name; '%' and '_' in a name act as wildcards through the OLE DB provider.
-            Dim varSQL As String = " SELECT * FROM TABELLA_CAVI WHERE CAVO LIKE ?" : Dim ADO_Connection As New OleDbConnection(connString_Travel)
+            ' Existence is checked on row 0's cable name only, by an exact match on the whole
+            ' name.
+            Dim varSQL As String = " SELECT * FROM TABELLA_CAVI WHERE CAVO = ?" : Dim ADO_Connection As New OleDbConnection(connString_Travel)
             ADO_Connection.Open() : Dim ADO_Data_Combo_1 As New DataSet : ADO_Data_Combo_1.AcceptChanges()
             Dim ADO_Adapter As New OleDbDataAdapter(varSQL, ADO_Connection)
             ADO_Adapter.SelectCommand.Parameters.AddWithValue("?", DATI_CAVO(0, 0) & "")

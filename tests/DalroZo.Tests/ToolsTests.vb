@@ -53,6 +53,11 @@ Public Class ToolsTests
         f.Button2.PerformClick()
         Assert.Contains(Messages, Function(m) m.Contains("Eplan data imported: 0 cables, 1 lines not imported"))
         Assert.Single(p.Sql("SELECT EVENTO FROM TABELLA_EVENTI WHERE EVENTO LIKE 'IMPORT EPLAN % (0 cables,%'"))
+
+        ' A new cable whose name holds _ is not taken for the existing cable it would match as a pattern.
+        File.WriteAllLines(csv, {"EPLAN connection list", "Cable;From;To", "=A1+QA001-W_;=A1+QA001-X1:1;=A1+QB01-X2:1"})
+        f.Button2.PerformClick()
+        Assert.Single(p.Sql("SELECT CAVO FROM TABELLA_CAVI WHERE CAVO = '=A1+QA001-W_'"))
     End Sub
 
     <Fact>
