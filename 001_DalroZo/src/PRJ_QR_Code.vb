@@ -7,8 +7,9 @@ Public Class PRJ_QR_Code
         ' Binding the DataSource selects the first type; this moves it to QRCode.
         Me.ComboBox1.SelectedIndex = Array.IndexOf(types, CodeType.QRCode)
         Me.ComboBox1.Select()
-        ' Assigning the saved text raises TextChanged, which redraws the barcode.
+        ' Assigning the saved text raises TextChanged only when the text differs, so the barcode is also set here.
         Me.TextBox1.Text = My.Settings.BGA_QR_Code
+        Me.C1BarCode1.Text = Me.TextBox1.Text
     End Sub
 
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
