@@ -77,6 +77,7 @@ Public Class PRJ_Revisione_CAVIevo
             BGA_connection.Close()
 
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Me.Cursor = Cursors.Default
             ' A StackFrame built with no arguments describes the method creating it, so the
             ' message names the method where the error was caught. The text is also copied to the
@@ -424,16 +425,17 @@ Public Class PRJ_Revisione_CAVIevo
     Private Sub ColumnFilterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ColumnFilterToolStripMenuItem.Click
         Try
             Dim i As Integer = 0
+            Dim filterOn As Boolean = Not ColumnFilterToolStripMenuItem.Checked
             For i = 0 To C1TrueDBGrid1.Columns.Count - 1
-                If ColumnFilterToolStripMenuItem.Checked = True Then
+                If filterOn Then
                     C1TrueDBGrid1.Columns(i).FilterDropdown = True
                     C1TrueDBGrid1.Columns(i).FilterMultiSelect = True
-                    ColumnFilterToolStripMenuItem.Checked = False
+                    ColumnFilterToolStripMenuItem.Checked = True
 
                 Else
                     C1TrueDBGrid1.Columns(i).FilterDropdown = False
                     C1TrueDBGrid1.Columns(i).FilterMultiSelect = False
-                    ColumnFilterToolStripMenuItem.Checked = True
+                    ColumnFilterToolStripMenuItem.Checked = False
 
                 End If
             Next i
@@ -711,7 +713,7 @@ Public Class PRJ_Revisione_CAVIevo
             Me.Cursor = Cursors.WaitCursor
             If Modify_result = Windows.Forms.DialogResult.Yes Then
                 For i = 0 To C1TrueDBGrid1.Splits(0).Rows.Count - 1
-                    C1TrueDBGrid1.Row = i - 1
+                    C1TrueDBGrid1.Row = 0
                     C1TrueDBGrid1.Delete()
                     ' Each deletion is written immediately, so rows removed before an error stay
                     ' removed in the database.
@@ -837,15 +839,17 @@ Public Class PRJ_Revisione_CAVIevo
                 "From CARTIGLIO_TABELLA_CAVI " & _
                 "Where (((CARTIGLIO_TABELLA_CAVI.REVISIONE) = ?));"
 
-                Dim BGA_connection100 As New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
+                Using BGA_connection100 As New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
                 BGA_connection100.Open()
-                Dim cmd As New OleDbCommand(selectSQL, BGA_connection100)
+                Using cmd As New OleDbCommand(selectSQL, BGA_connection100)
                 ' OleDb binds parameters by position to the ? marks, so the name given here plays
                 ' no part in matching. A Null REVISIONE becomes an empty string and then matches
                 ' only rows whose REVISIONE is an empty string.
                 cmd.Parameters.AddWithValue("@REVISIONE", C1TrueDBGrid1.Columns("REVISIONE").Value.ToString)
                 Dim rowsAffected As Integer = cmd.ExecuteNonQuery()
                 BGA_connection100.Close()
+                End Using
+                End Using
                 ' Reloads the whole table so the inserted rows appear; this also clears the filter
                 ' bar texts.
                 ViewAllToolStripMenuItem_Click(sender, e)

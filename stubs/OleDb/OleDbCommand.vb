@@ -5,6 +5,7 @@ Imports Mono.Data.Sqlite
 Namespace Global.System.Data.OleDb
 
     Friend Class OleDbCommand
+        Implements IDisposable
         Public Property CommandText As String
         Public Property Connection As OleDbConnection
         Public Property Transaction As OleDbTransaction
@@ -16,6 +17,10 @@ Namespace Global.System.Data.OleDb
         Public Sub New(cmdText As String, connection As OleDbConnection)
             CommandText = cmdText
             Me.Connection = connection
+        End Sub
+
+        ' Each run makes and disposes its own SQLite command, so there is nothing to release.
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
 
         Public Function ExecuteNonQuery() As Integer
