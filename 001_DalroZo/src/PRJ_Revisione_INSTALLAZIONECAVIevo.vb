@@ -56,6 +56,7 @@ Public Class PRJ_Revisione_INSTALLAZIONECAVIevo
         Catch SQL_exception As Exception
 
             Me.Cursor = Cursors.Default
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             ' A StackFrame built with no skip count describes the method that creates it. The
             ' message therefore names this method and the form, and the same text goes to the
             ' clipboard.
@@ -421,16 +422,15 @@ Public Class PRJ_Revisione_INSTALLAZIONECAVIevo
     Private Sub ColumnFilterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ColumnFilterToolStripMenuItem.Click
         Try
             For i As Integer = 0 To C1TrueDBGrid1.Columns.Count - 1
-                If ColumnFilterToolStripMenuItem.Checked = True Then
+                If ColumnFilterToolStripMenuItem.Checked = False Then
                     C1TrueDBGrid1.Columns.Item(i).FilterDropdown = True
                     C1TrueDBGrid1.Columns.Item(i).FilterMultiSelect = True
-                    ColumnFilterToolStripMenuItem.Checked = False
                 Else
                     C1TrueDBGrid1.Columns.Item(i).FilterDropdown = False
                     C1TrueDBGrid1.Columns.Item(i).FilterMultiSelect = False
-                    ColumnFilterToolStripMenuItem.Checked = True
                 End If
             Next
+            ColumnFilterToolStripMenuItem.Checked = Not ColumnFilterToolStripMenuItem.Checked
         Catch SQL_exception As Exception
             Me.Cursor = Cursors.Default
             Dim sf As New StackFrame()
@@ -682,7 +682,7 @@ Public Class PRJ_Revisione_INSTALLAZIONECAVIevo
 
             If MsgAVV = DialogResult.Yes Then
 
-                For i As Integer = -1 To C1TrueDBGrid1.Splits(0).Rows.Count - 2
+                For i As Integer = C1TrueDBGrid1.Splits(0).Rows.Count - 1 To 0 Step -1
                     C1TrueDBGrid1.Row = i
                     C1TrueDBGrid1.Delete()
                     ' Each removed row is written to the database at once, not as one batch at the
@@ -809,8 +809,11 @@ Public Class PRJ_Revisione_INSTALLAZIONECAVIevo
                 ' OleDb binds '?' parameters by position, not by name. A null REVISIONE gives ""
                 ' here, which matches only empty text, never NULL.
                 objCmd.Parameters.AddWithValue("@REVISIONE", C1TrueDBGrid1.Columns("REVISIONE").Value.ToString)
-                objCmd.ExecuteNonQuery()
-                objConnQ1.Close()
+                Try
+                    objCmd.ExecuteNonQuery()
+                Finally
+                    objConnQ1.Close()
+                End Try
 
                 ' Reloads the full table so the new row appears; this also clears any column
                 ' filters.
