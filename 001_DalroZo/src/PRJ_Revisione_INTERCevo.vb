@@ -47,6 +47,7 @@ Public Class PRJ_Revisione_INTERCevo
             C1TrueDBGrid1.SetDataBinding(BindingSource1, "CARTIGLIO_TABELLA_INTERCONNESSIONI", True)
             BGA_connection.Close()
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Me.Cursor = Cursors.Default
             ' A StackFrame built with no arguments describes the method that creates it, so
             ' mb.Name is the name of the handler that caught the error. The message is also placed
@@ -364,15 +365,16 @@ Public Class PRJ_Revisione_INTERCevo
 
         Try
             Dim X As Integer
+            Dim filterOn As Boolean = Not ColumnFilterToolStripMenuItem.Checked
             For X = 0 To Me.C1TrueDBGrid1.Columns.Count - 1 Step 1
-                If ColumnFilterToolStripMenuItem.Checked = True Then
+                If filterOn Then
                     Me.C1TrueDBGrid1.Columns.Item(X).FilterDropdown = True
                     Me.C1TrueDBGrid1.Columns.Item(X).FilterMultiSelect = True
-                    ColumnFilterToolStripMenuItem.Checked = False
+                    ColumnFilterToolStripMenuItem.Checked = True
                 Else
                     Me.C1TrueDBGrid1.Columns.Item(X).FilterDropdown = False
                     Me.C1TrueDBGrid1.Columns.Item(X).FilterMultiSelect = False
-                    ColumnFilterToolStripMenuItem.Checked = True
+                    ColumnFilterToolStripMenuItem.Checked = False
                 End If
             Next
         Catch ex As Exception
@@ -596,7 +598,7 @@ Public Class PRJ_Revisione_INTERCevo
             Me.Cursor = Cursors.WaitCursor
             If answ = DialogResult.Yes Then
                 Dim i As Integer = 0
-                For i = -1 To Me.C1TrueDBGrid1.Splits(0).Rows.Count - 2
+                For i = Me.C1TrueDBGrid1.Splits(0).Rows.Count - 1 To 0 Step -1
                     Me.C1TrueDBGrid1.Row = i
                     Me.C1TrueDBGrid1.Delete()
                     SaveDBbutton_Click(sender, e)
@@ -698,12 +700,15 @@ Public Class PRJ_Revisione_INTERCevo
                 query = "INSERT INTO CARTIGLIO_TABELLA_INTERCONNESSIONI ( REVISIONE, DESCRIZIONE, DATA, TECNICO, RIFERIMENTO_DATA, RIFERIMENTO_DISEGNO, RIFERIMENTO_CHECK, CLIENTE_1, CLIENTE_2, CODICE_CLIENTE, CODICE_DISEGNO, CODICE_EQUAL, OBTEINED_FROM, SUBSTITUITE_FOR, REPLACED_BY, REVISIONE_CORRENTE, NUMERO_PAGINA1, TITOLO_1, TITOLO_2, TITOLO_3, REPLACES, SCALE_DOC, FORMAT, SHEETS ) Select 'XX' As Espr1, CARTIGLIO_TABELLA_INTERCONNESSIONI.DESCRIZIONE, #" & Str2 & "# As Espr2 , CARTIGLIO_TABELLA_INTERCONNESSIONI.TECNICO, CARTIGLIO_TABELLA_INTERCONNESSIONI.RIFERIMENTO_DATA, CARTIGLIO_TABELLA_INTERCONNESSIONI.RIFERIMENTO_DISEGNO, CARTIGLIO_TABELLA_INTERCONNESSIONI.RIFERIMENTO_CHECK, CARTIGLIO_TABELLA_INTERCONNESSIONI.CLIENTE_1, CARTIGLIO_TABELLA_INTERCONNESSIONI.CLIENTE_2, CARTIGLIO_TABELLA_INTERCONNESSIONI.CODICE_CLIENTE, CARTIGLIO_TABELLA_INTERCONNESSIONI.CODICE_DISEGNO, CARTIGLIO_TABELLA_INTERCONNESSIONI.CODICE_EQUAL, CARTIGLIO_TABELLA_INTERCONNESSIONI.OBTEINED_FROM, CARTIGLIO_TABELLA_INTERCONNESSIONI.SUBSTITUITE_FOR, CARTIGLIO_TABELLA_INTERCONNESSIONI.REPLACED_BY, CARTIGLIO_TABELLA_INTERCONNESSIONI.REVISIONE_CORRENTE, CARTIGLIO_TABELLA_INTERCONNESSIONI.NUMERO_PAGINA1, CARTIGLIO_TABELLA_INTERCONNESSIONI.TITOLO_1, CARTIGLIO_TABELLA_INTERCONNESSIONI.TITOLO_2, CARTIGLIO_TABELLA_INTERCONNESSIONI.TITOLO_3, CARTIGLIO_TABELLA_INTERCONNESSIONI.REPLACES, CARTIGLIO_TABELLA_INTERCONNESSIONI.SCALE_DOC, CARTIGLIO_TABELLA_INTERCONNESSIONI.FORMAT, CARTIGLIO_TABELLA_INTERCONNESSIONI.SHEETS From CARTIGLIO_TABELLA_INTERCONNESSIONI Where (((CARTIGLIO_TABELLA_INTERCONNESSIONI.REVISIONE) = ?));"
                 Dim myconnect As New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
                 myconnect.Open()
-                Dim comm As New OleDb.OleDbCommand(query, myconnect)
-                ' OleDb matches parameters by their order, not by name, so "@REVISIONE" only
-                ' labels the value bound to the '?'.
-                comm.Parameters.AddWithValue("@REVISIONE", (Me.C1TrueDBGrid1.Columns.Item("REVISIONE").Value).ToString)
-                comm.ExecuteNonQuery()
-                myconnect.Close()
+                Try
+                    Dim comm As New OleDb.OleDbCommand(query, myconnect)
+                    ' OleDb matches parameters by their order, not by name, so "@REVISIONE" only
+                    ' labels the value bound to the '?'.
+                    comm.Parameters.AddWithValue("@REVISIONE", (Me.C1TrueDBGrid1.Columns.Item("REVISIONE").Value).ToString)
+                    comm.ExecuteNonQuery()
+                Finally
+                    myconnect.Close()
+                End Try
                 ' Reloads the whole table with filters cleared, so the duplicated row becomes
                 ' visible.
                 ViewAllToolStripMenuItem_Click(sender, e)
