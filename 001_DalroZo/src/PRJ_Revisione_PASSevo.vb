@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Window over the CARTIGLIO_TABELLA_PASSERELLE table. It holds one in-memory dataset at a time,
-''' and edits stay in memory until Save, a search reload prompt or the close prompt writes them.
+''' and edits stay in memory until Save, a search or View All reload prompt or the close prompt writes them.
 ''' </summary>
 Public Class PRJ_Revisione_PASSevo
 
@@ -66,6 +66,7 @@ Public Class PRJ_Revisione_PASSevo
             'Chiudo connessione col database
             BGA_connection.Close()
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Me.Cursor = Cursors.Default
             Dim st As New StackFrame
             Dim sf As System.Reflection.MethodBase = st.GetMethod
@@ -436,6 +437,7 @@ Public Class PRJ_Revisione_PASSevo
             'NEW_TABLE_COST
             Dim QRY_STRING As String
             QRY_STRING = "Select * From CARTIGLIO_TABELLA_PASSERELLE ORDER BY ID"
+            Verifica_Modifiche_DataBASE()
             Load_DataBASE(QRY_STRING)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
@@ -447,15 +449,16 @@ Public Class PRJ_Revisione_PASSevo
         Try
             Dim cont As Integer
             cont = 0
+            Dim filterOn As Boolean = Not ColumnFilterToolStripMenuItem.Checked
             While cont <> Me.C1TrueDBGrid1.Columns.Count
-                If ColumnFilterToolStripMenuItem.Checked() Then
+                If filterOn Then
                     Me.C1TrueDBGrid1.Columns(cont).FilterDropdown = True
                     Me.C1TrueDBGrid1.Columns(cont).FilterMultiSelect = True
-                    ColumnFilterToolStripMenuItem.Checked = False
+                    ColumnFilterToolStripMenuItem.Checked = True
                 Else
                     Me.C1TrueDBGrid1.Columns(cont).FilterDropdown = False
                     Me.C1TrueDBGrid1.Columns(cont).FilterMultiSelect = False
-                    ColumnFilterToolStripMenuItem.Checked = True
+                    ColumnFilterToolStripMenuItem.Checked = False
                 End If
                 cont = cont + 1
             End While
@@ -757,7 +760,7 @@ Public Class PRJ_Revisione_PASSevo
             Test_Modfy_InProj = System.Windows.Forms.MessageBox.Show("Do you want to delete all filtered data ?", "Zaldenix Info", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question, System.Windows.Forms.MessageBoxDefaultButton.Button2)
             Me.Cursor = Cursors.WaitCursor
             If Test_Modfy_InProj = System.Windows.Forms.DialogResult.Yes Then
-                For i As Integer = -1 To C1TrueDBGrid1.Splits(0).Rows.Count - 2 Step 1
+                For i As Integer = C1TrueDBGrid1.Splits(0).Rows.Count - 1 To 0 Step -1
                     C1TrueDBGrid1.Row = i
                     C1TrueDBGrid1.Delete()
                     ' Each deletion is written immediately, so rows deleted before an error stay
@@ -872,13 +875,15 @@ Public Class PRJ_Revisione_PASSevo
                 connessione = New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
 
                 connessione.Open()
-                'Creo un nuovo comando
-                Dim command As New System.Data.OleDb.OleDbCommand(TabQSQL, connessione)
-                'Lo passo al database
-                command.ExecuteNonQuery()
-
-                'Chiudo connessione DataBase
-                connessione.Close()
+                Try
+                    'Creo un nuovo comando
+                    Dim command As New System.Data.OleDb.OleDbCommand(TabQSQL, connessione)
+                    'Lo passo al database
+                    command.ExecuteNonQuery()
+                Finally
+                    'Chiudo connessione DataBase
+                    connessione.Close()
+                End Try
                 'Aggiorna dati..
                 ViewAllToolStripMenuItem_Click(sender, e)
                 MsgBox("Duplicate revision successfully ... ", MsgBoxStyle.Information, "DalroZo Info")
