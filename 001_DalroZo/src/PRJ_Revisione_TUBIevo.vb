@@ -49,6 +49,7 @@ Public Class PRJ_Revisione_TUBIevo
             C1TrueDBGrid1.SetDataBinding(BindingSource1, "CARTIGLIO_TABELLA_TUBI", True)
             BGA_connection.Close()
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Me.Cursor = Cursors.Default
             Dim st As New StackFrame
             Dim currentMethod As System.Reflection.MethodBase = st.GetMethod
@@ -338,6 +339,7 @@ Public Class PRJ_Revisione_TUBIevo
     Private Sub ViewAllToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ViewAllToolStripMenuItem.Click
         Try
             Application.DoEvents()
+            Verifica_Modifiche_DataBASE()
             Me.Cursor = Cursors.WaitCursor
             Dim i As Integer
             ' Filter bar text is cleared before the reload, so no old filter is applied again to
@@ -355,15 +357,16 @@ Public Class PRJ_Revisione_TUBIevo
     Private Sub ColumnFilterToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ColumnFilterToolStripMenuItem.Click
         Try
             Dim i As Integer
+            Dim filterOn As Boolean = Not ColumnFilterToolStripMenuItem.Checked
             For i = 0 To C1TrueDBGrid1.Columns.Count - 1
-                If ColumnFilterToolStripMenuItem.Checked Then
+                If filterOn Then
                     C1TrueDBGrid1.Columns(i).FilterDropdown = True
                     C1TrueDBGrid1.Columns(i).FilterMultiSelect = True
-                    ColumnFilterToolStripMenuItem.Checked = False
+                    ColumnFilterToolStripMenuItem.Checked = True
                 Else
                     C1TrueDBGrid1.Columns(i).FilterDropdown = False
                     C1TrueDBGrid1.Columns(i).FilterMultiSelect = False
-                    ColumnFilterToolStripMenuItem.Checked = True
+                    ColumnFilterToolStripMenuItem.Checked = False
                 End If
             Next
         Catch ex As Exception
@@ -574,7 +577,7 @@ Public Class PRJ_Revisione_TUBIevo
             If SaveDB = Windows.Forms.DialogResult.Yes Then
                 Dim i As Integer
                 For i = -1 To C1TrueDBGrid1.Splits(0).Rows.Count - 2
-                    C1TrueDBGrid1.Row = i
+                    C1TrueDBGrid1.Row = 0
                     C1TrueDBGrid1.Delete()
                     ' The rows are saved after every single delete. Rows already removed stay
                     ' removed in the database even if a later delete fails.
@@ -676,13 +679,17 @@ Public Class PRJ_Revisione_TUBIevo
                 Dim conn_DB1 As OleDbConnection = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
                 conn_DB1.Open()
                 Dim exc_DB1 As New OleDbCommand(cmdstr_DB1, conn_DB1)
-                ' OLE DB binds parameters by position, not by name, so this value fills the single
-                ' ? in the WHERE clause. Every row whose REVISIONE equals the current row's
-                ' revision is copied, so a revision stored on several rows is duplicated several
-                ' times.
-                exc_DB1.Parameters.AddWithValue("@REVISIONE", (C1TrueDBGrid1.Columns("REVISIONE").Value).ToString)
-                exc_DB1.ExecuteNonQuery()
-                conn_DB1.Close()
+                Try
+                    ' OLE DB binds parameters by position, not by name, so this value fills the single
+                    ' ? in the WHERE clause. Every row whose REVISIONE equals the current row's
+                    ' revision is copied, so a revision stored on several rows is duplicated several
+                    ' times.
+                    exc_DB1.Parameters.AddWithValue("@REVISIONE", (C1TrueDBGrid1.Columns("REVISIONE").Value).ToString)
+                    exc_DB1.ExecuteNonQuery()
+                Finally
+                    exc_DB1.Dispose()
+                    conn_DB1.Close()
+                End Try
                 ' The copies are written straight to the database and bypass the dataset, so the
                 ' grid only shows them after this reload.
                 Call Me.ViewAllToolStripMenuItem_Click(sender, e)
