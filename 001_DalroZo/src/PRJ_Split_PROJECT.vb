@@ -179,7 +179,7 @@ Public Class PRJ_Split_PROJECT
             '*******************************************
             For t = 0 To ListBox2.Items.Count - 1
                 ' Removes from copy 1 the cables of every board assigned to job 2.
-                stringa_sql = "DELETE * FROM TABELLA_CAVI WHERE QUADRO_RIFERIMENTO LIKE ?; "
+                stringa_sql = "DELETE * FROM TABELLA_CAVI WHERE QUADRO_RIFERIMENTO = ?; "
                 '- definisco la stringa di connessione
                 stringa_di_connessione_ACCESS = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & SorgenteACCESS_1of2 & ";" & "Jet OLEDB:Database Password=" & My.Settings.ProjectNAME_ACCDB_PASS & ""
 
@@ -229,7 +229,7 @@ Public Class PRJ_Split_PROJECT
             '*******************************************
             For t = 0 To ListBox1.Items.Count - 1
                 ' Removes from copy 2 the cables of every board assigned to job 1.
-                stringa_sql = "DELETE * FROM TABELLA_CAVI WHERE QUADRO_RIFERIMENTO LIKE ?; "
+                stringa_sql = "DELETE * FROM TABELLA_CAVI WHERE QUADRO_RIFERIMENTO = ?; "
 
                 '- definisco la stringa di connessione
                 stringa_di_connessione_ACCESS = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & SorgenteACCESS_2of2 & ";" & "Jet OLEDB:Database Password=" & My.Settings.ProjectNAME_ACCDB_PASS & ""

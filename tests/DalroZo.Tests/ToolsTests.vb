@@ -63,10 +63,10 @@ Public Class ToolsTests
     <Fact>
     Public Sub Split_project_by_reference_board_writes_two_jobs_each_with_its_own_cables()
         Dim p As New Project("Plant")
-        p.Sql("INSERT INTO TABELLA_CAVI (CAVO, QUADRO_RIFERIMENTO) VALUES ('W1', '=A1+QA001'), ('W2', '=A1+QB01'), ('W3', '=A1+QB01')")
+        p.Sql("INSERT INTO TABELLA_CAVI (CAVO, QUADRO_RIFERIMENTO) VALUES ('W1', '=A1+QA001'), ('W2', '=A1+QB01'), ('W3', '=A1+QB01'), ('W4', '=A1+Q_01')")
         Click(p.Main.RibbonButton89)
         Dim f = OpenForm(Of DalroZo.PRJ_Split_PROJECT)()
-        Assert.Equal({"=A1+QA001", "=A1+QB01"}, f.ListBox1.Items.Cast(Of String))
+        Assert.Equal({"=A1+Q_01", "=A1+QA001", "=A1+QB01"}, f.ListBox1.Items.Cast(Of String))
         ' The user drags =A1+QB01 to "New Job 2/2".
         f.ListBox2.Items.Add("=A1+QB01")
         f.ListBox1.Items.Remove("=A1+QB01")
@@ -74,7 +74,8 @@ Public Class ToolsTests
 
         Assert.Contains(Messages, Function(m) m.Contains("Splitter function successfully completed"))
         Assert.True(File.Exists(Path.Combine(p.Folder, "Plant_(Split_1of2).dan")))
-        Assert.Equal({"W1"}, Sql(Path.Combine(p.Folder, "Plant_(Split_1of2).accdb"), "SELECT CAVO FROM TABELLA_CAVI ORDER BY CAVO"))
+        ' A board's name is matched exactly: the _ of =A1+Q_01 takes no other board's cables.
+        Assert.Equal({"W1", "W4"}, Sql(Path.Combine(p.Folder, "Plant_(Split_1of2).accdb"), "SELECT CAVO FROM TABELLA_CAVI ORDER BY CAVO"))
         Assert.Equal({"W2", "W3"}, Sql(Path.Combine(p.Folder, "Plant_(Split_2of2).accdb"), "SELECT CAVO FROM TABELLA_CAVI ORDER BY CAVO"))
     End Sub
 
