@@ -15,7 +15,7 @@ Public Class PRJ_Summary_PRINTOUTS
         Try
             Application.DoEvents()
             '_____________________________
-            Dim ConnOLEDB As New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
+            Using ConnOLEDB As New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             ConnOLEDB.Open()
             Dim strOLEDB As String
             ' Only two setting values pick a table. Any other value leaves the query empty and the
@@ -75,6 +75,7 @@ Public Class PRJ_Summary_PRINTOUTS
             Me.CrystalReportViewer1.ReportSource = report
             ' Set the allowed export formats. 
             Me.CrystalReportViewer1.AllowedExportFormats = (CType(33, Integer))
+            End Using
 
         Catch ex As Exception
             Me.Cursor = System.Windows.Forms.Cursors.Default
