@@ -167,10 +167,13 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim dbConnection As New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             dbConnection.Open()
             Dim ds As New DataSet
-            Dim dataAdapter1 As New OleDb.OleDbDataAdapter(SQL_StringCommand, dbConnection)
-            dataAdapter1.Fill(ds, "TMP_TABLE")
-            ds.AcceptChanges()
-            dbConnection.Close()
+            Try
+                Dim dataAdapter1 As New OleDb.OleDbDataAdapter(SQL_StringCommand, dbConnection)
+                dataAdapter1.Fill(ds, "TMP_TABLE")
+                ds.AcceptChanges()
+            Finally
+                dbConnection.Close()
+            End Try
 
             ' True when the space check returned at least one row.
             If ds.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
