@@ -91,17 +91,21 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim ds_TABELLA_CAVI_TMP As DataSet
 
             'elenco cavo teorico
-            Sql_STRING_TMP = " SELECT * FROM TABELLA_CAVI WHERE CAVO LIKE 'C.EVO-W%' ORDER BY CAVO"
+            Sql_STRING_TMP = " SELECT * FROM TABELLA_CAVI WHERE CAVO LIKE ? ORDER BY CAVO"
             cnTMP = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             cnTMP.Open()
-            ds_TABELLA_CAVI_TMP = New DataSet
-            daTMP = New OleDb.OleDbDataAdapter(Sql_STRING_TMP, cnTMP)
-            daTMP.Fill(ds_TABELLA_CAVI_TMP, "TMP_TABLE")
-            ds_TABELLA_CAVI_TMP.AcceptChanges()
-            cnTMP.Close()
+            Try
+                ds_TABELLA_CAVI_TMP = New DataSet
+                daTMP = New OleDb.OleDbDataAdapter(Sql_STRING_TMP, cnTMP)
+                daTMP.SelectCommand.Parameters.AddWithValue("?", "C.EVO-W" & Integer.Parse(RibbonComboBox2.Text) & "%")
+                daTMP.Fill(ds_TABELLA_CAVI_TMP, "TMP_TABLE")
+                ds_TABELLA_CAVI_TMP.AcceptChanges()
+            Finally
+                cnTMP.Close()
+            End Try
 
             'INDIVIDUAZIONE PROSSIMO CAVO DISPONIBILE
-            Dim NEXT_CAVO As String = Integer.Parse(RibbonComboBox2.Text) * 1000
+            Dim NEXT_CAVO As String = Format(Integer.Parse(RibbonComboBox2.Text) * 1000, "0000")
 
             'individuo job-number
             'Ricerco l'ultimo cavo inserito e individuo il job_number
@@ -122,7 +126,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 Else
                     LENJOBNumber = CInt(W_CAVO_TMP.Substring(IndexJOBNumber + 2, 4))
                 End If
-                NEXT_CAVO = Val(LENJOBNumber) + 1
+                NEXT_CAVO = Format(Val(LENJOBNumber) + 1, "0000")
             End If
 
             'determinazione quadro rif
@@ -156,9 +160,12 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim cmd As OleDbCommand
             cn = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             cn.Open()
-            cmd = New OleDb.OleDbCommand(CAVO_STR_SQL, cn)
-            cmd.ExecuteNonQuery()
-            cn.Close()
+            Try
+                cmd = New OleDb.OleDbCommand(CAVO_STR_SQL, cn)
+                cmd.ExecuteNonQuery()
+            Finally
+                cn.Close()
+            End Try
 
 
             Dim Sql_ORDER_STRING_TMP As String
@@ -267,6 +274,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             If BindingSource1.Count - 1 = -1 Then Exit Sub
 
             Dim LAST_ROW As Integer = C1TrueDBGrid2.Splits(0).Rows.Count - 1
+            If C1TrueDBGrid2.AllowAddNew = True Then LAST_ROW = LAST_ROW - 1
             Dim I_Row_Ti As Integer = 0
 
             Me.Cursor = Cursors.WaitCursor
@@ -314,6 +322,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
             If BindingSource1.Count - 1 = -1 Then
                 Me.Cursor = Cursors.Default
+                My.Settings.Funzione_Importazione_Connessioni_ATTIVA = False
                 Exit Sub
             End If
 
@@ -379,6 +388,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
         Catch ex As Exception
 
+            My.Settings.Funzione_Importazione_Connessioni_ATTIVA = False
             Me.Cursor = Cursors.Default
             Clipboard.Clear()
             Dim frame As System.Diagnostics.StackFrame = New System.Diagnostics.StackFrame

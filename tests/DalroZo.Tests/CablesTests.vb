@@ -92,6 +92,14 @@ Public Class CablesTests
         Assert.Empty(p.Sql("SELECT ID FROM TABELLA_CAVI WHERE CAVO = 'C.EVO-W2001'"))
         Assert.Equal(3, p.Sql("SELECT ID FROM TABELLA_CAVI").Count)
         Assert.DoesNotContain(Messages, Function(m) m.Contains("error"))
+
+        ' Each level numbers its own cables: level 1 after a level-2 cable, then level 0 twice.
+        f.RibbonComboBox2.SelectedIndex = 0
+        f.BindingNavigatorAddNewItem.PerformClick()
+        f.RibbonComboBox2.SelectedIndex = 9
+        f.BindingNavigatorAddNewItem.PerformClick()
+        f.BindingNavigatorAddNewItem.PerformClick()
+        Assert.Equal({"C.EVO-W0000", "C.EVO-W0001", "C.EVO-W1000", "C.EVO-W2000"}, p.Sql("SELECT CAVO FROM TABELLA_CAVI WHERE CODICE_CAVO = 'C.Evo' ORDER BY CAVO"))
     End Sub
 
     <Fact>
