@@ -79,7 +79,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
                 GEN = Me.C1TrueDBGrid1.Columns("QUADRO_RIFERIMENTO").Value
                 'Costruisco la prima parte del codice cavo
-                Dim luldpc As String = "-W" & TMPQ(1).Substring(0, 1)
+                Dim luldpc As String = "-W" & If(TMPQ.Length > 1 AndAlso TMPQ(1).Length > 0, TMPQ(1), prog).Substring(0, 1)
 
                 Cable_Number = Ricerca_Max_Numero_Cavo_su_Livello("QUADRO_RIFERIMENTO", GEN, luldpc)
                 ' A result of 0 falls back to the level base, so level "2" gives 2000.
@@ -265,8 +265,11 @@ Partial Public Class PRJ_Tabella_CAVIevo
             ' The wire code is passed as a parameter, while the cable name above is inlined with
             ' its quotes doubled.
             da.SelectCommand.Parameters.AddWithValue("@CODICE_FILO", Me.C1TrueDBGrid1.Columns("CODICE_FILO").Value.ToString)
-            da.Fill(BGA_dataset, "TMP_TABLE")
-            BGA_con.Close()
+            Try
+                da.Fill(BGA_dataset, "TMP_TABLE")
+            Finally
+                BGA_con.Close()
+            End Try
             ' qta is the row count minus one, the zero-based last index. For 12 wires it stores 11
             ' and the header shows 12. Paste_Cable_Code compares it against the last connection
             ' index.
