@@ -79,6 +79,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             'Open the connection.
             MyConnection = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             MyConnection.Open()
+            Try
             'Retrieve the information from the database.
             MyDataset = New DataSet
             Dim SQLDataApt As OleDbDataAdapter
@@ -94,7 +95,9 @@ Partial Public Class PRJ_Tabella_CAVIevo
             SQLDataApt.Fill(MyDataset, "TMP_TABLE")
 
             MyDataset.AcceptChanges()
+            Finally
             MyConnection.Close() 'Close the connection.
+            End Try
 
             Dim ij As Integer
             ' At least one match only shows a warning. The update still goes ahead, because the
@@ -147,6 +150,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             'Open the connection.
             MyConnection = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             MyConnection.Open()
+            Try
             'Retrieve the information from the database.
             MyDataset = New DataSet
             Dim SQLDataApt As OleDbDataAdapter
@@ -158,7 +162,9 @@ Partial Public Class PRJ_Tabella_CAVIevo
             SQLDataApt.Fill(MyDataset, "TMP_TABLE")
 
             MyDataset.AcceptChanges()
+            Finally
             MyConnection.Close() 'Close the connection.
+            End Try
 
             Dim ij As Integer
             If MyDataset.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
