@@ -22,6 +22,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Cursor = Cursors.WaitCursor
             '
             If BindingSource1.Count - 1 = -1 Then
+                Cursor = Cursors.Default
                 Exit Sub
             End If
             '
@@ -86,6 +87,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Cursor = Cursors.WaitCursor
             '
             If BindingSource1.Count - 1 = -1 Then
+                Cursor = Cursors.Default
                 Exit Sub
             End If
             '
@@ -139,6 +141,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Cursor = Cursors.WaitCursor
             '
             If BindingSource1.Count - 1 = -1 Then
+                Cursor = Cursors.Default
                 Exit Sub
             End If
             '
@@ -195,6 +198,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             ' If the selected board is already the registered one, there is nothing to switch, so
             ' no save, check or reload happens.
             If My.Settings.User_NETWORK_board = RibbonComboBox7.Text Then
+                Cursor = Cursors.Default
                 Exit Sub
             End If
             '
@@ -206,10 +210,6 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Call Verifica_Modifiche_DataBASE()
             '
             '
-            ' Salvataggio del valore corrente della ComboBox selezionata
-            '
-            Dim _Ix As Integer = RibbonComboBox7.SelectedIndex
-            '
             ' Verifica se il quadro selezionato è attivo in altra sessione di rete (accesso condiviso)
             '
             Dim _adoNetCnn As OleDbConnection
@@ -220,19 +220,22 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 "AND NETWORK_USERS.NETUSER_QUADRO_RIFERIMENTO LIKE ? "
             '
             _adoNetCnn = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
-            _adoNetCnn.Open()
-            _adoNetDs = New DataSet
-            Dim _queryAdapter As New OleDbDataAdapter(_NetStrQuery, _adoNetCnn)
-            ' OLE DB binds "?" placeholders by position, not by name. The "%" added here turns the
-            ' match into a prefix match on the board text.
-            _queryAdapter.SelectCommand.Parameters.AddWithValue("@QUADRO", RibbonComboBox7.Text & "%")
-            _queryAdapter.Fill(_adoNetDs, "TMP_TABLE")
-            _adoNetDs.AcceptChanges()
-            _adoNetCnn.Close()
+            Try
+                _adoNetCnn.Open()
+                _adoNetDs = New DataSet
+                Dim _queryAdapter As New OleDbDataAdapter(_NetStrQuery, _adoNetCnn)
+                ' OLE DB binds "?" placeholders by position, not by name. The "%" added here turns the
+                ' match into a prefix match on the board text.
+                _queryAdapter.SelectCommand.Parameters.AddWithValue("@QUADRO", RibbonComboBox7.Text & "%")
+                _queryAdapter.Fill(_adoNetDs, "TMP_TABLE")
+                _adoNetDs.AcceptChanges()
+            Finally
+                _adoNetCnn.Close()
+            End Try
             '
             If (_adoNetDs.Tables("TMP_TABLE").Rows.Count - 1) <> -1 Then
                 MsgBox("Selected BOARD active in other NETWORK session ...", MsgBoxStyle.Exclamation, "Pelrerio Info")
-                RibbonComboBox7.SelectedIndex = _Ix
+                RibbonComboBox7.Text = My.Settings.User_NETWORK_board
                 Application.DoEvents()
                 Cursor = Cursors.Default
                 Exit Sub
@@ -264,17 +267,20 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim _NETWORK_adoCMD As OleDbCommand
             '
             _BGA_PRJ_adoCnn = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
-            _BGA_PRJ_adoCnn.Open()
-            _NETWORK_adoCMD = New OleDbCommand(_Network_strQry, _BGA_PRJ_adoCnn)
-            ' The four values must be added in the same order as the "?" placeholders: board,
-            ' code, date, time. Nothing settings are sent as empty strings so every placeholder
-            ' gets a value.
-            _NETWORK_adoCMD.Parameters.AddWithValue("@QUADRO", If(My.Settings.User_NETWORK_board, ""))
-            _NETWORK_adoCMD.Parameters.AddWithValue("@CODE", If(My.Settings.User_NAME, ""))
-            _NETWORK_adoCMD.Parameters.AddWithValue("@DATE", If(My.Settings.User_DATE_registation, ""))
-            _NETWORK_adoCMD.Parameters.AddWithValue("@TIME", If(My.Settings.User_TIME_registation, ""))
-            _NETWORK_adoCMD.ExecuteNonQuery()
-            _BGA_PRJ_adoCnn.Close()
+            Try
+                _BGA_PRJ_adoCnn.Open()
+                _NETWORK_adoCMD = New OleDbCommand(_Network_strQry, _BGA_PRJ_adoCnn)
+                ' The four values must be added in the same order as the "?" placeholders: board,
+                ' code, date, time. Nothing settings are sent as empty strings so every placeholder
+                ' gets a value.
+                _NETWORK_adoCMD.Parameters.AddWithValue("@QUADRO", If(My.Settings.User_NETWORK_board, ""))
+                _NETWORK_adoCMD.Parameters.AddWithValue("@CODE", If(My.Settings.User_NAME, ""))
+                _NETWORK_adoCMD.Parameters.AddWithValue("@DATE", If(My.Settings.User_DATE_registation, ""))
+                _NETWORK_adoCMD.Parameters.AddWithValue("@TIME", If(My.Settings.User_TIME_registation, ""))
+                _NETWORK_adoCMD.ExecuteNonQuery()
+            Finally
+                _BGA_PRJ_adoCnn.Close()
+            End Try
 
             '
             ' Preparazione del Datagrid ...
@@ -633,19 +639,25 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim _PercorsoCavi_adoCMD As OleDbCommand
 
             _BGA_PRJ_adoCnn = New OleDbConnection(_BGA_PRJ_strConn)
-            _BGA_PRJ_adoCnn.Open()
-            _PercorsoCavi_adoCMD = New OleDbCommand(_STRCmd, _BGA_PRJ_adoCnn)
-            _PercorsoCavi_adoCMD.ExecuteNonQuery()
-            _BGA_PRJ_adoCnn.Close()
+            Try
+                _BGA_PRJ_adoCnn.Open()
+                _PercorsoCavi_adoCMD = New OleDbCommand(_STRCmd, _BGA_PRJ_adoCnn)
+                _PercorsoCavi_adoCMD.ExecuteNonQuery()
+            Finally
+                _BGA_PRJ_adoCnn.Close()
+            End Try
             '
             _STRCmd = "UPDATE TABELLA_INTERCONNESSIONI SET TABELLA_INTERCONNESSIONI.ARRIVO_CONNESSIONE = Null " &
                 "WHERE (((TABELLA_INTERCONNESSIONI.ARRIVO_CONNESSIONE) Like '')); "
 
             _BGA_PRJ_adoCnn = New OleDbConnection(_BGA_PRJ_strConn)
-            _BGA_PRJ_adoCnn.Open()
-            _PercorsoCavi_adoCMD = New OleDbCommand(_STRCmd, _BGA_PRJ_adoCnn)
-            _PercorsoCavi_adoCMD.ExecuteNonQuery()
-            _BGA_PRJ_adoCnn.Close()
+            Try
+                _BGA_PRJ_adoCnn.Open()
+                _PercorsoCavi_adoCMD = New OleDbCommand(_STRCmd, _BGA_PRJ_adoCnn)
+                _PercorsoCavi_adoCMD.ExecuteNonQuery()
+            Finally
+                _BGA_PRJ_adoCnn.Close()
+            End Try
 
 
             '
