@@ -289,20 +289,23 @@ Partial Public Class PRJ_Tabella_CAVIevo
                     ' and only the parameter order counts.
                     Dim QUERY As String = "DELETE * FROM TABELLA_RIEMPIMENTI WHERE CAVO LIKE ?"
                     Dim cn As New System.Data.OleDb.OleDbConnection(strConn)
-                    cn.Open()
-                    Dim cmd As New System.Data.OleDb.OleDbCommand(QUERY, cn)
-                    cmd.Parameters.AddWithValue("@CAVO", variabile)
-                    cmd.ExecuteNonQuery()
-                    cn.Close()
+                    Try
+                        cn.Open()
+                        Dim cmd As New System.Data.OleDb.OleDbCommand(QUERY, cn)
+                        cmd.Parameters.AddWithValue("@CAVO", variabile)
+                        cmd.ExecuteNonQuery()
+                        cn.Close()
 
-                    'TABELLA_INTERCONNESSIONI
-                    QUERY = "DELETE * FROM TABELLA_INTERCONNESSIONI WHERE CAVO LIKE ?"
-                    cn = New System.Data.OleDb.OleDbConnection(strConn)
-                    cn.Open()
-                    cmd = New System.Data.OleDb.OleDbCommand(QUERY, cn)
-                    cmd.Parameters.AddWithValue("@CAVO", variabile)
-                    cmd.ExecuteNonQuery()
-                    cn.Close()
+                        'TABELLA_INTERCONNESSIONI
+                        QUERY = "DELETE * FROM TABELLA_INTERCONNESSIONI WHERE CAVO LIKE ?"
+                        cn = New System.Data.OleDb.OleDbConnection(strConn)
+                        cn.Open()
+                        cmd = New System.Data.OleDb.OleDbCommand(QUERY, cn)
+                        cmd.Parameters.AddWithValue("@CAVO", variabile)
+                        cmd.ExecuteNonQuery()
+                    Finally
+                        cn.Close()
+                    End Try
                 Next
 
                 Call Aggiorna_Riferimenti_Cavi()
@@ -317,7 +320,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             End If
 
             Me.Cursor = Cursors.Default
-            MsgBox("All data deleted ... ", MsgBoxStyle.Information, "Pelrerio Info")
+            If ris = Windows.Forms.DialogResult.Yes Then MsgBox("All data deleted ... ", MsgBoxStyle.Information, "Pelrerio Info")
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -354,10 +357,13 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 ' This uses the stored project connection string, while the filtered delete builds
                 ' its own string from the folder, file name and password.
                 Dim cn As New System.Data.OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
-                cn.Open()
-                Dim cmd As New System.Data.OleDb.OleDbCommand(SQL_query, cn)
-                cmd.ExecuteNonQuery()
-                cn.Close()
+                Try
+                    cn.Open()
+                    Dim cmd As New System.Data.OleDb.OleDbCommand(SQL_query, cn)
+                    cmd.ExecuteNonQuery()
+                Finally
+                    cn.Close()
+                End Try
 
                 Call RibbonButton23_Click(sender, e)
 
@@ -371,7 +377,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             End If
 
             Me.Cursor = Cursors.Default
-            MsgBox("All interconnections note deleted ... ", MsgBoxStyle.Information, "Pelrerio Info")
+            If ris = Windows.Forms.DialogResult.Yes Then MsgBox("All interconnections note deleted ... ", MsgBoxStyle.Information, "Pelrerio Info")
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default

@@ -201,6 +201,11 @@ Public Class CablesTests
         f.C1TrueDBGrid1.Col = 2
         AnswerInput("Q1*")
         Press(f.C1TrueDBGrid1, Keys.F3)
+        Answer = DialogResult.No
+        f.DeleteFilteredDataToolStripMenuItem.PerformClick()
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("All data deleted"))
+        Assert.Equal(3, p.Sql("SELECT CAVO FROM TABELLA_CAVI").Count)
+        Answer = DialogResult.Yes
         f.DeleteFilteredDataToolStripMenuItem.PerformClick()
         Assert.Equal({"Q3-W1001"}, p.Sql("SELECT CAVO FROM TABELLA_CAVI"))
         Assert.Empty(p.Sql("SELECT CAVO FROM TABELLA_INTERCONNESSIONI UNION SELECT CAVO FROM TABELLA_RIEMPIMENTI"))
