@@ -67,7 +67,8 @@ Partial Public Class PRJ_Tabella_CAVIevo
             ' "And" is evaluated after "=", so this reads as (Shift held) And (key is F1).
             ' Shift+F1 copies the current cell, and F1 alone pastes clipboard text into it.
             If e.Shift And e.KeyCode = Keys.F1 Then
-                Clipboard.Clear() : Clipboard.SetText(C1TrueDBGrid2.Columns(C1TrueDBGrid2.Col).Value.ToString)
+                Dim stCella As String = Convert.ToString(C1TrueDBGrid2.Columns(C1TrueDBGrid2.Col).Value)
+                Clipboard.Clear() : If stCella <> "" Then Clipboard.SetText(stCella)
             End If
             If Not e.Shift And e.KeyCode = Keys.F1 Then
                 C1TrueDBGrid2.Columns(C1TrueDBGrid2.Col).Value = Clipboard.GetText
