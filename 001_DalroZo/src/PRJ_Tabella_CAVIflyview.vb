@@ -68,6 +68,7 @@ Public Class PRJ_Tabella_CAVIflyview
             BGA_connection.Close()
 
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             ' Error block shared by every handler: the cursor is restored, and the message with
             ' form and method name is put on the clipboard, shown and logged. Nothing is rethrown,
             ' so the caller carries on after a failure.
@@ -462,16 +463,16 @@ Public Class PRJ_Tabella_CAVIflyview
                     Dim STRINGA_Marker As String = Nothing
                     STRINGA_Marker = REV
                     ' Turns the SQL pattern into the marker regex: + - ( ) . are made literal,
-                    ' then % and * become "." (any one character). "." must be escaped before %
-                    ' turns into "." or the new dots would be bracketed too. Example: W1-2% gives
-                    ' W1[-]2.
+                    ' then * and % become ".*" (any run of characters). "." must be escaped before %
+                    ' turns into ".*" or the new dots would be bracketed too. Example: W1-2% gives
+                    ' W1[-]2.*
                     STRINGA_Marker = Replace(STRINGA_Marker, "+", "[+]")
                     STRINGA_Marker = Replace(STRINGA_Marker, "-", "[-]")
                     STRINGA_Marker = Replace(STRINGA_Marker, "(", "[(]")
                     STRINGA_Marker = Replace(STRINGA_Marker, ")", "[)]")
                     STRINGA_Marker = Replace(STRINGA_Marker, ".", "[\.]")
-                    STRINGA_Marker = Replace(STRINGA_Marker, "%", ".")
-                    STRINGA_Marker = Replace(STRINGA_Marker, "*", ".")
+                    STRINGA_Marker = Replace(STRINGA_Marker, "*", "%")
+                    STRINGA_Marker = Replace(STRINGA_Marker, "%", ".*")
 
                     ' Column 0 gets the style on its own column only. Any other column uses the
                     ' grid-wide regex, which marks matching cells in every column.
@@ -520,9 +521,9 @@ Public Class PRJ_Tabella_CAVIflyview
                 BGA_SelectSQL = "SELECT * FROM TABELLA_CAVI "
 
                 If RibbonToggleButton1.Pressed Then
-                    BGA_SelectSQL = BGA_SelectSQL & "WHERE TABELLA_CAVI.CODICE_CAVO LIKE 'BRIDGE%' AND "
+                    BGA_SelectSQL = BGA_SelectSQL & "WHERE TABELLA_CAVI.CODICE_CAVO LIKE 'BRIDGE%' AND ("
                 Else
-                    BGA_SelectSQL = BGA_SelectSQL & "WHERE TABELLA_CAVI.CODICE_CAVO NOT LIKE 'BRIDGE%' AND "
+                    BGA_SelectSQL = BGA_SelectSQL & "WHERE TABELLA_CAVI.CODICE_CAVO NOT LIKE 'BRIDGE%' AND ("
 
                 End If
 
@@ -535,7 +536,7 @@ Public Class PRJ_Tabella_CAVIflyview
                 k = C1TrueDBGrid1.Columns.Count - 1
                 For j = 0 To k
                     If j = C1TrueDBGrid1.Columns.Count - 1 Then
-                        BGA_REY = BGA_REY + "TABELLA_CAVI." & C1TrueDBGrid1.Columns.Item(j).DataField.ToString & " LIKE '" & Replace(REV, "'", "''") & "' "
+                        BGA_REY = BGA_REY + "TABELLA_CAVI." & C1TrueDBGrid1.Columns.Item(j).DataField.ToString & " LIKE '" & Replace(REV, "'", "''") & "') "
                     Else
                         BGA_REY = BGA_REY + "TABELLA_CAVI." & C1TrueDBGrid1.Columns.Item(j).DataField.ToString & " LIKE '" & Replace(REV, "'", "''") & "' OR "
                     End If
@@ -566,8 +567,8 @@ Public Class PRJ_Tabella_CAVIflyview
                     STRINGA_Marker = Replace(STRINGA_Marker, "(", "[(]")
                     STRINGA_Marker = Replace(STRINGA_Marker, ")", "[)]")
                     STRINGA_Marker = Replace(STRINGA_Marker, ".", "[\.]")
-                    STRINGA_Marker = Replace(STRINGA_Marker, "%", ".")
-                    STRINGA_Marker = Replace(STRINGA_Marker, "*", ".")
+                    STRINGA_Marker = Replace(STRINGA_Marker, "*", "%")
+                    STRINGA_Marker = Replace(STRINGA_Marker, "%", ".*")
 
                     If C1TrueDBGrid1.Col = 0 Then
                         C1TrueDBGrid1.Splits(0).DisplayColumns(0).AddRegexCellStyle(CellStyleFlag.AllCells, style2, STRINGA_Marker)
@@ -831,6 +832,7 @@ Public Class PRJ_Tabella_CAVIflyview
     ''' alone.
     ''' </summary>
     Private Sub RicercaPercorsiCavo(Cavo As String)
+        Dim conn As OleDbConnection = Nothing
         Try
             System.Windows.Forms.Application.DoEvents()
             Me.Cursor = Cursors.WaitCursor
@@ -840,7 +842,7 @@ Public Class PRJ_Tabella_CAVIflyview
                                          "WHERE(((TABELLA_RIEMPIMENTI.CAVO) =  '" & Replace(Cavo, "'", "''") & "' )) " &
                                          "ORDER BY ID; "
 
-            Dim conn As OleDbConnection = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
+            conn = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             conn.Open()
             Dim BGA_dataset As New DataSet
             Dim BGA_dataadapter As New OleDbDataAdapter(BGA_SelectSQL, conn)
@@ -863,6 +865,7 @@ Public Class PRJ_Tabella_CAVIflyview
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            If conn IsNot Nothing Then conn.Close()
             Me.Cursor = Cursors.Default
             Dim sf As System.Reflection.MethodBase = New StackFrame().GetMethod()
             Dim ERROR_MSG As String = ex.Message() + vbCrLf + "(" + Me.Name + " - " + sf.Name + ")"
