@@ -228,9 +228,9 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
                     Dim Adattatore_SQL As System.Data.OleDb.OleDbDataAdapter
                     Dim Somma_SUPERFICIE_CAVO As Double
 
-                    ' In Access SQL the \ operator is integer division, so each radius is a whole
-                    ' number. A diameter of 15 gives a radius of 7, not 7.5.
-                    Condizione_SQL = "SELECT Sum(([DIAMETRO_CAVO]\2)*([DIAMETRO_CAVO]\2)*3.14) AS SommaDiSUPERFICI_CAVO " &
+                    ' In Access SQL the / operator is floating division, so each radius keeps its
+                    ' fraction. A diameter of 15 gives a radius of 7.5.
+                    Condizione_SQL = "SELECT Sum(([DIAMETRO_CAVO]/2)*([DIAMETRO_CAVO]/2)*3.14) AS SommaDiSUPERFICI_CAVO " &
                                      " FROM TABELLA_RIEMPIMENTI LEFT JOIN TABELLA_CAVI ON TABELLA_RIEMPIMENTI.CAVO = TABELLA_CAVI.CAVO " &
                                      "GROUP BY TABELLA_RIEMPIMENTI.PERCORSO HAVING (((TABELLA_RIEMPIMENTI.PERCORSO)=?));"
 
@@ -468,7 +468,15 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-
+            Cursor = Cursors.Default
+            Dim st As New StackFrame()
+            Dim currentMethodName = st.GetMethod()
+            Dim Errore_Rouitine As String
+            Errore_Rouitine = ex.Message & vbNewLine & "(" & Name & " - " & currentMethodName.Name & ")"
+            MsgBox(Errore_Rouitine, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "DalroZo error information ...")
+            RegistrazioneEVENTO("Error: " & Errore_Rouitine)
+            Clipboard.Clear()
+            Clipboard.SetText(Errore_Rouitine)
 
         End Try
 
@@ -560,16 +568,16 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
 
             ' This window keeps 3/5 of its width and the detail window takes the other 2/5 at the
             ' full original height. For example, a width of 1000 gives 600 here and a detail
-            ' window of 400 placed at x 600.
+            ' window of 400 placed 600 to the right of this window's left edge.
             Size = New Size(DimensioneW / 5 * 3, Me.Height)
             ' PRJ_Tabella_PERCORSIevo_ANAG is used through its default form instance.
             PRJ_Tabella_PERCORSIevo_ANAG.MdiParent = MdiParent
             PRJ_Tabella_PERCORSIevo_ANAG.Show()
 
-            ' The detail window's left edge is 3/5 of the old width measured from the origin, not
-            ' from this window's left edge. The window is shown before being placed, so Location
+            ' The detail window's left edge is 3/5 of the old width measured from this window's
+            ' left edge. The window is shown before being placed, so Location
             ' and Size are applied after Show.
-            PRJ_Tabella_PERCORSIevo_ANAG.Location = New Point(DimensioneW / 5 * 3, Me.Location.Y)
+            PRJ_Tabella_PERCORSIevo_ANAG.Location = New Point(Me.Location.X + DimensioneW / 5 * 3, Me.Location.Y)
             PRJ_Tabella_PERCORSIevo_ANAG.Size = New Size(DimensioneW / 5 * 2, DimensioneH)
 
         Catch ex As Exception

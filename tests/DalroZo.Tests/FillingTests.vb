@@ -51,13 +51,14 @@ Public Class FillingTests
     <Fact>
     Public Sub Trays_list_with_the_fill_of_the_routed_cables()
         Dim p = NewProject()
+        p.Sql("INSERT INTO TABELLA_RIEMPIMENTI (REVISIONE_RIEMPIMENTO, CAVO, PERCORSO) VALUES ('A', 'W2', 'C001')")
         Dim f = OpenTrays(p)
         Assert.Empty(Messages)
         Assert.Equal({"C001", "T001", "T002", "T003"}, Values(f.C1TrueDBGrid1, "PERCORSO"))
-        ' Tray: (10 + 15) / 100; conduit: (10\2)² · 3.14 · 1.2739 / ((40 · 0.75 / 2)² · 3.14).
-        Assert.Equal({"C001|14.15", "T001|25", "T002|0", "T003|0"}, p.Sql("SELECT PERCORSO, RIEMPIMENTO_PERCORSO FROM TABELLA_PERCORSI ORDER BY PERCORSO"))
+        ' Tray: (10 + 15) / 100; conduit: ((10/2)² + (15/2)²) · 3.14 · 1.2739 / ((40 · 0.75 / 2)² · 3.14).
+        Assert.Equal({"C001|46", "T001|25", "T002|0", "T003|0"}, p.Sql("SELECT PERCORSO, RIEMPIMENTO_PERCORSO FROM TABELLA_PERCORSI ORDER BY PERCORSO"))
         Assert.Equal("C001", f.RibbonButton1.Text)
-        Assert.Equal({"W1"}, Values(f.C1TrueDBGrid2, "CAVO"))
+        Assert.Equal({"W1", "W2"}, Values(f.C1TrueDBGrid2, "CAVO"))
         Assert.Equal(DockStyle.None, f.Dock)
     End Sub
 
