@@ -97,6 +97,8 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
     ''' TABELLA_PERCORSI. Only types "P" and "T" are recalculated; any other type writes nothing.
     ''' </summary>
     Private Sub Ricalcolo_Riempimento_Percorso(Percorso As String, Riempimento_Percorso As String, Tipo_Percorso As String, Dimensione_Percorso As String, Lunghezza_Percorso As String)
+        Dim Dim2 As OleDb.OleDbConnection = Nothing
+        Dim Dim3 As OleDb.OleDbConnection = Nothing
         Try
             ' These checks match only the exact text "0". They come before the empty-string test,
             ' so an empty size or length skips the recalculation silently, with no message.
@@ -117,7 +119,6 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                 '*************************************************************************************************************************
                 If Tipo_Percorso = "P" Then
                     Dim QRY_STRING As String = "SELECT Sum(TABELLA_CAVI.DIAMETRO_CAVO) AS SommaDiDIAMETRO_CAVO FROM TABELLA_RIEMPIMENTI LEFT JOIN TABELLA_CAVI ON TABELLA_RIEMPIMENTI.CAVO = TABELLA_CAVI.CAVO GROUP BY TABELLA_RIEMPIMENTI.PERCORSO HAVING (((TABELLA_RIEMPIMENTI.PERCORSO)=?));"
-                    Dim Dim2 As OleDb.OleDbConnection
                     ' The LocalFILLING setting decides which database the fill is read from and
                     ' written to. The query and the update below must use the same choice.
                     If My.Settings.ProjectNAME_NETWORK_LocalFILLING Then
@@ -147,7 +148,6 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     'AGGIORNAMENTO DELL'OCCUPAZIONE DEL PERCORSO IN TABELLA 
                     '*************************************************************************************************************************
                     Dim QRY_STRING1 As String = "UPDATE TABELLA_PERCORSI SET TABELLA_PERCORSI.RIEMPIMENTO_PERCORSO = ? WHERE (((TABELLA_PERCORSI.PERCORSO)=?));"
-                    Dim Dim3 As OleDb.OleDbConnection
                     If My.Settings.ProjectNAME_NETWORK_LocalFILLING Then
                         Dim3 = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn_LocalFILLING)
                     Else
@@ -167,7 +167,6 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     ' before squaring. Example: diameter 15 gives 7*7*3.14 = 153.86, not 176.63.
                     Dim QRY_STRING As String = "SELECT Sum(([DIAMETRO_CAVO]\2)*([DIAMETRO_CAVO]\2)*3.14) AS SommaDiSUPERFICI_CAVO " &
                                                " FROM TABELLA_RIEMPIMENTI LEFT JOIN TABELLA_CAVI ON TABELLA_RIEMPIMENTI.CAVO = TABELLA_CAVI.CAVO GROUP BY TABELLA_RIEMPIMENTI.PERCORSO HAVING (((TABELLA_RIEMPIMENTI.PERCORSO)=?));"
-                    Dim Dim2 As OleDb.OleDbConnection
                     If My.Settings.ProjectNAME_NETWORK_LocalFILLING Then
                         Dim2 = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn_LocalFILLING)
                     Else
@@ -191,7 +190,6 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     'AGGIORNAMENTO DELL'OCCUPAZIONE DEL PERCORSO IN TABELLA 
                     '*************************************************************************************************************************
                     Dim QRY_STRING1 As String = "UPDATE TABELLA_PERCORSI SET TABELLA_PERCORSI.RIEMPIMENTO_PERCORSO = ? WHERE (((TABELLA_PERCORSI.PERCORSO)=?));"
-                    Dim Dim3 As OleDb.OleDbConnection
                     If My.Settings.ProjectNAME_NETWORK_LocalFILLING Then
                         Dim3 = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn_LocalFILLING)
                     Else
@@ -208,6 +206,8 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                 End If
             End If
         Catch ex As Exception
+            If Dim2 IsNot Nothing Then Dim2.Close()
+            If Dim3 IsNot Nothing Then Dim3.Close()
             Me.Cursor = Cursors.Default
             Dim METHOD_NAME As System.Reflection.MethodBase = (New StackFrame()).GetMethod()
             Dim MSG_BOX As String = (ex.Message & vbCrLf & "(" & Me.Name & " - " & METHOD_NAME.Name & ")")
@@ -223,7 +223,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             Dim iii As Integer = 0
             Me.Cursor = Cursors.WaitCursor
 
-            Do While iii <> max_row
+            Do While iii <= max_row
                 ' The scan moves the current row, so the grid is left on the row where the loop
                 ' stopped.
                 C1TrueDBGrid1.Row() = iii
@@ -234,7 +234,8 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                 End If
                 iii = iii + 1
             Loop
-            If iii <> -1 Then Return iii
+            Me.Cursor = Cursors.Default
+            If iii <= max_row Then Return iii
             Return -1
         Catch ex As Exception
             Return -1
@@ -309,6 +310,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                 Dim1.Close()
                 Return False
             Else
+                Dim1.Close()
                 Return False
             End If
         Catch ex As Exception
@@ -392,6 +394,13 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             Call Load_DataBASE(QRY_STRING)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            Dim METHOD_NAME As System.Reflection.MethodBase = (New StackFrame()).GetMethod()
+            Dim MSG_BOX As String = (ex.Message & vbCrLf & "(" & Me.Name & " - " & METHOD_NAME.Name & ")")
+            MsgBox(MSG_BOX, MsgBoxStyle.Critical, "DalroZo error information ...")
+            BGA_Event_MANAGEMENT.RegistrazioneEVENTO("Error: " & MSG_BOX)
+            Clipboard.Clear()
+            Clipboard.SetText(MSG_BOX)
         End Try
     End Sub
 
