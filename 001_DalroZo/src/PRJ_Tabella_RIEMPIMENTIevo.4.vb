@@ -288,6 +288,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     Else
                         OleDbConn = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                     End If
+                    Using OleDbConn
                     OleDbConn.Open()
                     Dim MyDataSet As DataSet = New DataSet
                     Dim MyOleDbDataAdapter As OleDbDataAdapter = New OleDbDataAdapter(strSelect, OleDbConn)
@@ -309,6 +310,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO_INPUT, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
                     End If
                     OleDbConn.Close()
+                    End Using
                 End If
             Else
                 If Not (RECORD_PERCORSO = -1) Then
@@ -328,11 +330,13 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     Else
                         MyConnectionWORK = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                     End If
+                    Using MyConnectionWORK
                     MyConnectionWORK.Open()
                     Dim MyCurrent_Cmd = New OleDbCommand(QRY_STRING_Project, MyConnectionWORK)
                     MyCurrent_Cmd.Parameters.AddWithValue("@PERCORSO", PERCORSO_INPUT)
                     MyCurrent_Cmd.ExecuteNonQuery()
                     MyConnectionWORK.Close()
+                    End Using
                 End If
             End If
             ' The cable length is recalculated once, after the tray work, for the cable that is
@@ -395,6 +399,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         Else
                             OleDbConn = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                         End If
+                        Using OleDbConn
                         OleDbConn.Open()
                         Dim MyDataSet As DataSet = New DataSet
                         Dim MyOleDbDataAdapter As OleDbDataAdapter = New OleDbDataAdapter(strSelect, OleDbConn)
@@ -410,6 +415,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                             PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO_INPUT, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
                         End If
                         OleDbConn.Close()
+                        End Using
                     End If
                 Else
                     If Not (RECORD_PERCORSO = -1) Then
@@ -425,11 +431,13 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         Else
                             MyConnectionWORK = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                         End If
+                        Using MyConnectionWORK
                         MyConnectionWORK.Open()
                         Dim MyCurrent_Cmd = New OleDbCommand(QRY_STRING_Project, MyConnectionWORK)
                         MyCurrent_Cmd.Parameters.AddWithValue("@PERCORSO", PERCORSO_INPUT)
                         MyCurrent_Cmd.ExecuteNonQuery()
                         MyConnectionWORK.Close()
+                        End Using
                     End If
                 End If
             Next
