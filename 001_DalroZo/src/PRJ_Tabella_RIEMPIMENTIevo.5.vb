@@ -43,9 +43,9 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
                     Dim CONN As OleDbConnection
                     Dim ds2 As DataSet
-                    ' LIKE gets the name without added wildcards, so % or _ in a tray name can
-                    ' match other trays. ORDER BY ID makes Rows(0) the lowest-ID match.
-                    Dim selectstringFORMING As String = "Select * From TABELLA_PERCORSI " & "WHERE PERCORSO LIKE ? ORDER BY ID"
+                    ' The name is matched exactly with =. ORDER BY ID makes Rows(0) the lowest-ID
+                    ' match.
+                    Dim selectstringFORMING As String = "Select * From TABELLA_PERCORSI " & "WHERE PERCORSO = ? ORDER BY ID"
 
                     ' Every connection here follows this same setting, so the reads and writes all
                     ' reach one database.
@@ -144,7 +144,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
                             ' The tray is looked up again by the name found earlier, this time
                             ' also reading LIVELLO_PERCORSO.
-                            selectstringFORMING = "Select * From TABELLA_PERCORSI " & "WHERE PERCORSO LIKE ? ORDER BY ID"
+                            selectstringFORMING = "Select * From TABELLA_PERCORSI " & "WHERE PERCORSO = ? ORDER BY ID"
 
                             If My.Settings.ProjectNAME_NETWORK_LocalFILLING = True Then
                                 CONN = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn_LocalFILLING)
@@ -179,7 +179,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                             PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.ToolStripButton1.Enabled = True
                             PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Update_DataBASE()
                         Else
-                            ' This matches the name exactly with =, unlike the LIKE lookups above.
+                            ' This matches the name exactly with =, like the lookups above.
                             selectstring = "UPDATE TABELLA_PERCORSI SET TABELLA_PERCORSI.MARKER = True WHERE (((TABELLA_PERCORSI.PERCORSO)=?)); "
 
 
