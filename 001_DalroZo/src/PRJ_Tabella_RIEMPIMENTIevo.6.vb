@@ -41,12 +41,12 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         ' A single trailing digit is kept as a suffix and the letter before it is
                         ' shifted, e.g. "TR10B2" becomes "TR10C2". With two trailing digits the
                         ' shifted character is a digit, which the letter table does not map, so
-                        ' Nothing comes back and that character is dropped from the new name.
+                        ' Nothing comes back and the new name is left unset.
                         If IsNumeric(SEZ_modif) = True Then
                             SEZ_modif = PERCORSO_previous.Substring(Len(PERCORSO_previous) - 2, 1)
-                            PERCORSO_MOD = PERCORSO_previous.Substring(0, Len(PERCORSO_previous) - 2) & String_downgrade_CHAR(SEZ_modif) & PERCORSO_previous.Substring(Len(PERCORSO_previous) - 1, 1)
+                            If String_downgrade_CHAR(SEZ_modif) IsNot Nothing Then PERCORSO_MOD = PERCORSO_previous.Substring(0, Len(PERCORSO_previous) - 2) & String_downgrade_CHAR(SEZ_modif) & PERCORSO_previous.Substring(Len(PERCORSO_previous) - 1, 1)
                         Else
-                            PERCORSO_MOD = PERCORSO_previous.Substring(0, Len(PERCORSO_previous) - 1) & String_downgrade_CHAR(SEZ_modif)
+                            If String_downgrade_CHAR(SEZ_modif) IsNot Nothing Then PERCORSO_MOD = PERCORSO_previous.Substring(0, Len(PERCORSO_previous) - 1) & String_downgrade_CHAR(SEZ_modif)
                         End If
                     ElseIf Tipo_modifica = "DOWNGRADE" Then
                         Dim SEZ_modif As String = PERCORSO_previous.Substring(Len(PERCORSO_previous) - 1, 1)
@@ -89,8 +89,12 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         ' PERCORSO_MOD is still Nothing when Tipo_modifica is neither UPGRADE nor
                         ' DOWNGRADE. An empty string is bound instead, because a Nothing value
                         ' would leave the parameter unset.
-                        DaLIVELLIPercorsi.SelectCommand.Parameters.AddWithValue("?", If(PERCORSO_MOD, String.Empty))
-                        DaLIVELLIPercorsi.Fill(DsLIVELLIPercorsi, "TMP_TABLE")
+                        Try
+                            DaLIVELLIPercorsi.SelectCommand.Parameters.AddWithValue("?", If(PERCORSO_MOD, String.Empty))
+                            DaLIVELLIPercorsi.Fill(DsLIVELLIPercorsi, "TMP_TABLE")
+                        Finally
+                            ConnectionOLE.Close()
+                        End Try
 
                         ' The shifted name must already exist in TABELLA_PERCORSI; otherwise this
                         ' row is left unchanged.
@@ -349,7 +353,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             Return Nothing
         End Try
 
-        ' Nothing marks an unmapped value; the caller above concatenates it as an empty string.
+        ' Nothing marks an unmapped value; the caller above then leaves the new name unset.
         Return Nothing
 
     End Function
