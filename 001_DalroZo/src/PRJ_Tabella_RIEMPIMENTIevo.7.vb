@@ -214,6 +214,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                             ERP_dataconnection_percorso = New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
                         End If
                         ERP_dataconnection_percorso.Open()
+                        Try
                         Dim ERP_dataset_percorso As System.Data.DataSet = New System.Data.DataSet
                         Dim ERP_dataadapter_percorso As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter(STR_query_percorso, ERP_dataconnection_percorso)
                         ERP_dataadapter_percorso.SelectCommand.Parameters.AddWithValue("?", RCB_PERCORSO)
@@ -229,7 +230,9 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
                             Call PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(RCB_PERCORSO, RCB_RIEMPIMENTO_PERCORSO, RCB_TIPO_PERCORSO, RCB_DIMENSIONE_PERCORSO, RCB_LUNGHEZZA_PERCORSO, RCB_LIVELLO_PERCORSO)
                         End If
-                        ERP_dataconnection_percorso.Close()
+                        Finally
+                            ERP_dataconnection_percorso.Close()
+                        End Try
                     End If
                 Else
                     If ROW_percorso <> -1 Then
@@ -248,10 +251,13 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         End If
 
                         RCBc1conn.Open()
+                        Try
                         Dim RCBc1command As New OleDbCommand(RCBc1query, RCBc1conn)
                         RCBc1command.Parameters.AddWithValue("?", RCB_PERCORSO)
                         RCBc1command.ExecuteNonQuery()
-                        RCBc1conn.Close()
+                        Finally
+                            RCBc1conn.Close()
+                        End Try
                     End If
                 End If
             Next I_RCB
