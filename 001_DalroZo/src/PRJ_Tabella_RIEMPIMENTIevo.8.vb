@@ -91,7 +91,12 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             TMPDataSet = New DataSet()
             Dim My_COMMAND = New System.Data.OleDb.OleDbDataAdapter(Sql, My_Connection)
             My_COMMAND.SelectCommand.Parameters.AddWithValue("?", Cavo)
-            My_COMMAND.Fill(TMPDataSet, "TMP_TABLE")
+            Try
+                My_COMMAND.Fill(TMPDataSet, "TMP_TABLE")
+            Catch
+                My_Connection.Close()
+                Throw
+            End Try
             TMPDataSet.AcceptChanges()
             My_Connection.Close()
             ' Count - 1 <> -1 means the query returned at least one row.
@@ -135,7 +140,12 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             Dim My_COMMAND = New System.Data.OleDb.OleDbDataAdapter(Sql, My_Connection)
             My_COMMAND.SelectCommand.Parameters.AddWithValue("?", Cavo)
 
-            My_COMMAND.Fill(TMPDataSet, "TMP_TABLE")
+            Try
+                My_COMMAND.Fill(TMPDataSet, "TMP_TABLE")
+            Catch
+                My_Connection.Close()
+                Throw
+            End Try
             My_Connection.Close()
             ' With no matching row, the route part of the length stays 0.
             If TMPDataSet.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
@@ -182,6 +192,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
     ''' The steps run in order: mark user, delete, insert, recalculate, clear mark.
     ''' </summary>
     Public Sub Update_ProjectDb_From_LocalDB()
+        Dim Nota_Utente_Impostata As Boolean = False
         Try
             ' DoEvents lets the form repaint the cursor and status label before the blocking
             ' queries start.
@@ -202,6 +213,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_DATE_registation)
             My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_TIME_registation)
             My_COMMAND.ExecuteNonQuery()
+            Nota_Utente_Impostata = True
             My_Connection.Close()
             ' ---------------------------------------------------------------------------------------------
             Dim Sql2 As String = Nothing
@@ -244,6 +256,8 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     MsgBox(TmpStr, MsgBoxStyle.Exclamation)
                     BGA_Event_MANAGEMENT.RegistrazioneEVENTO("Error: " + TmpStr)
                 End Try
+                My_ConnectionSTEP0.Close()
+                Throw
             End Try
             My_ConnectionSTEP0.Close()
             '
@@ -269,6 +283,8 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     MsgBox(TmpStr, MsgBoxStyle.Exclamation)
                     BGA_Event_MANAGEMENT.RegistrazioneEVENTO("Error: " + TmpStr)
                 End Try
+                My_ConnectionSTEP1.Close()
+                Throw
             End Try
             My_ConnectionSTEP1.Close()
             ' ---------------------------------------------------------------------------------------------
@@ -307,7 +323,12 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     Dim TmpData2 As DataSet = New DataSet()
                     Dim mCmd2 = New System.Data.OleDb.OleDbDataAdapter(Sql, My_ConnectionSTEP3)
                     mCmd2.SelectCommand.Parameters.AddWithValue("?", TmpData.Tables("TMP_TABLE").Rows(i)("PERCORSO").ToString)
-                    mCmd2.Fill(TmpData2, "TMP_TABLE2")
+                    Try
+                        mCmd2.Fill(TmpData2, "TMP_TABLE2")
+                    Catch
+                        My_ConnectionSTEP3.Close()
+                        Throw
+                    End Try
 
                     If TmpData2.Tables("TMP_TABLE2").Rows.Count - 1 <> -1 Then
                         INT_PERCORSO = TmpData2.Tables("TMP_TABLE2").Rows(0)("PERCORSO").ToString
@@ -353,6 +374,27 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             Clipboard.SetText(TmpStr)
             MsgBox(TmpStr, MsgBoxStyle.Critical, "DalroZo error information ...")
             BGA_Event_MANAGEMENT.RegistrazioneEVENTO("Error: " & TmpStr)
+            If Nota_Utente_Impostata Then
+                Try
+                    Azzera_Nota_Utente()
+                Catch ex3 As Exception
+                    BGA_Event_MANAGEMENT.RegistrazioneEVENTO("Error: " & ex3.Message)
+                End Try
+            End If
+        End Try
+    End Sub
+    Private Sub Azzera_Nota_Utente()
+        Dim Sql As String = "UPDATE NETWORK_USERS SET NETWORK_USERS.NETUSER_NOTE = NULL WHERE NETWORK_USERS.NETUSER_CODE Like ? AND NETWORK_USERS.NETUSER_DATE like ? AND NETWORK_USERS.NETUSER_TIME like ? ;"
+        Dim My_Connection = New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
+        Try
+            My_Connection.Open()
+            Dim My_COMMAND = New System.Data.OleDb.OleDbCommand(Sql, My_Connection)
+            My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_NAME)
+            My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_DATE_registation)
+            My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_TIME_registation)
+            My_COMMAND.ExecuteNonQuery()
+        Finally
+            My_Connection.Close()
         End Try
     End Sub
     ''' <summary>
@@ -402,9 +444,9 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     End If
                     ' ---------------------------------------------------------------------------------------------
 
-                    Riempimento_Percorso = Format(SommaDelle_Sezioni / Dimensione_Percorso * 100, "0.00")
+                    Riempimento_Percorso = (SommaDelle_Sezioni / Dimensione_Percorso * 100).ToString("0.00", System.Globalization.CultureInfo.InvariantCulture)
                     ' The fill value is concatenated into the SQL as a literal. The "0.00" format
-                    ' must therefore give a point as decimal separator under the current culture.
+                    ' therefore uses the invariant culture, so the decimal separator is a point.
                     Sql = "UPDATE TABELLA_PERCORSI SET TABELLA_PERCORSI.RIEMPIMENTO_PERCORSO = " & Riempimento_Percorso & " WHERE (((TABELLA_PERCORSI.PERCORSO)=?));"
 
                     My_Connection = New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
@@ -452,7 +494,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     ' area of a circle whose diameter is 0.75 times the route dimension, as a
                     ' percentage. With areas of 452.16 and a dimension of 100: 452.16*1.2739 =
                     ' 576.01 and 37.5*37.5*3.14 = 4415.63, giving 13.04.
-                    Riempimento_Percorso = Format(((SommaDelle_Superfici * 1.2739) / (((Dimensione_Percorso * 0.75) / 2) * ((Dimensione_Percorso * 0.75) / 2) * 3.14)) * 100, "0.00")
+                    Riempimento_Percorso = (((SommaDelle_Superfici * 1.2739) / (((Dimensione_Percorso * 0.75) / 2) * ((Dimensione_Percorso * 0.75) / 2) * 3.14)) * 100).ToString("0.00", System.Globalization.CultureInfo.InvariantCulture)
 
                     Sql = "UPDATE TABELLA_PERCORSI SET TABELLA_PERCORSI.RIEMPIMENTO_PERCORSO = " & Riempimento_Percorso & " WHERE (((TABELLA_PERCORSI.PERCORSO)=?));"
 
