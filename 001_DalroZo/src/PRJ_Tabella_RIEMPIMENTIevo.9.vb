@@ -174,12 +174,15 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
                 conn = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
 
-                conn.Open()
-                ds = New DataSet
-                da = New OleDbDataAdapter(sqlString, conn)
-                da.Fill(ds, "TMP_TABLE")
-                ds.AcceptChanges()
-                conn.Close()
+                Try
+                    conn.Open()
+                    ds = New DataSet
+                    da = New OleDbDataAdapter(sqlString, conn)
+                    da.Fill(ds, "TMP_TABLE")
+                    ds.AcceptChanges()
+                Finally
+                    conn.Close()
+                End Try
 
                 ' Zero rows means no user currently holds the 'UPDATE_DB_PROJECT' mark, so the
                 ' local data can be copied to the project database.
@@ -218,12 +221,15 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
             conn = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
 
-            conn.Open()
-            ds = New DataSet
-            da = New OleDbDataAdapter(sqlString, conn)
-            da.Fill(ds, "TMP_TABLE")
-            ds.AcceptChanges()
-            conn.Close()
+            Try
+                conn.Open()
+                ds = New DataSet
+                da = New OleDbDataAdapter(sqlString, conn)
+                da.Fill(ds, "TMP_TABLE")
+                ds.AcceptChanges()
+            Finally
+                conn.Close()
+            End Try
 
             ' Same lock check as on closing: the upload runs only when no NETWORK_USERS row
             ' carries the 'UPDATE_DB_PROJECT' note.
