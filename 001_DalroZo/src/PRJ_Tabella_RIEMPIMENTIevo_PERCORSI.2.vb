@@ -163,9 +163,12 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                     Dim Dataset1 As DataSet = New DataSet
                     Dim MyOleDbDataAdapter As New System.Data.OleDb.OleDbDataAdapter(STR_TMP, MyOleDbConnection)
                     MyOleDbDataAdapter.SelectCommand.Parameters.AddWithValue("?", Percorso)
-                    MyOleDbDataAdapter.Fill(Dataset1, "TMP_TABLE")
-                    Dataset1.AcceptChanges()
-                    MyOleDbConnection.Close()
+                    Try
+                        MyOleDbDataAdapter.Fill(Dataset1, "TMP_TABLE")
+                        Dataset1.AcceptChanges()
+                    Finally
+                        MyOleDbConnection.Close()
+                    End Try
                     Dim Somma_Riempimento As Double = 0
                     If Dataset1.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
                         ' An all-null Sum comes back as DBNull, whose text is empty. It is read as
@@ -263,9 +266,12 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                     Dim Dataset1 As DataSet = New DataSet
                     Dim MyOleDbDataAdapter As New System.Data.OleDb.OleDbDataAdapter(STR_TMP, MyOleDbConnection)
                     MyOleDbDataAdapter.SelectCommand.Parameters.AddWithValue("?", Percorso)
-                    MyOleDbDataAdapter.Fill(Dataset1, "TMP_TABLE")
-                    Dataset1.AcceptChanges()
-                    MyOleDbConnection.Close()
+                    Try
+                        MyOleDbDataAdapter.Fill(Dataset1, "TMP_TABLE")
+                        Dataset1.AcceptChanges()
+                    Finally
+                        MyOleDbConnection.Close()
+                    End Try
                     Dim Somma_Riempimento As Double = 0
                     If Dataset1.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
                         If Dataset1.Tables("TMP_TABLE").Rows(0).Item(0).ToString <> "" Then
@@ -286,13 +292,16 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                         MyOleDbConnection_1 = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
                     End If
                     MyOleDbConnection_1.Open()
-                    Dim command_1 As New OleDbCommand(STR_tmp_1, MyOleDbConnection_1)
-                    ' CDbl reads the text that Format produced under the same current culture, so
-                    ' the decimal separator round-trips.
-                    command_1.Parameters.AddWithValue("?", CDbl(Riempimento_Percorso))
-                    command_1.Parameters.AddWithValue("?", Percorso)
-                    command_1.ExecuteNonQuery()
-                    MyOleDbConnection_1.Close()
+                    Try
+                        Dim command_1 As New OleDbCommand(STR_tmp_1, MyOleDbConnection_1)
+                        ' CDbl reads the text that Format produced under the same current culture, so
+                        ' the decimal separator round-trips.
+                        command_1.Parameters.AddWithValue("?", CDbl(Riempimento_Percorso))
+                        command_1.Parameters.AddWithValue("?", Percorso)
+                        command_1.ExecuteNonQuery()
+                    Finally
+                        MyOleDbConnection_1.Close()
+                    End Try
                 End If
 
 
@@ -369,7 +378,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                 TextBox4.Text = C1TrueDBGrid1.Columns("DIMENSIONE_PERCORSO").Value.ToString
                 TextBox5.Text = C1TrueDBGrid1.Columns("RIEMPIMENTO_PERCORSO").Value.ToString + " %"
                 TextBox6.Text = C1TrueDBGrid1.Columns("LIVELLO_PERCORSO").Value.ToString
-                TextBox7.Text = C1TrueDBGrid1.Columns("TIPO_PERCORSO").Value
+                TextBox7.Text = C1TrueDBGrid1.Columns("TIPO_PERCORSO").Value.ToString
                 ' Borders mark which picture matches the route type, compared without case. Any
                 ' other type leaves both borders unchanged.
                 If TextBox7.Text.ToUpper = "P" Then
@@ -480,6 +489,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
             MsgBox("Export to PDF: " & My.Settings.ProjectNAME & " (Project - Cabletray & Conduit).pdf successfully completed ...", MsgBoxStyle.Information)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Clipboard.Clear()
             Clipboard.SetText(ex.Message)
             MessageBox.Show(ex.Message)
@@ -493,6 +503,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
             MsgBox("Export to EXCEL: " & My.Settings.ProjectNAME & " (Project - Cabletray & Conduit).xls successfully completed ...", MsgBoxStyle.Information)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Clipboard.Clear()
             Clipboard.SetText(ex.Message)
             MessageBox.Show(ex.Message)
