@@ -276,14 +276,19 @@ BGA_Next02:
             End If
 
             cnDb.Open()
-            Dim cmdTemp As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand(BGA_Update, cnDb)
-            ' A tray type other than P, Z or T leaves REV_TP as Nothing. Concatenating it with ""
-            ' turns that into an empty string, so the column gets "" rather than a null.
-            cmdTemp.Parameters.AddWithValue("@REVISIONE_RIEMPIMENTO", "" & REV_TP)
-            cmdTemp.Parameters.AddWithValue("@CAVO", PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid1.Columns("CAVO").Value.ToString)
-            cmdTemp.Parameters.AddWithValue("@PERCORSO", C1TrueDBGrid1.Columns("PERCORSO").Value.ToString)
-            cmdTemp.ExecuteNonQuery()
-            cnDb.Close()
+            Try
+                Using cmdTemp As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand(BGA_Update, cnDb)
+                    ' A tray type other than P, Z or T leaves REV_TP as Nothing. Concatenating it with ""
+                    ' turns that into an empty string, so the column gets "" rather than a null.
+                    cmdTemp.Parameters.AddWithValue("@REVISIONE_RIEMPIMENTO", "" & REV_TP)
+                    cmdTemp.Parameters.AddWithValue("@CAVO", PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid1.Columns("CAVO").Value.ToString)
+                    cmdTemp.Parameters.AddWithValue("@PERCORSO", C1TrueDBGrid1.Columns("PERCORSO").Value.ToString)
+                    cmdTemp.ExecuteNonQuery()
+                End Using
+            Finally
+                cnDb.Close()
+                cnDb.Dispose()
+            End Try
 
             '''''' AGGIORNAMENTO DATABASE RIEMPIMENTI PER IL CAVO
             Dim BGA_Select As String = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO LIKE '" & PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid1.Columns("CAVO").Value.ToString.Replace("'", "''") & "' ORDER BY ID "
@@ -458,28 +463,31 @@ BGA_Next02:
                     End If
 
                     DB_Conn.Open()
-                    Dim ds As New DataSet
+                    Try
+                        Dim ds As New DataSet
 
-                    Dim da As New System.Data.OleDb.OleDbDataAdapter(DB_Select, DB_Conn)
-                    da.SelectCommand.Parameters.AddWithValue("@PERCORSO", BGA_PercorsoTmp)
-                    da.Fill(ds, "TMP_TABLE")
+                        Dim da As New System.Data.OleDb.OleDbDataAdapter(DB_Select, DB_Conn)
+                        da.SelectCommand.Parameters.AddWithValue("@PERCORSO", BGA_PercorsoTmp)
+                        da.Fill(ds, "TMP_TABLE")
 
-                    ' Count - 1 <> -1 holds when at least one row came back.
-                    If ds.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
-                        PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
-                        RIEMPIMENTO_PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
-                        TIPO_PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("TIPO_PERCORSO").ToString
-                        DIMENSIONE_PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("DIMENSIONE_PERCORSO").ToString
-                        LUNGHEZZA_PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_PERCORSO").ToString
-                        LIVELLO_PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("LIVELLO_PERCORSO").ToString
+                        ' Count - 1 <> -1 holds when at least one row came back.
+                        If ds.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
+                            PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
+                            RIEMPIMENTO_PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
+                            TIPO_PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("TIPO_PERCORSO").ToString
+                            DIMENSIONE_PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("DIMENSIONE_PERCORSO").ToString
+                            LUNGHEZZA_PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_PERCORSO").ToString
+                            LIVELLO_PERCORSO = ds.Tables("TMP_TABLE").Rows(0).Item("LIVELLO_PERCORSO").ToString
 
-                        Ricalcolo_Riempimento_Percorso(PERCORSO, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
-                    Else
-                        MsgBox("Attention cabletray: " & BGA_PercorsoTmp & " not present in database... ", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Pelrerio Info")
+                            Ricalcolo_Riempimento_Percorso(PERCORSO, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
+                        Else
+                            MsgBox("Attention cabletray: " & BGA_PercorsoTmp & " not present in database... ", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Pelrerio Info")
 
-                    End If
-
-                    DB_Conn.Close()
+                        End If
+                    Finally
+                        DB_Conn.Close()
+                        DB_Conn.Dispose()
+                    End Try
                 End If
             Else
                 If POS_percorso <> -1 Then
@@ -499,10 +507,15 @@ BGA_Next02:
                     End If
 
                     cnDb.Open()
-                    Dim cmdTemp As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand(BGA_Update, cnDb)
-                    cmdTemp.Parameters.AddWithValue("@PERCORSO", BGA_PercorsoTmp)
-                    cmdTemp.ExecuteNonQuery()
-                    cnDb.Close()
+                    Try
+                        Using cmdTemp As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand(BGA_Update, cnDb)
+                            cmdTemp.Parameters.AddWithValue("@PERCORSO", BGA_PercorsoTmp)
+                            cmdTemp.ExecuteNonQuery()
+                        End Using
+                    Finally
+                        cnDb.Close()
+                        cnDb.Dispose()
+                    End Try
                 End If
             End If
 
