@@ -90,6 +90,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                     Else
                         mioConnessione = New OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                     End If
+                    Try
                     mioConnessione.Open()
                     Dim mioAccessCommand As New OleDb.OleDbCommand(StringSQL, mioConnessione)
                     ' OLE DB parameters are positional, and the "?" names are ignored. They must
@@ -99,6 +100,9 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                     mioAccessCommand.Parameters.AddWithValue("?", TORMEDOR_MemoryDATA.TORMEDOR_TEMP_DATA(i1).TEMP_STRING_3)
                     mioAccessCommand.ExecuteNonQuery()
                     mioConnessione.Close()
+                    Finally
+                        mioConnessione.Dispose()
+                    End Try
 
                 Next
 
