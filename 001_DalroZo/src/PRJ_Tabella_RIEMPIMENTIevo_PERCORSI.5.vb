@@ -70,9 +70,12 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                 m_OleDbConnectionX = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             End If
             m_OleDbConnectionX.Open()
-            Dim m_cmdX As New OleDb.OleDbCommand(Mysql, m_OleDbConnectionX)
-            m_cmdX.ExecuteNonQuery()
-            m_OleDbConnectionX.Close()
+            Try
+                Dim m_cmdX As New OleDb.OleDbCommand(Mysql, m_OleDbConnectionX)
+                m_cmdX.ExecuteNonQuery()
+            Finally
+                m_OleDbConnectionX.Close()
+            End Try
             ' The grid is reloaded without the MARKER filter so the full tray list is shown again.
             MySQL_SELECT = "SELECT * FROM TABELLA_PERCORSI ORDER BY PERCORSO "
             Load_DataBASE(MySQL_SELECT)
@@ -304,6 +307,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
     ''' ordered by CAVO.
     ''' </summary>
     Private Sub C1Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C1Button4.Click
+        Dim m_OleDbConnection As OleDb.OleDbConnection = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
 
@@ -313,7 +317,6 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
             ' order.
             Dim MySQL_SELECT = "SELECT * FROM TABELLA_RIEMPIMENTI WHERE(((TABELLA_RIEMPIMENTI.PERCORSO) =  ? )) ORDER BY CAVO; "
 
-            Dim m_OleDbConnection As OleDb.OleDbConnection = Nothing
             Dim m_DataSet As DataSet = Nothing
             m_OleDbConnection = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             m_OleDbConnection.Open()
@@ -335,6 +338,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
             m_OleDbConnection.Close()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            If m_OleDbConnection IsNot Nothing Then m_OleDbConnection.Close()
             Me.Cursor = Cursors.Default
             Dim st As System.Reflection.MethodBase = New System.Diagnostics.StackFrame().GetMethod
             Dim sMsg As String = ex.Message & vbNewLine & "(" & Me.Name & " - " & st.Name & ")"
