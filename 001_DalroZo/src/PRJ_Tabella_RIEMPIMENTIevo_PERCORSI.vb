@@ -207,6 +207,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
             C1TrueDBGrid1.Splits(0).DisplayColumns("TIPO_PERCORSO").Locked = True
 
         Catch MESSAGGIO_errore As Exception
+            If Not IsNothing(TORMEDOR_connection) Then TORMEDOR_connection.Close()
             Me.Cursor = Cursors.Default
             ' A StackFrame built with no arguments describes this method, so its name goes into
             ' the message.
