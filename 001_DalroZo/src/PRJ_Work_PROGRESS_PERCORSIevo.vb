@@ -125,6 +125,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
             C1TrueDBGrid1.Splits(0).DisplayColumns("DIMENSIONE_PERCORSO").Locked = True
             C1TrueDBGrid1.Splits(0).DisplayColumns("TIPO_PERCORSO").Locked = True
         Catch ex As Exception
+            If Me.TORMEDOR_connection IsNot Nothing Then Me.TORMEDOR_connection.Close()
             Me.Cursor = Cursors.Default
             ' StackFrame here returns this method, so the message names the form and the method
             ' where the error was caught. The message is also logged and left on the clipboard.
@@ -799,9 +800,9 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
             If (e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.PageUp Or e.KeyCode = Keys.PageDown Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.Home Or e.KeyCode = Keys.End) Then
                 '----------------------------------------------------------------------------------------------------------------------------------------
                 Aggiorna_Dati_Griglia()
-                ' The tray name is used as a LIKE pattern, so a name holding % or _ is matched as
-                ' a wildcard.
-                Dim SQL_qry As String = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO LIKE '" & Replace(Me.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
+                ' The tray name is compared as a whole value, so % or _ in a name match only
+                ' themselves.
+                Dim SQL_qry As String = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO = '" & Replace(Me.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
                 '----------------------------------------------------------------------------------------------------------------------------------------
                 Load_DataBASE_CAVI(SQL_qry)
             End If
