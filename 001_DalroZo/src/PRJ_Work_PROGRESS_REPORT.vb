@@ -35,7 +35,11 @@ Public Class PRJ_Work_PROGRESS_REPORT
             Dim CavoDataSet_PRJ As New DataSet
             ' The table name TABELLA_CAVI must match the name read back when the data source is
             ' set below.
-            adapter_PRJ.Fill(CavoDataSet_PRJ, "TABELLA_CAVI")
+            Try
+                adapter_PRJ.Fill(CavoDataSet_PRJ, "TABELLA_CAVI")
+            Finally
+                PRJ_dbConn.Dispose()
+            End Try
 
             'REPORT crystal
             Dim Report As New CrystalDecisions.CrystalReports.Engine.ReportDocument
@@ -48,6 +52,7 @@ Public Class PRJ_Work_PROGRESS_REPORT
                     MsgBox("Unable to locate report file:" & vbCrLf & Application.StartupPath & "\" & fileRPT & ".rpt")
                     ' When the file is missing the path is shown, the viewer stays empty and no
                     ' OPEN event is logged.
+                    Me.Cursor = Cursors.Default
                     Exit Sub
                 Else
                     Report.Load(Application.StartupPath & "\" & fileRPT & ".rpt")
@@ -60,6 +65,7 @@ Public Class PRJ_Work_PROGRESS_REPORT
                     'Controllo esistenza file
                     If Not System.IO.File.Exists(Application.StartupPath & "\" & fileRPT & ".rpt") Then
                         MsgBox("Unable to locate report file:" & vbCrLf & Application.StartupPath & "\" & fileRPT & ".rpt")
+                        Me.Cursor = Cursors.Default
                         Exit Sub
                     Else
                         Report.Load(Application.StartupPath & "\" & fileRPT & ".rpt")
