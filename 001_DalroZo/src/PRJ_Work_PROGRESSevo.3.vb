@@ -54,6 +54,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
             C1TrueDBGrid1.Splits(0).DisplayColumns("LUNGHEZZA_TOTALE").Locked = True
 
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Cursor = Cursors.Default
             Dim currentMethodName As MethodBase = New StackFrame().GetMethod()
             Dim MSG_ERR As String = ex.Message + ControlChars.CrLf + "(" + Me.Name + " - " + currentMethodName.Name + ")"
@@ -214,7 +215,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
                 End If
                 i = i + 1
             End While
-            If i <> -1 Then
+            If i <> N_records Then
                 Return i
             Else
                 Return -1
@@ -334,6 +335,8 @@ Partial Public Class PRJ_Work_PROGRESSevo
                   "FROM TABELLA_CAVI INNER JOIN CAPITOLI_TABELLA_CAVI ON TABELLA_CAVI.QUADRO_RIFERIMENTO = CAPITOLI_TABELLA_CAVI.QUADRO " &
                   "WHERE (((TABELLA_CAVI.CAVO) Not Like 'BRIDGE%')) " &
                   "ORDER BY " + QRY_STRING_Order_WorkProgress
+
+            Verifica_Modifiche_DataBASE_CAVI()
 
             Load_DataBASE(QRY_STRING)
 

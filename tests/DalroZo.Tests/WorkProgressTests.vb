@@ -97,6 +97,12 @@ Public Class WorkProgressTests
         wp.Zoom100.PerformClick()
         Assert.Equal(20, wp.C1TrueDBGrid1.RowHeight)
         Assert.Empty(Messages)
+
+        ' View All offers to save an unsaved edit before it reloads.
+        Scrivi(wp.C1TrueDBGrid1, 0, "NOTE_CAVO", "pulled on Tuesday")
+        Answer = DialogResult.Yes
+        wp.ViewAllToolStripMenuItem.PerformClick()
+        Assert.Equal({"pulled on Tuesday"}, p.Sql("SELECT NOTE_CAVO FROM TABELLA_CAVI WHERE CAVO = 'C1'"))
     End Sub
 
     <Fact>
