@@ -418,13 +418,14 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
             ' This writes straight to the database on its own connection and bypasses
             ' TORMEDOR_dataset; the grid shows the result only after the reload below.
-            Dim objConnection As New OleDb.OleDbConnection(DATABASE_str)
+            Using objConnection As New OleDb.OleDbConnection(DATABASE_str)
             objConnection.Open()
 
             Dim myAdapterQDB As New OleDb.OleDbCommand(Query, objConnection)
             myAdapterQDB.ExecuteNonQuery()
 
             objConnection.Close()
+            End Using
 
             ' The reload uses the last query, so the grid keeps its current selection.
             Load_DataBASE(QRY_LAST_Query_WorkProgress)
