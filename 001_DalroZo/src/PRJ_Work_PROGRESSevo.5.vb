@@ -30,12 +30,13 @@ Partial Public Class PRJ_Work_PROGRESSevo
             ' The fresh copy of the template is cleared so the file holds only the rows inserted
             ' below.
             Dim SQLquery_del As String = "DELETE * FROM TABELLA_CAVI "
-            Dim Conn_del As New OleDb.OleDbConnection(PathFILE_accdb)
-            Dim Comm_del As OleDb.OleDbCommand
-            Conn_del.Open()
-            Comm_del = New OleDb.OleDbCommand(SQLquery_del, Conn_del)
-            Comm_del.ExecuteNonQuery()
-            Conn_del.Close()
+            Using Conn_del As New OleDb.OleDbConnection(PathFILE_accdb)
+                Dim Comm_del As OleDb.OleDbCommand
+                Conn_del.Open()
+                Comm_del = New OleDb.OleDbCommand(SQLquery_del, Conn_del)
+                Comm_del.ExecuteNonQuery()
+                Conn_del.Close()
+            End Using
 
 
             Dim PathFILE_accdb_SOURCE As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & My.Settings.ProjectNAME_FOLDER & "\" & My.Settings.ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & My.Settings.ProjectNAME_ACCDB_PASS
@@ -49,12 +50,13 @@ Partial Public Class PRJ_Work_PROGRESSevo
             "FROM TABELLA_CAVI INNER JOIN CAPITOLI_TABELLA_CAVI ON TABELLA_CAVI.QUADRO_RIFERIMENTO = CAPITOLI_TABELLA_CAVI.QUADRO " &
             "WHERE (((TABELLA_CAVI.CAVO) Not Like 'BRIDGE%')) ORDER BY CAPITOLI_TABELLA_CAVI.CAPITOLO, TABELLA_CAVI.CAVO; "
 
-            Dim Conn1 As New OleDb.OleDbConnection(PathFILE_accdb_SOURCE)
-            Dim Comm1 As OleDb.OleDbCommand
-            Conn1.Open()
-            Comm1 = New OleDb.OleDbCommand(SQLquery1, Conn1)
-            Comm1.ExecuteNonQuery()
-            Conn1.Close()
+            Using Conn1 As New OleDb.OleDbConnection(PathFILE_accdb_SOURCE)
+                Dim Comm1 As OleDb.OleDbCommand
+                Conn1.Open()
+                Comm1 = New OleDb.OleDbCommand(SQLquery1, Conn1)
+                Comm1.ExecuteNonQuery()
+                Conn1.Close()
+            End Using
 
             Me.Cursor = Cursors.Default
 
@@ -144,7 +146,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
                         ' One connection and query run per grid row, so the time grows with the
                         ' number of cables. This is why the opening prompt warns that it takes
                         ' minutes.
-                        Dim SQLquery As String = " SELECT * FROM TABELLA_CAVI WHERE CAVO LIKE ?"
+                        Dim SQLquery As String = " SELECT * FROM TABELLA_CAVI WHERE CAVO = ?"
                         Dim connPepa As OleDb.OleDbConnection
                         connPepa = New OleDb.OleDbConnection(PathFILE_accdb)
 
@@ -156,8 +158,11 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
                         Dim da As New OleDb.OleDbDataAdapter(SQLquery, connPepa)
                         da.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1(J, "CAVO").ToString)
-                        da.Fill(ds, "TABELLA_CAVI")
-                        connPepa.Close()
+                        Try
+                            da.Fill(ds, "TABELLA_CAVI")
+                        Finally
+                            connPepa.Close()
+                        End Try
 
                         Dim Kcount_cab As Integer = 0
                         ' The default is Yes, so a row with no conflict imports without asking.
@@ -270,6 +275,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Dim sf As New StackFrame()
             Dim currentMethodName As String = sf.GetMethod.Name
             Dim errLine As String = ex.Message & ControlChars.CrLf & "(" & Me.Name & " - " & currentMethodName & ")"
@@ -323,12 +329,13 @@ Partial Public Class PRJ_Work_PROGRESSevo
                 ' The tmp table in the site file is emptied first so the comparison below sees
                 ' only the current project copy.
                 Dim SQLquery_del As String = "DELETE * FROM TABELLA_CAVI_tmp "
-                Dim Conn_del As New OleDb.OleDbConnection(PathFILE_accdb)
-                Dim Comm_del As OleDb.OleDbCommand
-                Conn_del.Open()
-                Comm_del = New OleDb.OleDbCommand(SQLquery_del, Conn_del)
-                Comm_del.ExecuteNonQuery()
-                Conn_del.Close()
+                Using Conn_del As New OleDb.OleDbConnection(PathFILE_accdb)
+                    Dim Comm_del As OleDb.OleDbCommand
+                    Conn_del.Open()
+                    Comm_del = New OleDb.OleDbCommand(SQLquery_del, Conn_del)
+                    Comm_del.ExecuteNonQuery()
+                    Conn_del.Close()
+                End Using
 
 
                 '-----------------------------------------------------------------------------
@@ -338,12 +345,13 @@ Partial Public Class PRJ_Work_PROGRESSevo
                 ' intact. All project cables are copied, with no chapter or BRIDGE filter.
                 Dim SQLquery1 As String = "INSERT INTO TABELLA_CAVI_tmp IN '" & Replace(fd.FileName, "'", "''") & "' SELECT TABELLA_CAVI.* FROM TABELLA_CAVI;"
 
-                Dim Conn1 As New OleDb.OleDbConnection(PathFILE_accdb_SOURCE)
-                Dim Comm1 As OleDb.OleDbCommand
-                Conn1.Open()
-                Comm1 = New OleDb.OleDbCommand(SQLquery1, Conn1)
-                Comm1.ExecuteNonQuery()
-                Conn1.Close()
+                Using Conn1 As New OleDb.OleDbConnection(PathFILE_accdb_SOURCE)
+                    Dim Comm1 As OleDb.OleDbCommand
+                    Conn1.Open()
+                    Comm1 = New OleDb.OleDbCommand(SQLquery1, Conn1)
+                    Comm1.ExecuteNonQuery()
+                    Conn1.Close()
+                End Using
 
 
                 '-----------------------------------------------------------------------------
@@ -353,24 +361,26 @@ Partial Public Class PRJ_Work_PROGRESSevo
                 ' Null CAVO is also dropped. Nothing here empties NEWcable_SITE first, so running
                 ' this again appends the same rows again.
                 Dim SQLquery As String = "INSERT INTO NEWcable_SITE SELECT TABELLA_CAVI.* FROM TABELLA_CAVI LEFT JOIN TABELLA_CAVI_tmp ON TABELLA_CAVI.CAVO = TABELLA_CAVI_tmp.CAVO WHERE (((IIf([TABELLA_CAVI]![CAVO]=[TABELLA_CAVI_tmp]![CAVO],Null,[TABELLA_CAVI]![CAVO])) Is Not Null)); "
-                Dim Conn As New OleDb.OleDbConnection(PathFILE_accdb_DEST)
-                Dim Comm As OleDb.OleDbCommand
-                Conn.Open()
-                Comm = New OleDb.OleDbCommand(SQLquery, Conn)
-                Comm.ExecuteNonQuery()
-                Conn.Close()
+                Using Conn As New OleDb.OleDbConnection(PathFILE_accdb_DEST)
+                    Dim Comm As OleDb.OleDbCommand
+                    Conn.Open()
+                    Comm = New OleDb.OleDbCommand(SQLquery, Conn)
+                    Comm.ExecuteNonQuery()
+                    Conn.Close()
+                End Using
 
                 '-----------------------------------------------------------------------------
 
                 Dim SQLquery2 As String = "DELETE * FROM TABELLA_CAVI_tmp "
                 ' The project copy is removed from the site file again, so only the rows in
                 ' NEWcable_SITE remain.
-                Dim Conn2 As New OleDb.OleDbConnection(PathFILE_accdb_DEST)
-                Dim Comm2 As OleDb.OleDbCommand
-                Conn2.Open()
-                Comm2 = New OleDb.OleDbCommand(SQLquery2, Conn2)
-                Comm2.ExecuteNonQuery()
-                Conn2.Close()
+                Using Conn2 As New OleDb.OleDbConnection(PathFILE_accdb_DEST)
+                    Dim Comm2 As OleDb.OleDbCommand
+                    Conn2.Open()
+                    Comm2 = New OleDb.OleDbCommand(SQLquery2, Conn2)
+                    Comm2.ExecuteNonQuery()
+                    Conn2.Close()
+                End Using
 
                 Me.Cursor = Cursors.Default
 
