@@ -8,13 +8,13 @@ Partial Public Class PRJ_Work_PROGRESSevo
     Inherits System.Windows.Forms.Form
 
     Private Sub ExportDataForWEBToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExportDataForWEBToolStripMenuItem.Click
+        Dim _BGA_PRJ_Conn As OleDbConnection = Nothing
         Try
             Dim I As Integer
             Dim ROW_COUNT As Integer
             Dim ROW_NUMBER As Integer
             Dim RESULT_STRING As String
             Dim _BGA_PRJ_strConn As String
-            Dim _BGA_PRJ_Conn As OleDbConnection
             Dim QRY_STRING As String
             Dim DS_CAVI As DataSet
 
@@ -166,6 +166,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
                     ' A new connection is built for each cable. It is opened and closed around
                     ' each Fill, so the file is not held open between cables.
                     BGA_PRJ_Conn = New OleDbConnection(BGA_PRJ_strConn)
+                    _BGA_PRJ_Conn = BGA_PRJ_Conn
 
                     Dim BGA_DBquery As String
 
@@ -294,6 +295,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
                     Dim BGA_PRJ_Conn As OleDbConnection
                     BGA_PRJ_Conn = New OleDbConnection(BGA_PRJ_strConn)
+                    _BGA_PRJ_Conn = BGA_PRJ_Conn
 
                     Dim BGA_DBquery As String
 
@@ -352,8 +354,10 @@ Partial Public Class PRJ_Work_PROGRESSevo
         Catch ex As Exception
             Me.Cursor = System.Windows.Forms.Cursors.Default
 
-            ' The error text is put on the clipboard so the user can paste it. Any file still open
-            ' stays open until the FileClose at the start of the next run.
+            ' The error text is put on the clipboard so the user can paste it. Any file or
+            ' connection still open is closed here.
+            FileClose()
+            If _BGA_PRJ_Conn IsNot Nothing Then _BGA_PRJ_Conn.Close()
             Clipboard.Clear()
             Clipboard.SetText(ex.Message)
             MessageBox.Show(ex.Message)
