@@ -136,7 +136,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
                         ' StreamReader defaults to UTF-8 unless a byte-order mark says otherwise.
                         ' A dump in another encoding will garble accented notes.
-                        Dim fs As New StreamReader(f.FileName)
+                        Using fs As New StreamReader(f.FileName)
 
                         Dim fields() As String
                         Dim vString As String
@@ -322,6 +322,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
                         End While
 
                         fs.Close()
+                        End Using
 
                     End If
 
