@@ -585,10 +585,9 @@ Partial Public Class PRJ_Work_PROGRESSevo
                     Dim OleDbDataSet_test_progress As DataSet
 
                     ' OleDb binds parameters by position, not by name, so the "@CODICE_CAVO" name
-                    ' below is only a label and the single ? receives that one value. LIKE with no
-                    ' wildcard in the code acts as an equality test, but a code that contains the
-                    ' provider's wildcard characters can match other records too.
-                    Dim sql_conn_test_progress As String = " Select * From ANAGRAFICA_CAVI WHERE CODICE_CAVO Like ? ORDER BY ID"
+                    ' below is only a label and the single ? receives that one value. The code is
+                    ' compared for equality, so only records with that exact code are returned.
+                    Dim sql_conn_test_progress As String = " Select * From ANAGRAFICA_CAVI WHERE CODICE_CAVO = ? ORDER BY ID"
 
                     OleDbConnection_test_progress = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                     OleDbConnection_test_progress.Open()

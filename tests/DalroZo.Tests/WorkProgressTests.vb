@@ -108,7 +108,10 @@ Public Class WorkProgressTests
     <Fact>
     Public Sub Work_Progress_Info_Data_items_fill_every_listed_cable()
         Dim p = Cantiere()
-        p.Sql("INSERT INTO ANAGRAFICA_CAVI (CODICE_CAVO, WP_TIPO_CAVO, WP_TIPOLOGIA_CAVO, WP_GRUPPO_PER_SEZIONE, WP_FILI_CAVO) VALUES ('FG7', 'Power', 'LV', 'G1', '3')")
+        ' C1's code FG_7 takes its own record, not FGA7 listed before it.
+        p.Sql("INSERT INTO ANAGRAFICA_CAVI (CODICE_CAVO, WP_TIPO_CAVO) VALUES ('FGA7', 'Wrong')")
+        p.Sql("INSERT INTO ANAGRAFICA_CAVI (CODICE_CAVO, WP_TIPO_CAVO, WP_TIPOLOGIA_CAVO, WP_GRUPPO_PER_SEZIONE, WP_FILI_CAVO) VALUES ('FG7', 'Power', 'LV', 'G1', '3'), ('FG_7', 'Power', 'LV', 'G1', '3')")
+        p.Sql("UPDATE TABELLA_CAVI SET CODICE_CAVO = 'FG_7' WHERE CAVO = 'C1'")
         Dim wp = ApriCavi(p)
         Answer = DialogResult.Yes
         Dim voci = {wp.InsertCableListNToolStripMenuItem, wp.InsertSystemsDataToolStripMenuItem, wp.InsertMacroAreaToolStripMenuItem,
