@@ -93,6 +93,7 @@ Public Class TORMEDOR_Events
             TORMEDOR_Settings_GRID1()
 
         Catch ex As Exception
+            If TORMEDOR_connection IsNot Nothing Then TORMEDOR_connection.Close()
             Me.Cursor = Cursors.Default
             Clipboard.Clear()
             Dim mb As MethodBase = New StackFrame().GetMethod()
