@@ -42,7 +42,9 @@ Public Class TORMEDOR_SystemINFO
                     tnItem = tnCategory.Nodes.Add(My.Settings.TORMEDOR_SystemDevices(i).Replace("Win32_", ""))
                     moServer = New ManagementObjectSearcher("Select * from " & My.Settings.TORMEDOR_SystemDevices(i))
                     For Each moObject In moServer.Get()
-                        tnItem.Nodes.Add(moObject("Caption").ToString)
+                        If moObject("Caption") IsNot Nothing Then
+                            tnItem.Nodes.Add(moObject("Caption").ToString)
+                        End If
                     Next
 
                 Catch ex As Management.ManagementException
@@ -111,7 +113,6 @@ Public Class TORMEDOR_SystemINFO
                 Next
             End If
 
-            lsvProperties.EndUpdate()
         Catch myerror As Exception
 
             '_______________________________________
@@ -127,6 +128,8 @@ Public Class TORMEDOR_SystemINFO
             '_______________________________________
             Exit Sub
 
+        Finally
+            lsvProperties.EndUpdate()
         End Try
 
     End Sub
