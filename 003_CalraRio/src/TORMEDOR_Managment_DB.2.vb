@@ -71,6 +71,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 ' it visited. Fresh objects are needed so the name, columns and key set below go
                 ' to a new table and not to an object read from the file. The catalog is also
                 ' replaced and kept for later scans, so those scans see the table created here.
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -131,7 +132,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 ' password goes in Jet OLEDB:Database Password, and Open raises an error if it
                 ' does not fit the file.
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 ' The only marker for this step is TITOLO_3 in CARTIGLIO_TABELLA_CAVI, yet the
@@ -178,6 +179,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 comando = New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver1_4_0_0_Ver2", MsgBoxStyle.Information, "DalroZo")
             End If
 
@@ -273,6 +275,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizione = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -399,6 +402,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizione = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -529,6 +533,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizione = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -634,6 +639,7 @@ Partial Public Class TORMEDOR_Managment_DB
             ' A new connection and catalog are opened here whether or not any earlier step ran.
             ' The scans below therefore list the tables as the file holds them at this point,
             ' including every table appended above.
+            cnAdo.Close()
             cnAdo = New ADODB.Connection
             catalog = New ADOX.Catalog
             Tab = New ADOX.Table
@@ -655,6 +661,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizionec = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -735,6 +742,7 @@ Partial Public Class TORMEDOR_Managment_DB
 
             ' Reopened again for the same reason before the following scans. The catalog set here,
             ' or the one set by a later creation block, is the one later scans read.
+            cnAdo.Close()
             cnAdo = New ADODB.Connection
             catalog = New ADOX.Catalog
             Tab = New ADOX.Table
@@ -756,6 +764,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizionebo = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -842,6 +851,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizione = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -949,6 +959,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizione = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -1077,6 +1088,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizione = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -1119,6 +1131,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Next
 
                 If condizione = True Then
+                    cnAdo.Close()
                     cnAdo = New ADODB.Connection
                     catalog = New ADOX.Catalog
                     Tab = New ADOX.Table
@@ -1189,6 +1202,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizione = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -1456,6 +1470,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizione = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -1513,6 +1528,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizione = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table
@@ -1567,6 +1583,7 @@ Partial Public Class TORMEDOR_Managment_DB
             Next
 
             If condizione = True Then
+                cnAdo.Close()
                 cnAdo = New ADODB.Connection
                 catalog = New ADOX.Catalog
                 Tab = New ADOX.Table

@@ -7,6 +7,7 @@ Imports Mono.Data.Sqlite
 Namespace Global.System.Data.OleDb
 
     Friend Class OleDbConnection
+        Implements IDisposable
         Friend ReadOnly Sqlite As SqliteConnection
         ' Other files reached by this connection (ATTACH), by path.
         Friend ReadOnly Attached As New Dictionary(Of String, String)
@@ -23,6 +24,10 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             Sqlite.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Sqlite.Dispose()
         End Sub
 
         Public Function BeginTransaction() As OleDbTransaction
