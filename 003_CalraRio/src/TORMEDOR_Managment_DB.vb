@@ -12,6 +12,12 @@ Partial Public Class TORMEDOR_Managment_DB
       ' A lock file means the database is open; skip compaction.
       If FileInfo_ProjectNAME_Ldb.Exists = False Then
 
+        ' A compacted copy left by an earlier run is stale while the original still exists.
+        Dim FileInfo_Compact As New FileInfo(ProjectNAME_FOLDER & "\" & ProjectNAME & "compact.ACCDB")
+        If FileInfo_Compact.Exists AndAlso File.Exists(ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB) Then
+          FileInfo_Compact.Delete()
+        End If
+
         Dim objJetEngine _
             = New JRO.JetEngine()
         ' Writes a separate copy with the same password; failure here leaves the original intact.
@@ -33,6 +39,12 @@ Partial Public Class TORMEDOR_Managment_DB
       End If
 
     Catch ex As Exception
+      ' If the original is already gone, put the compacted copy back under the original name.
+      Dim CompactPath As String = ProjectNAME_FOLDER & "\" & ProjectNAME & "compact.ACCDB"
+      Dim OriginalPath As String = ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB
+      If Not File.Exists(OriginalPath) AndAlso File.Exists(CompactPath) Then
+        File.Move(CompactPath, OriginalPath)
+      End If
       Return False
     End Try
 

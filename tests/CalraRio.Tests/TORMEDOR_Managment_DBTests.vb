@@ -30,6 +30,8 @@ Public Class TORMEDOR_Managment_DBTests
                     "WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 300) INSERT INTO TABELLA_EVENTI (EVENTO) SELECT printf('%.2000d', i) FROM n;" &
                     "DELETE FROM TABELLA_EVENTI")
         Dim size = New FileInfo(project.FilePath).Length
+        ' A compacted copy left by an earlier run does not stop the compaction.
+        File.WriteAllText(Path.Combine(project.Folder, "Jobcompact.ACCDB"), "")
 
         Assert.Equal(True, TORMEDOR_Managment_DB.CompattaDB_Pelrerio("Job", project.Folder, "Job.accdb", "pw"))
 
