@@ -411,7 +411,7 @@ Public Class PRJ_Revisione_BOBINEevo
     Private Sub ColumnFilterToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles ColumnFilterToolStripMenuItem.Click
         Try
             Dim i As Int32
-            Dim filterOn As Boolean = Me.ColumnFilterToolStripMenuItem.Checked
+            Dim filterOn As Boolean = Not Me.ColumnFilterToolStripMenuItem.Checked
             For i = 0 To Me.C1TrueDBGrid1.Columns.Count - 1 Step 1
                 If filterOn = True Then
                     Me.C1TrueDBGrid1.Columns(i).FilterDropdown = True
@@ -421,9 +421,9 @@ Public Class PRJ_Revisione_BOBINEevo
                     Me.C1TrueDBGrid1.Columns(i).FilterMultiSelect = False
                 End If
             Next i
-            ' The item does not toggle itself on click, so its check mark is flipped here, after
-            ' the columns have been set from its previous state.
-            Me.ColumnFilterToolStripMenuItem.Checked = Not filterOn
+            ' The item does not toggle itself on click, so its check mark is flipped here: an unchecked
+            ' item turns every column's filter dropdown on.
+            Me.ColumnFilterToolStripMenuItem.Checked = filterOn
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             Dim st As StackFrame = New StackFrame()
