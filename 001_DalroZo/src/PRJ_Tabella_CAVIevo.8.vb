@@ -287,7 +287,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                     Dim strConn As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" + My.Settings.ProjectNAME_FOLDER + "\" + My.Settings.ProjectNAME_ACCDB + ";Jet OLEDB:Database Password=" + My.Settings.ProjectNAME_ACCDB_PASS
                     ' Access OLE DB binds ? markers by position, so the "@CAVO" name is ignored
                     ' and only the parameter order counts.
-                    Dim QUERY As String = "DELETE * FROM TABELLA_RIEMPIMENTI WHERE CAVO LIKE ?"
+                    Dim QUERY As String = "DELETE * FROM TABELLA_RIEMPIMENTI WHERE CAVO = ?"
                     Dim cn As New System.Data.OleDb.OleDbConnection(strConn)
                     Try
                         cn.Open()
@@ -297,7 +297,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                         cn.Close()
 
                         'TABELLA_INTERCONNESSIONI
-                        QUERY = "DELETE * FROM TABELLA_INTERCONNESSIONI WHERE CAVO LIKE ?"
+                        QUERY = "DELETE * FROM TABELLA_INTERCONNESSIONI WHERE CAVO = ?"
                         cn = New System.Data.OleDb.OleDbConnection(strConn)
                         cn.Open()
                         cmd = New System.Data.OleDb.OleDbCommand(QUERY, cn)
