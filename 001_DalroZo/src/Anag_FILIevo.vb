@@ -52,6 +52,7 @@ Public Class Anag_FILIevo
             ' Update runs on a closed connection.
             BGA_connection.Close()
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Me.Cursor = Cursors.Default
             ' A StackFrame built here names the method that caught the error, and that name is
             ' added to the message. The message also goes to the clipboard so it can be pasted
@@ -832,10 +833,12 @@ Public Class Anag_FILIevo
             BGA_connection.Open()
 
             BGA_dataset = New DataSet()
-            Dim BGA_dataadapter = New OleDbDataAdapter(BGA_sqlquery, BGA_connection)
-            BGA_dataadapter.Fill(BGA_dataset, "ANAGRAFICA_FILI")
-
-            BGA_connection.Close()
+            Try
+                Dim BGA_dataadapter = New OleDbDataAdapter(BGA_sqlquery, BGA_connection)
+                BGA_dataadapter.Fill(BGA_dataset, "ANAGRAFICA_FILI")
+            Finally
+                BGA_connection.Close()
+            End Try
 
             ' Rows.Count - 1 <> -1 holds for any non-empty table. The project table is read here
             ' only to count its rows.
@@ -858,9 +861,12 @@ Public Class Anag_FILIevo
 
                     Dim BGA_connection_ = New OleDbConnection(BGA_strConn_)
                     BGA_connection_.Open()
-                    Dim BGA_command_ As New OleDbCommand(BGA_sqlquery_, BGA_connection_)
-                    BGA_command_.ExecuteNonQuery()
-                    BGA_connection_.Close()
+                    Try
+                        Dim BGA_command_ As New OleDbCommand(BGA_sqlquery_, BGA_connection_)
+                        BGA_command_.ExecuteNonQuery()
+                    Finally
+                        BGA_connection_.Close()
+                    End Try
                 Else
 
                     Exit Sub
@@ -883,9 +889,12 @@ Public Class Anag_FILIevo
 
             Dim BGA_connection_BASE = New OleDbConnection(BGA_strConn_BASE)
             BGA_connection_BASE.Open()
-            Dim BGA_command_BASE As New OleDbCommand(BGA_sqlquery_BASE, BGA_connection_BASE)
-            BGA_command_BASE.ExecuteNonQuery()
-            BGA_connection_BASE.Close()
+            Try
+                Dim BGA_command_BASE As New OleDbCommand(BGA_sqlquery_BASE, BGA_connection_BASE)
+                BGA_command_BASE.ExecuteNonQuery()
+            Finally
+                BGA_connection_BASE.Close()
+            End Try
             MsgBox("Data Successfully exported to the database project ... ", vbInformation, "Pelrerio Info")
 
         Catch ex As Exception
@@ -926,9 +935,12 @@ Public Class Anag_FILIevo
 
             Dim BGA_connection_ = New OleDbConnection(BGA_strConn_)
             BGA_connection_.Open()
-            Dim BGA_command_ As New OleDbCommand(BGA_sqlquery_, BGA_connection_)
-            BGA_command_.ExecuteNonQuery()
-            BGA_connection_.Close()
+            Try
+                Dim BGA_command_ As New OleDbCommand(BGA_sqlquery_, BGA_connection_)
+                BGA_command_.ExecuteNonQuery()
+            Finally
+                BGA_connection_.Close()
+            End Try
 
             Dim BGA_strConn_Base, BGA_sqlquery_Base As String
             BGA_strConn_Base = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" _
@@ -942,9 +954,12 @@ Public Class Anag_FILIevo
 
             Dim BGA_connection_Base = New OleDbConnection(BGA_strConn_Base)
             BGA_connection_Base.Open()
-            Dim BGA_command_Base As New OleDbCommand(BGA_sqlquery_Base, BGA_connection_Base)
-            BGA_command_Base.ExecuteNonQuery()
-            BGA_connection_Base.Close()
+            Try
+                Dim BGA_command_Base As New OleDbCommand(BGA_sqlquery_Base, BGA_connection_Base)
+                BGA_command_Base.ExecuteNonQuery()
+            Finally
+                BGA_connection_Base.Close()
+            End Try
             MsgBox("Data Successfully exported to the database project ... ", vbInformation, "Pelrerio Info")
 
         Catch ex As Exception

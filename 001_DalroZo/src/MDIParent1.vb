@@ -642,13 +642,16 @@ Partial Public Class MDIParent1
             ToolStripStatusLabel18.Visible = True
             Dim conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             conn.Open()
-            Dim cmd As New OleDbCommand("UPDATE NETWORK_USERS SET NETWORK_USERS.NETUSER_QUADRO_RIFERIMENTO = ? WHERE NETWORK_USERS.NETUSER_CODE Like ? AND NETWORK_USERS.NETUSER_DATE like ? AND NETWORK_USERS.NETUSER_TIME like ? ;", conn)
-            cmd.Parameters.AddWithValue("@QUADRO", quadro)
-            cmd.Parameters.AddWithValue("@CODE", If(My.Settings.User_NAME, ""))
-            cmd.Parameters.AddWithValue("@DATE", If(My.Settings.User_DATE_registation, ""))
-            cmd.Parameters.AddWithValue("@TIME", If(My.Settings.User_TIME_registation, ""))
-            cmd.ExecuteNonQuery()
-            conn.Close()
+            Try
+                Dim cmd As New OleDbCommand("UPDATE NETWORK_USERS SET NETWORK_USERS.NETUSER_QUADRO_RIFERIMENTO = ? WHERE NETWORK_USERS.NETUSER_CODE Like ? AND NETWORK_USERS.NETUSER_DATE like ? AND NETWORK_USERS.NETUSER_TIME like ? ;", conn)
+                cmd.Parameters.AddWithValue("@QUADRO", quadro)
+                cmd.Parameters.AddWithValue("@CODE", If(My.Settings.User_NAME, ""))
+                cmd.Parameters.AddWithValue("@DATE", If(My.Settings.User_DATE_registation, ""))
+                cmd.Parameters.AddWithValue("@TIME", If(My.Settings.User_TIME_registation, ""))
+                cmd.ExecuteNonQuery()
+            Finally
+                conn.Close()
+            End Try
         Catch ex As Exception
             MostraErrore(ex, New StackFrame().GetMethod().Name)
         End Try

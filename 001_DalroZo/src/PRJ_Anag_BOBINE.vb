@@ -24,6 +24,7 @@ Public Class PRJ_Anag_BOBINE
             C1TrueDBGrid1.SetDataBinding(BindingSource1, "ANAGRAFICA_BOBINE", True)
             BGA_connection.Close()
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Errore(ex, New StackFrame().GetMethod().Name)
         End Try
     End Sub

@@ -87,6 +87,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
             Next i
 
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Cursor = Cursors.Default
             ' A StackFrame built with no skip count describes the current method, so sm.Name is
             ' the procedure holding this handler.
@@ -146,6 +147,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
             Next i
 
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Cursor = Cursors.Default
             Dim st As New StackFrame()
             Dim sm As System.Reflection.MethodBase = st.GetMethod

@@ -46,6 +46,7 @@ Public Class PRJ_Anag_CAVI_NULLI
             Next
 
         Catch ex As Exception
+            If TORMEDOR_connection IsNot Nothing Then TORMEDOR_connection.Close()
             Me.Cursor = Cursors.Default
             Dim ErrMessage As String = Nothing
             Dim st As New StackFrame
@@ -81,6 +82,7 @@ Public Class PRJ_Anag_CAVI_NULLI
             Next
 
         Catch ex As Exception
+            If TORMEDOR_connection IsNot Nothing Then TORMEDOR_connection.Close()
             Me.Cursor = Cursors.Default
             Dim ErrMessage As String = Nothing
             Dim st As New StackFrame

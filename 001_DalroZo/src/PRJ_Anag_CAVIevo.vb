@@ -62,6 +62,7 @@ Public Class PRJ_Anag_CAVIevo
             BGA_connection.Close()
 
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Me.Cursor = Cursors.Default
             ' A StackFrame built with no arguments describes the current method. Its name goes
             ' into the message, which is also copied to the clipboard.

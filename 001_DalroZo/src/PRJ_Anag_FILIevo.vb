@@ -69,6 +69,7 @@ Public Class PRJ_Anag_FILIevo
             C1TrueDBGrid1.SetDataBinding(BindingSource1, "ANAGRAFICA_FILI", True)
             BGA_connection.Close()
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             ' Every handler reports errors the same way. It restores the default cursor, shows a
             ' message ending with the form and method name, as in "(PRJ_Anag_FILIevo -
             ' Load_DataBASE)", and copies the same text to the clipboard.

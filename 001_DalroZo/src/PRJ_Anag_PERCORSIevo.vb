@@ -60,6 +60,7 @@ Public Class PRJ_Anag_PERCORSIevo
             ' itself when Update runs.
             TORMEDOR_connection.Close()
         Catch ex As Exception
+            If TORMEDOR_connection IsNot Nothing Then TORMEDOR_connection.Close()
             Me.Cursor = Cursors.Default
             Dim sf As System.Reflection.MethodBase = New StackFrame().GetMethod()
             Dim msg As String = ex.Message & vbCrLf & "(" & Me.Name & " - " & sf.Name & ")"

@@ -28,6 +28,7 @@ Public Class PRJ_Capitoli_CAVI
             C1TrueDBGrid1.Splits(0).DisplayColumns("ID").Visible = False
             RegistrazioneEVENTO("OPEN " & Me.Text)
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             MostraErrore(ex, New StackFrame().GetMethod())
         End Try
     End Sub

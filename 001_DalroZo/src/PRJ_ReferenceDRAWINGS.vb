@@ -84,6 +84,7 @@ Public Class PRJ_ReferenceDRAWINGS
 
 
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Cursor = Cursors.Default
             Clipboard.Clear()
             Dim currentMethodName As MethodBase = New StackFrame().GetMethod()

@@ -60,6 +60,7 @@ Public Class PRJ_Revisione_BOBINEevo
             BGA_connection.Close()
 
         Catch ex As Exception
+            If BGA_connection IsNot Nothing Then BGA_connection.Close()
             Me.Cursor = Cursors.Default
             ' StackFrame() without arguments describes the method that creates it, so sf.Name is
             ' the name of this handler. The same message replaces the clipboard contents so it can
@@ -843,8 +844,11 @@ Public Class PRJ_Revisione_BOBINEevo
                 ' matching rows give several new rows. A null REVISIONE becomes an empty string,
                 ' and then no row is copied.
                 adocmd.Parameters.AddWithValue("@REVISIONE", C1TrueDBGrid1.Columns("REVISIONE").Value.ToString)
-                adocmd.ExecuteNonQuery()
-                BGA_connection_ADD.Close()
+                Try
+                    adocmd.ExecuteNonQuery()
+                Finally
+                    BGA_connection_ADD.Close()
+                End Try
 
                 ' ** AGGIORNAMENTO GRIGLIA (VIEW ALL)
                 ViewAllToolStripMenuItem_Click(sender, e)
