@@ -33,13 +33,17 @@ Public Class Anag_FILIevo
             BGA_connection = New OleDbConnection(My.Settings.BGA_ANAG_strConn)
             BGA_connection.Open()
 
-            BGA_dataset = New DataSet()
-            BGA_dataadapter = New OleDbDataAdapter(BGA_sqlquery, BGA_connection)
+            Dim newDataset As New DataSet()
+            Dim newAdapter As New OleDbDataAdapter(BGA_sqlquery, BGA_connection)
             ' OleDbCommandBuilder derives the INSERT, UPDATE and DELETE used by later saves from
             ' this SELECT. That works only for a single-table query that returns a primary key or
             ' a unique column.
-            BGA_builder = New OleDbCommandBuilder(BGA_dataadapter)
-            BGA_dataadapter.Fill(BGA_dataset, "ANAGRAFICA_FILI")
+            Dim newBuilder As New OleDbCommandBuilder(newAdapter)
+            newAdapter.Fill(newDataset, "ANAGRAFICA_FILI")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            BGA_dataset = newDataset
+            BGA_dataadapter = newAdapter
+            BGA_builder = newBuilder
 
             ' "ANAGRAFICA_FILI" must match the table name given to Fill and to every Update call.
             ' Otherwise the grid binds to nothing and saves target a missing table.

@@ -15,10 +15,14 @@ Public Class PRJ_Anag_BOBINE
         Try
             BGA_connection = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             BGA_connection.Open()
-            BGA_dataset = New DataSet
-            BGA_dataadapter = New OleDbDataAdapter(QRY_STRING, BGA_connection)
-            BGA_builder = New OleDbCommandBuilder(BGA_dataadapter)
-            BGA_dataadapter.Fill(BGA_dataset, "ANAGRAFICA_BOBINE")
+            Dim newDataset As New DataSet
+            Dim newAdapter As New OleDbDataAdapter(QRY_STRING, BGA_connection)
+            Dim newBuilder As New OleDbCommandBuilder(newAdapter)
+            newAdapter.Fill(newDataset, "ANAGRAFICA_BOBINE")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            BGA_dataset = newDataset
+            BGA_dataadapter = newAdapter
+            BGA_builder = newBuilder
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "ANAGRAFICA_BOBINE"
             C1TrueDBGrid1.SetDataBinding(BindingSource1, "ANAGRAFICA_BOBINE", True)

@@ -44,14 +44,18 @@ Public Class PRJ_Anag_CAVIevo
 
             Me.BGA_connection = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             Me.BGA_connection.Open()
-            Me.BGA_dataset = New DataSet()
-            Me.BGA_dataadapter = New OleDb.OleDbDataAdapter(SQLstring, Me.BGA_connection)
+            Dim newDataset As New DataSet()
+            Dim newAdapter As New OleDb.OleDbDataAdapter(SQLstring, Me.BGA_connection)
             ' The command builder derives the INSERT, UPDATE and DELETE commands from this SELECT.
             ' The query must therefore read from a single table that has a key, or Update will
             ' fail later.
-            Me.BGA_builder = New OleDb.OleDbCommandBuilder(Me.BGA_dataadapter)
+            Dim newBuilder As New OleDb.OleDbCommandBuilder(newAdapter)
 
-            Me.BGA_dataadapter.Fill(Me.BGA_dataset, "ANAGRAFICA_CAVI")
+            newAdapter.Fill(newDataset, "ANAGRAFICA_CAVI")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            Me.BGA_dataset = newDataset
+            Me.BGA_dataadapter = newAdapter
+            Me.BGA_builder = newBuilder
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "ANAGRAFICA_CAVI"
             Me.C1TrueDBGrid1.DataSource = BindingSource1

@@ -54,15 +54,19 @@ Public Class PRJ_Anag_FILIevo
             ' The connection is opened for Fill and closed after it. During later Update calls the
             ' adapter opens and closes it on its own.
             BGA_connection.Open()
-            BGA_dataset = New DataSet
-            BGA_dataadapter = New OleDbDataAdapter(SqlString, BGA_connection)
+            Dim newDataset As New DataSet
+            Dim newAdapter As New OleDbDataAdapter(SqlString, BGA_connection)
             ' The builder generates the insert, update and delete commands from this select. It
             ' can do so only when the query reads a single table that has a primary key or unique
             ' column, which is why every query here selects * from ANAGRAFICA_FILI.
-            BGA_builder = New OleDbCommandBuilder(BGA_dataadapter)
+            Dim newBuilder As New OleDbCommandBuilder(newAdapter)
             ' The table name given to Fill must match the DataMember below and the name used in
             ' every Update call.
-            BGA_dataadapter.Fill(BGA_dataset, "ANAGRAFICA_FILI")
+            newAdapter.Fill(newDataset, "ANAGRAFICA_FILI")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            BGA_dataset = newDataset
+            BGA_dataadapter = newAdapter
+            BGA_builder = newBuilder
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "ANAGRAFICA_FILI"
             C1TrueDBGrid1.DataSource = BindingSource1

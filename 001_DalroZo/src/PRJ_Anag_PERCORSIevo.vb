@@ -43,14 +43,18 @@ Public Class PRJ_Anag_PERCORSIevo
             TORMEDOR_connection = New OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             TORMEDOR_connection.Open()
 
-            TORMEDOR_dataset = New DataSet
-            TORMEDOR_dataadapter = New OleDb.OleDbDataAdapter(sql, TORMEDOR_connection)
+            Dim newDataset As New DataSet
+            Dim newAdapter As New OleDb.OleDbDataAdapter(sql, TORMEDOR_connection)
             ' The builder derives INSERT, UPDATE and DELETE from this SELECT, so the query must
             ' stay a single-table select of ANAGRAFICA_PERCORSI that returns the key column.
-            TORMEDOR_builder = New System.Data.OleDb.OleDbCommandBuilder(TORMEDOR_dataadapter)
+            Dim newBuilder As New System.Data.OleDb.OleDbCommandBuilder(newAdapter)
             ' The table name "ANAGRAFICA_PERCORSI" must match the DataMember, the grid binding and
             ' every adapter Update call.
-            TORMEDOR_dataadapter.Fill(TORMEDOR_dataset, "ANAGRAFICA_PERCORSI")
+            newAdapter.Fill(newDataset, "ANAGRAFICA_PERCORSI")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            TORMEDOR_dataset = newDataset
+            TORMEDOR_dataadapter = newAdapter
+            TORMEDOR_builder = newBuilder
             BindingSource1.DataSource = TORMEDOR_dataset
             BindingSource1.DataMember = "ANAGRAFICA_PERCORSI"
 

@@ -41,13 +41,17 @@ Public Class PRJ_Revisione_BOBINEevo
             ' itself and closes it again, so later saves still work.
             BGA_connection = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             BGA_connection.Open()
-            BGA_dataset = New DataSet
-            BGA_dataadapter = New OleDb.OleDbDataAdapter(BGA_PRJ_SelectString, BGA_connection)
-            BGA_builder = New OleDb.OleDbCommandBuilder(BGA_dataadapter)
+            Dim newDataset As New DataSet
+            Dim newAdapter As New OleDb.OleDbDataAdapter(BGA_PRJ_SelectString, BGA_connection)
+            Dim newBuilder As New OleDb.OleDbCommandBuilder(newAdapter)
             ' OleDbCommandBuilder derives the INSERT, UPDATE and DELETE commands from this SELECT.
             ' The result must contain the table's key column for UPDATE and DELETE to be
             ' generated. Every query in this form selects * from the one table.
-            BGA_dataadapter.Fill(BGA_dataset, "CARTIGLIO_TABELLA_BOBINE")
+            newAdapter.Fill(newDataset, "CARTIGLIO_TABELLA_BOBINE")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            BGA_dataset = newDataset
+            BGA_dataadapter = newAdapter
+            BGA_builder = newBuilder
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "CARTIGLIO_TABELLA_BOBINE"
             C1TrueDBGrid1.DataSource = BindingSource1

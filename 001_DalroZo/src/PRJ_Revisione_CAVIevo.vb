@@ -62,11 +62,15 @@ Public Class PRJ_Revisione_CAVIevo
 
             BGA_connection = New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             BGA_connection.Open()
-            BGA_dataset = New System.Data.DataSet
-            BGA_dataadapter = New System.Data.OleDb.OleDbDataAdapter(selectSQL, BGA_connection)
-            BGA_builder = New System.Data.OleDb.OleDbCommandBuilder(BGA_dataadapter)
+            Dim newDataset As New System.Data.DataSet
+            Dim newAdapter As New System.Data.OleDb.OleDbDataAdapter(selectSQL, BGA_connection)
+            Dim newBuilder As New System.Data.OleDb.OleDbCommandBuilder(newAdapter)
             ' This table name must match the DataMember below and every Update call.
-            BGA_dataadapter.Fill(BGA_dataset, "CARTIGLIO_TABELLA_CAVI")
+            newAdapter.Fill(newDataset, "CARTIGLIO_TABELLA_CAVI")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            BGA_dataset = newDataset
+            BGA_dataadapter = newAdapter
+            BGA_builder = newBuilder
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "CARTIGLIO_TABELLA_CAVI"
             C1TrueDBGrid1.DataSource = BindingSource1

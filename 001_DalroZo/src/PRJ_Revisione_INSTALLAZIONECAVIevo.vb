@@ -33,15 +33,19 @@ Public Class PRJ_Revisione_INSTALLAZIONECAVIevo
             BGA_connection = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             BGA_connection.Open()
 
-            BGA_dataset = New DataSet
-            BGA_dataadapter = New OleDbDataAdapter(STRINGA_SQL_GRD, BGA_connection)
+            Dim newDataset As New DataSet
+            Dim newAdapter As New OleDbDataAdapter(STRINGA_SQL_GRD, BGA_connection)
             ' The builder derives the insert, update and delete commands from this SELECT. It can
             ' only do that while the query reads the single table
             ' CARTIGLIO_TABELLA_INSTALLAZIONE_CAVI and returns its key column.
-            BGA_builder = New OleDbCommandBuilder(BGA_dataadapter)
+            Dim newBuilder As New OleDbCommandBuilder(newAdapter)
             ' This table name must match the DataMember and the SetDataBinding member below and
             ' the name passed to every Update call.
-            BGA_dataadapter.Fill(BGA_dataset, "CARTIGLIO_TABELLA_INSTALLAZIONE_CAVI")
+            newAdapter.Fill(newDataset, "CARTIGLIO_TABELLA_INSTALLAZIONE_CAVI")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            BGA_dataset = newDataset
+            BGA_dataadapter = newAdapter
+            BGA_builder = newBuilder
 
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "CARTIGLIO_TABELLA_INSTALLAZIONE_CAVI"

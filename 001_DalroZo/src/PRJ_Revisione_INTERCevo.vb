@@ -32,13 +32,17 @@ Public Class PRJ_Revisione_INTERCevo
             ' A new DataSet replaces the old one on every load, so unsaved edits in the previous
             ' one are lost. The F3 and F4 searches and the duplicate command save or prompt before
             ' calling this.
-            BGA_dataset = New DataSet
-            BGA_dataadapter = New OleDb.OleDbDataAdapter(strSQL, BGA_connection)
+            Dim newDataset As New DataSet
+            Dim newAdapter As New OleDb.OleDbDataAdapter(strSQL, BGA_connection)
             ' The builder derives the insert, update and delete commands from this SELECT, so
             ' later saves depend on the columns and key the query returns.
-            BGA_builder = New OleDb.OleDbCommandBuilder(BGA_dataadapter)
+            Dim newBuilder As New OleDb.OleDbCommandBuilder(newAdapter)
             ' The DataTable name must match the DataMember and every Update call in this form.
-            BGA_dataadapter.Fill(BGA_dataset, "CARTIGLIO_TABELLA_INTERCONNESSIONI")
+            newAdapter.Fill(newDataset, "CARTIGLIO_TABELLA_INTERCONNESSIONI")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            BGA_dataset = newDataset
+            BGA_dataadapter = newAdapter
+            BGA_builder = newBuilder
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "CARTIGLIO_TABELLA_INTERCONNESSIONI"
             C1TrueDBGrid1.DataSource = BindingSource1

@@ -47,13 +47,17 @@ Public Class PRJ_Revisione_PASSevo
             ' and closes it afterwards, so later saves work on the closed connection.
             BGA_connection.Open()
             'Apro dataset
-            BGA_dataset = New DataSet
+            Dim newDataset As New DataSet
             'Apro dataadapter associato alla connessione
-            BGA_dataadapter = New System.Data.OleDb.OleDbDataAdapter(QRY_SQL, BGA_connection)
+            Dim newAdapter As New System.Data.OleDb.OleDbDataAdapter(QRY_SQL, BGA_connection)
             'Apro builder associato all'adapter
-            BGA_builder = New System.Data.OleDb.OleDbCommandBuilder(BGA_dataadapter)
+            Dim newBuilder As New System.Data.OleDb.OleDbCommandBuilder(newAdapter)
             'Compilo il dataset dall'adapter
-            BGA_dataadapter.Fill(BGA_dataset, "CARTIGLIO_TABELLA_PASSERELLE")
+            newAdapter.Fill(newDataset, "CARTIGLIO_TABELLA_PASSERELLE")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            BGA_dataset = newDataset
+            BGA_dataadapter = newAdapter
+            BGA_builder = newBuilder
             'Filtro i dati e li inserisco nel bindingsource
             Me.BindingSource1.DataSource = BGA_dataset
             'Compilo la datasource della griglia con i dati del bindingsource

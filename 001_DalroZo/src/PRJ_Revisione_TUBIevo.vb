@@ -32,15 +32,19 @@ Public Class PRJ_Revisione_TUBIevo
             Dim display As String = QRY_STRING
             BGA_connection = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             BGA_connection.Open()
-            BGA_dataset = New DataSet()
-            BGA_dataadapter = New OleDb.OleDbDataAdapter(display, BGA_connection)
+            Dim newDataset As New DataSet()
+            Dim newAdapter As New OleDb.OleDbDataAdapter(display, BGA_connection)
             ' The builder derives the INSERT, UPDATE and DELETE commands from this SELECT. Saving
             ' therefore works only while the query reads the single table CARTIGLIO_TABELLA_TUBI
             ' with its key column.
-            BGA_builder = New OleDb.OleDbCommandBuilder(BGA_dataadapter)
+            Dim newBuilder As New OleDb.OleDbCommandBuilder(newAdapter)
             ' The table name given here must match the DataMember below and the name used by every
             ' Update call.
-            BGA_dataadapter.Fill(BGA_dataset, "CARTIGLIO_TABELLA_TUBI")
+            newAdapter.Fill(newDataset, "CARTIGLIO_TABELLA_TUBI")
+            ' Stored only after Fill succeeds, so a failed load leaves the fields matching the grid.
+            BGA_dataset = newDataset
+            BGA_dataadapter = newAdapter
+            BGA_builder = newBuilder
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "CARTIGLIO_TABELLA_TUBI"
             C1TrueDBGrid1.DataSource = BindingSource1
