@@ -513,6 +513,7 @@ Public Class Anag_CAVIevo
     Private Sub ViewAllToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewAllToolStripMenuItem.Click
         Try
             Application.DoEvents()
+            Verifica_Modifiche_DataBASE()
             Me.Cursor = Cursors.WaitCursor
 
             '----------- Filter Cleaner --------------------
@@ -883,6 +884,7 @@ Public Class Anag_CAVIevo
             Application.DoEvents()
             Me.Cursor = Cursors.WaitCursor
 
+            Verifica_Modifiche_DataBASE()
             Dim User_Input As String = C1TrueDBGrid1.Columns("GRUPPO_CAVO").Value.ToString
             ' LIKE without wildcards matches the group name exactly, except that a '%' or '_'
             ' inside the name acts as a wildcard.

@@ -472,9 +472,9 @@ Public Class Anag_FILIevo
     End Sub
 
     ''' <summary>
-    ''' Clearing FilterText and FilterApplyText removes the filter-bar conditions before all rows
-    ''' are reloaded by ID. The group label is reset to "null" and hidden. Pending edits are not
-    ''' checked here, so the reload drops them.
+    ''' Pending edits are offered for saving first. Clearing FilterText and FilterApplyText then
+    ''' removes the filter-bar conditions before all rows are reloaded by ID. The group label is
+    ''' reset to "null" and hidden.
     ''' </summary>
     Private Sub ViewAllToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewAllToolStripMenuItem.Click
         Try
@@ -482,6 +482,7 @@ Public Class Anag_FILIevo
             Dim BGA_I As Integer
 
             Application.DoEvents()
+            Verifica_Modifiche_DataBASE()
             Me.Cursor = Cursors.WaitCursor
 
             For BGA_I = 0 To C1TrueDBGrid1.Columns.Count - 1

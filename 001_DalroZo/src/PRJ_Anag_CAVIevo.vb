@@ -514,6 +514,7 @@ MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
         Try
 
             Windows.Forms.Application.DoEvents()
+            Call Verifica_Modifiche_DataBASE()
             Me.Cursor = Cursors.WaitCursor
 
             For I = 0 To C1TrueDBGrid1.Columns.Count - 1

@@ -487,6 +487,7 @@ Public Class PRJ_Anag_FILIevo
     Private Sub ViewAllToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewAllToolStripMenuItem.Click
         Try
             Application.DoEvents()
+            Verifica_Modifiche_DataBASE()
             Me.Cursor = Cursors.WaitCursor
             For indice As Integer = 0 To C1TrueDBGrid1.Columns.Count - 1
                 C1TrueDBGrid1.Columns(indice).FilterText = ""

@@ -444,6 +444,7 @@ Public Class PRJ_Anag_PERCORSIevo
         Dim sql As String
         Try
             Application.DoEvents()
+            Verifica_Modifiche_DataBASE()
             Me.Cursor = Cursors.WaitCursor
             For i = 0 To C1TrueDBGrid1.Columns.Count - 1
                 C1TrueDBGrid1.Columns(i).FilterText = ""

@@ -399,6 +399,7 @@ Public Class PRJ_Revisione_BOBINEevo
     Private Sub ViewAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewAllToolStripMenuItem.Click
         Try
             Application.DoEvents()
+            Verifica_Modifiche_DataBASE()
             Me.Cursor = Cursors.WaitCursor
             ' Filter-bar texts are cleared so that filters left on the grid do not hide the
             ' reloaded rows again.

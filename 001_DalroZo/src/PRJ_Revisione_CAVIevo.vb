@@ -22,7 +22,7 @@ Imports System.Globalization
 
 ''' <summary>
 ''' Edits the CARTIGLIO_TABELLA_CAVI table through a DataSet bound to the grid via BindingSource1.
-''' Rows reach the database through Save or through the save prompt before a search or on close.
+''' Rows reach the database through Save or through the save prompt before a search, View All or on close.
 ''' Delete-filtered writes each deletion immediately, and duplicating inserts rows directly.
 ''' </summary>
 Public Class PRJ_Revisione_CAVIevo
@@ -402,6 +402,7 @@ Public Class PRJ_Revisione_CAVIevo
     Private Sub ViewAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewAllToolStripMenuItem.Click
         Try
             Application.DoEvents()
+            Verifica_Modifiche_DataBASE()
             Me.Cursor = Cursors.WaitCursor
 
             '  Imposta a blank tutti i filtri della griglia ( X avere tutte le visualizzazioni standard ...)

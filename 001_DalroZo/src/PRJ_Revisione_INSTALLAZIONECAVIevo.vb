@@ -21,7 +21,7 @@ Public Class PRJ_Revisione_INSTALLAZIONECAVIevo
     ''' <summary>
     ''' Rebuilds the connection, DataSet, adapter and command builder on every call. Any unsaved
     ''' edits in the previous DataSet are dropped, so callers that reload after user edits first run
-    ''' Verifica_Modifiche_DataBASE (F3 and F4) or SaveDBbutton_Click (duplicate).
+    ''' Verifica_Modifiche_DataBASE (F3, F4 and View All) or SaveDBbutton_Click (duplicate).
     ''' </summary>
     Public Sub Load_DataBASE(QRY_STRING As String)
         Try
@@ -399,14 +399,15 @@ Public Class PRJ_Revisione_INSTALLAZIONECAVIevo
     End Sub
 
     ''' <summary>
-    ''' Clears the filter bar on every column, then reloads the whole table ordered by ID. It does
-    ''' not ask to save first. Load_DataBASE shows its own errors; anything else raised here is
+    ''' Offers to save pending edits, clears the filter bar on every column, then reloads the whole
+    ''' table ordered by ID. Load_DataBASE shows its own errors; anything else raised here is
     ''' dropped without a message.
     ''' </summary>
     Private Sub ViewAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewAllToolStripMenuItem.Click
         Try
 
             Application.DoEvents()
+            Verifica_Modifiche_DataBASE()
             Me.Cursor = Cursors.WaitCursor
 
             For i As Integer = 0 To C1TrueDBGrid1.Columns.Count - 1

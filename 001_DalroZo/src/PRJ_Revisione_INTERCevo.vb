@@ -349,10 +349,11 @@ Public Class PRJ_Revisione_INTERCevo
     End Sub
     '
     Private Sub ViewAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ViewAllToolStripMenuItem.Click
-        ' Filter-bar texts are cleared before the reload so the grid shows every row, ordered by
-        ' ID. No save prompt runs here.
+        ' Pending edits are offered for saving first. Filter-bar texts are cleared before the reload
+        ' so the grid shows every row, ordered by ID.
         Try
             Application.DoEvents()
+            Verifica_Modifiche_DataBASE()
             Me.Cursor = Cursors.WaitCursor
             Dim X As Integer
             For X = 0 To Me.C1TrueDBGrid1.Columns.Count - 1
