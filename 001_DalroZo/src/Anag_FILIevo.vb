@@ -778,7 +778,7 @@ Public Class Anag_FILIevo
             If X = DialogResult.Yes Then
                 Dim Riga As Integer
                 For Riga = -1 To C1TrueDBGrid1.Splits(0).Rows.Count - 2
-                    C1TrueDBGrid1.Row = Riga
+                    C1TrueDBGrid1.Row = 0
                     C1TrueDBGrid1.Delete()
                     ' Besides saving, SaveDBbutton_Click also disables the Save button.
                     SaveDBbutton_Click(sender, e)

@@ -832,7 +832,7 @@ MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             Me.Cursor = Cursors.WaitCursor
             If answ = DialogResult.Yes Then
                 For i = 0 To C1TrueDBGrid1.Splits(0).Rows.Count - 1
-                    C1TrueDBGrid1.Row = i - 1
+                    C1TrueDBGrid1.Row = 0
                     C1TrueDBGrid1.Delete()
                     ' Each deletion is written to the database before the next row is removed.
                     Call SaveDBbutton_Click(sender, e)

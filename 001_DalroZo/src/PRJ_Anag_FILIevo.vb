@@ -763,7 +763,7 @@ Public Class PRJ_Anag_FILIevo
                 'Cicla sulle RIGHE (0-based) Partendo da -1
                 For index As Integer = -1 To C1TrueDBGrid1.Splits(0).Rows.Count - 2
                     'Muove la Riga Corrente
-                    C1TrueDBGrid1.Row = index
+                    C1TrueDBGrid1.Row = 0
                     'APPLICA IL BOTTONE VIRTUALE DELETE EX-NAVIGATOR
                     C1TrueDBGrid1.Delete()
                     'APPLICA IL BOTTONE VIRTUALE SAVEDATABASE

@@ -699,7 +699,7 @@ Public Class PRJ_Anag_PERCORSIevo
             Me.Cursor = Cursors.WaitCursor
             If AA = Windows.Forms.DialogResult.Yes Then
                 For i = -1 To C1TrueDBGrid1.Splits(0).Rows.Count - 2
-                    C1TrueDBGrid1.Row = i
+                    C1TrueDBGrid1.Row = 0
                     C1TrueDBGrid1.Delete()
                     ' Each deletion is written to the database at once through the Save handler,
                     ' so rows already removed stay removed if a later step fails.

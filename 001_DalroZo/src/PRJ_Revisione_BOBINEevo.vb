@@ -689,7 +689,7 @@ Public Class PRJ_Revisione_BOBINEevo
                 ' five passes. Each pass deletes the current row and saves at once, so rows
                 ' removed before an error stay deleted in the database.
                 For y = -1 To Me.C1TrueDBGrid1.Splits(0).Rows.Count - 2 Step 1
-                    Me.C1TrueDBGrid1.Row() = y
+                    Me.C1TrueDBGrid1.Row() = 0
                     Me.C1TrueDBGrid1.Delete()
                     SaveDBbutton_Click(sender, e)
                 Next y
