@@ -567,9 +567,9 @@ Public Class PRJ_Revisione_BOBINEevo
             If e.Shift And e.KeyCode = Keys.F1 Then
                 ' *** COPIA IL DATO DELLA CELLA IN CLIPBOARD
                 Clipboard.Clear()
-                ' A null cell leaves the clipboard empty. Clipboard.SetText rejects an empty
-                ' string, so a cell holding empty text raises and ends in the error box.
-                If Not IsDBNull(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) = True Then
+                ' A null or empty cell leaves the clipboard empty, because Clipboard.SetText
+                ' rejects an empty string.
+                If Convert.ToString(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) <> "" Then
                     Clipboard.SetText(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value.ToString)
                 End If
             End If

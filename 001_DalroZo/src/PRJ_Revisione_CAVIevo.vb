@@ -605,11 +605,10 @@ Public Class PRJ_Revisione_CAVIevo
             End If
 
             If e.Shift And e.KeyCode = Keys.F1 Then ' Tasto Shift + F1
-                ' The clipboard is cleared first, so copying a Null cell leaves it empty rather
-                ' than keeping the previous text.
+                ' The clipboard is cleared first, so copying a Null or empty cell leaves it empty
+                ' rather than keeping the previous text.
                 Clipboard.Clear()
-                If IsDBNull(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) Then
-                Else
+                If Convert.ToString(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) <> "" Then
                     Clipboard.SetText(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value.ToString)
                 End If
 

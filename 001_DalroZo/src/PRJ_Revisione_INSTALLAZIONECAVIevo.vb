@@ -574,7 +574,7 @@ Public Class PRJ_Revisione_INSTALLAZIONECAVIevo
             'SHIFT + F1 - Copia dati da griglia
             If e.Shift = True And e.KeyCode = Keys.F1 Then
                 Clipboard.Clear()
-                If IsDBNull(Me.C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) = False Then
+                If Convert.ToString(Me.C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) <> "" Then
                     Clipboard.SetText(Me.C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value.ToString())
                 End If
             End If

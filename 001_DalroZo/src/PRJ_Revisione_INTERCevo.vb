@@ -504,8 +504,8 @@ Public Class PRJ_Revisione_INTERCevo
             'COPIA CLIPBOARD
             If e.Shift And e.KeyCode = Keys.F1 Then
                 Clipboard.Clear()
-                ' A null cell leaves the clipboard empty, because it was cleared just above.
-                If IsDBNull(Me.C1TrueDBGrid1.Columns(Me.C1TrueDBGrid1.Col).Value) = False Then Clipboard.SetText(Me.C1TrueDBGrid1.Columns(Me.C1TrueDBGrid1.Col).Value.ToString)
+                ' A null or empty cell leaves the clipboard empty, because it was cleared just above.
+                If Convert.ToString(Me.C1TrueDBGrid1.Columns(Me.C1TrueDBGrid1.Col).Value) <> "" Then Clipboard.SetText(Me.C1TrueDBGrid1.Columns(Me.C1TrueDBGrid1.Col).Value.ToString)
             End If
             'INCOLLA CLIPBOARD
             If e.Shift = False And e.KeyCode = Keys.F1 Then

@@ -622,8 +622,8 @@ Public Class PRJ_Revisione_PASSevo
             If e.Shift = True And e.KeyCode = Keys.F1 Then
                 'non in editazione
                 Clipboard.Clear()
-                ' A null cell leaves the clipboard empty after the Clear above.
-                If Not IsDBNull(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) = True Then
+                ' A null or empty cell leaves the clipboard empty after the Clear above.
+                If Convert.ToString(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) <> "" Then
                     Clipboard.SetText(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value.ToString)
                 End If
             End If

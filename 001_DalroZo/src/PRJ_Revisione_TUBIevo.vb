@@ -492,9 +492,9 @@ Public Class PRJ_Revisione_TUBIevo
             End If
             If e.Shift = True And (e.KeyCode = Keys.F1) Then
                 Clipboard.Clear()
-                ' DBNull is skipped because its text is empty, and Clipboard.SetText throws on an
-                ' empty string.
-                If Not IsDBNull(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) Then Clipboard.SetText(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value.ToString)
+                ' A null or empty cell is skipped, because Clipboard.SetText throws on an empty
+                ' string.
+                If Convert.ToString(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) <> "" Then Clipboard.SetText(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value.ToString)
             End If
             If e.Shift = False And e.KeyCode = Keys.F1 Then
                 C1TrueDBGrid1.EditActive = False
