@@ -911,7 +911,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
             myConnection.Open()
 
             ' Preparo comando query
-            Dim MyCommand = "SELECT * FROM ANAGRAFICA_CAVI WHERE CODICE_CAVO LIKE '" & Replace(C1TrueDBGrid2.Columns("CODICE_CAVO").Value.ToString(), "'", "''") & "'"
+            Dim MyCommand = "SELECT * FROM ANAGRAFICA_CAVI WHERE CODICE_CAVO = '" & Replace(C1TrueDBGrid2.Columns("CODICE_CAVO").Value.ToString(), "'", "''") & "'"
             Dim Dataset_Lista_cavi As New DataSet
             Dim Dataadapter_Lista_cavi As New OleDbDataAdapter(MyCommand, myConnection)
             ' The result is stored under the name TABELLA_CAVI, but it holds ANAGRAFICA_CAVI rows.
@@ -966,7 +966,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
                                     "TABELLA_CAVI.TIPO_CAVO = '" & Replace(C1TrueDBGrid2.Columns("TIPO_CAVO").Value.ToString(), "'", "''") & "', " & _
                                     "TABELLA_CAVI.DIAMETRO_CAVO = " & C1TrueDBGrid2.Columns("DIAMETRO_CAVO").Value.ToString() & ", " & _
                                     "TABELLA_CAVI.CODICE_FILO = '" & Replace(C1TrueDBGrid2.Columns("CODICE_FILO").Value.ToString(), "'", "''") & "'" & vbCrLf & _
-                                    "WHERE(((TABELLA_CAVI.CAVO) Like '" & Replace(CAVOcorrente, "'", "''") & "'));"
+                                    "WHERE(((TABELLA_CAVI.CAVO) = '" & Replace(CAVOcorrente, "'", "''") & "'));"
 
             Dim connessione2 As New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             connessione2.Open()

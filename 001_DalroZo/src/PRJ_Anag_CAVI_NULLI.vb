@@ -822,7 +822,7 @@ Public Class PRJ_Anag_CAVI_NULLI
                                  ";Jet OLEDB:Database Password=" & My.Settings.ProjectNAME_ACCDB_PASS
                 Dim TORMEDOR_connection_pjt As New OleDb.OleDbConnection(TORMEDOR_strConn_pjt)
                 TORMEDOR_connection_pjt.Open()
-                Dim ANAGRAFICA_qry As String = "SELECT * FROM ANAGRAFICA_CAVI WHERE CODICE_CAVO LIKE ?"
+                Dim ANAGRAFICA_qry As String = "SELECT * FROM ANAGRAFICA_CAVI WHERE CODICE_CAVO = ?"
                 Dim ANAGRAFICA_sel As New OleDb.OleDbCommand(ANAGRAFICA_qry, TORMEDOR_connection_pjt)
                 ANAGRAFICA_sel.Parameters.AddWithValue("?", Me.C1TrueDBGrid2.Columns("CODICE_CAVO").Value.ToString)
                 Dim ANAGRAFICA_dset As New DataSet
@@ -861,7 +861,7 @@ Public Class PRJ_Anag_CAVI_NULLI
                                     "TABELLA_CAVI.TIPO_CAVO = ?, " & vbCrLf & _
                                     "TABELLA_CAVI.DIAMETRO_CAVO = ?, " & vbCrLf & _
                                     "TABELLA_CAVI.CODICE_FILO = ?" & vbCrLf & _
-                                    "WHERE(((TABELLA_CAVI.NOTE_CAVO) Like ?));"
+                                    "WHERE(((TABELLA_CAVI.NOTE_CAVO) = ?));"
 
                 Dim TORMEDOR_connection_cav As New System.Data.OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                 TORMEDOR_connection_cav.Open()
@@ -921,7 +921,7 @@ Public Class PRJ_Anag_CAVI_NULLI
                              ";Jet OLEDB:Database Password=" & My.Settings.ProjectNAME_ACCDB_PASS
             Dim TORMEDOR_connection_pjt As New OleDb.OleDbConnection(TORMEDOR_strConn_pjt)
             TORMEDOR_connection_pjt.Open()
-            Dim ANAGRAFICA_qry As String = "SELECT * FROM ANAGRAFICA_CAVI WHERE CODICE_CAVO LIKE ?"
+            Dim ANAGRAFICA_qry As String = "SELECT * FROM ANAGRAFICA_CAVI WHERE CODICE_CAVO = ?"
             Dim ANAGRAFICA_sel As New OleDb.OleDbCommand(ANAGRAFICA_qry, TORMEDOR_connection_pjt)
             ANAGRAFICA_sel.Parameters.AddWithValue("?", Me.C1TrueDBGrid2.Columns("CODICE_CAVO").Value.ToString)
             Dim ANAGRAFICA_dset As New DataSet
@@ -960,7 +960,7 @@ Public Class PRJ_Anag_CAVI_NULLI
                                 "TABELLA_CAVI.TIPO_CAVO = ?, " & vbCrLf & _
                                 "TABELLA_CAVI.DIAMETRO_CAVO = ?, " & vbCrLf & _
                                 "TABELLA_CAVI.CODICE_FILO = ?" & vbCrLf & _
-                                "WHERE(((TABELLA_CAVI.CAVO) Like ?));"
+                                "WHERE(((TABELLA_CAVI.CAVO) = ?));"
 
             Dim TORMEDOR_connection_cav As New System.Data.OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             TORMEDOR_connection_cav.Open()
