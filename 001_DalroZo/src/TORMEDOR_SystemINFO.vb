@@ -99,7 +99,7 @@ Public Class TORMEDOR_SystemINFO
                 moServer = New ManagementObjectSearcher("Select * From Win32_" & devices_subitem(1))
                 For Each moObject In moServer.Get()
                     'Determine correct object
-                    If moObject("Caption").ToString = devices_subitem(2) Then
+                    If moObject("Caption") IsNot Nothing AndAlso moObject("Caption").ToString = devices_subitem(2) Then
                         'List properties
                         For Each moProperty In moObject.Properties
                             lviItem = lsvProperties.Items.Add(moProperty.Name.ToString)
