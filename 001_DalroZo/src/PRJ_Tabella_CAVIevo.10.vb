@@ -36,11 +36,13 @@ Partial Public Class PRJ_Tabella_CAVIevo
             conn.Open()
 
             dataSet = New DataSet
-            Dim dataAdapter As OleDbDataAdapter = New OleDbDataAdapter(strSQLCavi, conn)
-            dataAdapter.Fill(dataSet, "TMP_TABLE")
-            dataSet.AcceptChanges()
-
-            conn.Close()
+            Try
+                Dim dataAdapter As OleDbDataAdapter = New OleDbDataAdapter(strSQLCavi, conn)
+                dataAdapter.Fill(dataSet, "TMP_TABLE")
+                dataSet.AcceptChanges()
+            Finally
+                conn.Close()
+            End Try
 
             ' This is true whenever at least one row came back. Rows.Count - 1 is -1 only for an
             ' empty result.

@@ -31,6 +31,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             C1TrueDBGrid1.SetDataBinding(BindingSource1, "TABELLA_CAVI", True)
             TORMEDOR_connection.Close()
         Catch ex As Exception
+            If TORMEDOR_connection IsNot Nothing Then TORMEDOR_connection.Close()
             Me.Cursor = Cursors.Default
             Dim currentMethodName = New StackFrame().GetMethod()
             Dim MsgTitle As String = ex.Message & ControlChars.NewLine & "(" & Me.Name & " - " & currentMethodName.Name & ")"
@@ -59,6 +60,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
             C1TrueDBGrid2.Splits(0).DisplayColumns("CAVO").Locked = True
         Catch ex As Exception
+            If TORMEDOR_connection_db2 IsNot Nothing Then TORMEDOR_connection_db2.Close()
             Me.Cursor = Cursors.Default
             Dim currentMethodName = New StackFrame().GetMethod()
             Dim MsgTitle As String = ex.Message & ControlChars.NewLine & "(" & Me.Name & " - " & currentMethodName.Name & ")"
@@ -156,10 +158,13 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             conn.Open()
             Dim ds As New DataSet
-            Dim da As New OleDbDataAdapter("SELECT * FROM ANAGRAFICA_FILI WHERE CODICE_FILO LIKE ? ORDER BY ID", conn)
-            da.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1.Columns("CODICE_FILO").Value.ToString)
-            da.Fill(ds, "TMP_TABLE")
-            conn.Close()
+            Try
+                Dim da As New OleDbDataAdapter("SELECT * FROM ANAGRAFICA_FILI WHERE CODICE_FILO LIKE ? ORDER BY ID", conn)
+                da.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1.Columns("CODICE_FILO").Value.ToString)
+                da.Fill(ds, "TMP_TABLE")
+            Finally
+                conn.Close()
+            End Try
 
             Dim fili As DataTable = ds.Tables("TMP_TABLE")
             C1FlexGrid1.Rows.Count = fili.Rows.Count + 1
@@ -185,9 +190,12 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             conn.Open()
             Dim ds As New DataSet
-            Dim da As New OleDbDataAdapter("SELECT DISTINCT QUADRO_RIFERIMENTO FROM TABELLA_CAVI WHERE QUADRO_RIFERIMENTO IS NOT NULL ORDER BY QUADRO_RIFERIMENTO", conn)
-            da.Fill(ds, "TMP_TABLE")
-            conn.Close()
+            Try
+                Dim da As New OleDbDataAdapter("SELECT DISTINCT QUADRO_RIFERIMENTO FROM TABELLA_CAVI WHERE QUADRO_RIFERIMENTO IS NOT NULL ORDER BY QUADRO_RIFERIMENTO", conn)
+                da.Fill(ds, "TMP_TABLE")
+            Finally
+                conn.Close()
+            End Try
 
             RibbonComboBox7.Items.Clear()
             For Each riga As DataRow In ds.Tables("TMP_TABLE").Rows
@@ -273,10 +281,13 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             conn.Open()
             Dim ds As New DataSet
-            Dim da As New OleDbDataAdapter("SELECT CAVO FROM TABELLA_CAVI WHERE CAVO = ?", conn)
-            da.SelectCommand.Parameters.AddWithValue("?", VER_CAVO)
-            da.Fill(ds, "TMP_TABLE")
-            conn.Close()
+            Try
+                Dim da As New OleDbDataAdapter("SELECT CAVO FROM TABELLA_CAVI WHERE CAVO = ?", conn)
+                da.SelectCommand.Parameters.AddWithValue("?", VER_CAVO)
+                da.Fill(ds, "TMP_TABLE")
+            Finally
+                conn.Close()
+            End Try
             Return ds.Tables("TMP_TABLE").Rows.Count - 1 <> -1
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -291,11 +302,14 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             conn.Open()
             Dim ds As New DataSet
-            Dim da As New OleDbDataAdapter("SELECT CAVO FROM TABELLA_CAVI WHERE " & CAMPO & " = ? AND CAVO LIKE ?", conn)
-            da.SelectCommand.Parameters.AddWithValue("?", GEN)
-            da.SelectCommand.Parameters.AddWithValue("?", GEN & LIVELLO & "%")
-            da.Fill(ds, "TMP_TABLE")
-            conn.Close()
+            Try
+                Dim da As New OleDbDataAdapter("SELECT CAVO FROM TABELLA_CAVI WHERE " & CAMPO & " = ? AND CAVO LIKE ?", conn)
+                da.SelectCommand.Parameters.AddWithValue("?", GEN)
+                da.SelectCommand.Parameters.AddWithValue("?", GEN & LIVELLO & "%")
+                da.Fill(ds, "TMP_TABLE")
+            Finally
+                conn.Close()
+            End Try
 
             Dim massimo As Integer = 0
             For Each riga As DataRow In ds.Tables("TMP_TABLE").Rows
@@ -327,9 +341,12 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             conn.Open()
             Dim ds As New DataSet
-            Dim da As New OleDbDataAdapter(SQL, conn)
-            da.Fill(ds, "TMP_TABLE")
-            conn.Close()
+            Try
+                Dim da As New OleDbDataAdapter(SQL, conn)
+                da.Fill(ds, "TMP_TABLE")
+            Finally
+                conn.Close()
+            End Try
             Return ds.Tables("TMP_TABLE").Rows.Count
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -356,11 +373,14 @@ Partial Public Class PRJ_Tabella_CAVIevo
             End If
             My_Connection.Open()
             TMPDataSet = New DataSet()
-            Dim My_COMMAND = New System.Data.OleDb.OleDbDataAdapter(Sql, My_Connection)
-            My_COMMAND.SelectCommand.Parameters.AddWithValue("?", Cavo)
-            My_COMMAND.Fill(TMPDataSet, "TMP_TABLE")
-            TMPDataSet.AcceptChanges()
-            My_Connection.Close()
+            Try
+                Dim My_COMMAND = New System.Data.OleDb.OleDbDataAdapter(Sql, My_Connection)
+                My_COMMAND.SelectCommand.Parameters.AddWithValue("?", Cavo)
+                My_COMMAND.Fill(TMPDataSet, "TMP_TABLE")
+                TMPDataSet.AcceptChanges()
+            Finally
+                My_Connection.Close()
+            End Try
             If TMPDataSet.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
                 Return TMPDataSet.Tables("TMP_TABLE").Rows(0)("SommaDiLUNGHEZZA_PERCORSO")
             Else
@@ -375,8 +395,9 @@ Partial Public Class PRJ_Tabella_CAVIevo
     ''' diameters over the dimension; "T" conduit: sum of the cable areas over the usable section), after its
     ''' diameter changed.</summary>
     Private Sub Ricalcolo_Riempimento_Percorsi()
+        Dim conn As OleDbConnection = Nothing
         Try
-            Dim conn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
+            conn = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             conn.Open()
             Dim ds As New DataSet
             Dim da As New OleDbDataAdapter("SELECT TABELLA_PERCORSI.PERCORSO, TABELLA_PERCORSI.TIPO_PERCORSO, TABELLA_PERCORSI.DIMENSIONE_PERCORSO FROM TABELLA_RIEMPIMENTI INNER JOIN TABELLA_PERCORSI ON TABELLA_RIEMPIMENTI.PERCORSO = TABELLA_PERCORSI.PERCORSO WHERE TABELLA_RIEMPIMENTI.CAVO = ?", conn)
@@ -415,6 +436,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Next
             conn.Close()
         Catch ex As Exception
+            If conn IsNot Nothing Then conn.Close()
             Me.Cursor = Cursors.Default
             Dim currentMethodName = New StackFrame().GetMethod()
             Dim MsgTitle As String = ex.Message & ControlChars.NewLine & "(" & Me.Name & " - " & currentMethodName.Name & ")"

@@ -45,10 +45,13 @@ Partial Public Class PRJ_Tabella_CAVIevo
             For Each QUERY As String In {"DELETE * FROM TABELLA_RIEMPIMENTI WHERE CAVO LIKE ?", "DELETE * FROM TABELLA_INTERCONNESSIONI WHERE CAVO LIKE ?"}
                 Dim cn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
                 cn.Open()
-                Dim cmd As New OleDbCommand(QUERY, cn)
-                cmd.Parameters.AddWithValue("@CAVO", variabile)
-                cmd.ExecuteNonQuery()
-                cn.Close()
+                Try
+                    Dim cmd As New OleDbCommand(QUERY, cn)
+                    cmd.Parameters.AddWithValue("@CAVO", variabile)
+                    cmd.ExecuteNonQuery()
+                Finally
+                    cn.Close()
+                End Try
             Next
             Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID ")
             Aggiorna_Visualizzazione_Globale()

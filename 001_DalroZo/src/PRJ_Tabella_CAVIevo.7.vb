@@ -391,12 +391,15 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 Dim _TMP_adoCMD As OleDbCommand
                 '
                 _BGA_PRJ_adoCnn = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
-                _BGA_PRJ_adoCnn.Open()
-                ' This UPDATE goes straight to the database and bypasses the grid, so the views
-                ' are refreshed afterwards.
-                _TMP_adoCMD = New OleDbCommand(_TMP_strQry, _BGA_PRJ_adoCnn)
-                _TMP_adoCMD.ExecuteNonQuery()
-                _BGA_PRJ_adoCnn.Close()
+                Try
+                    _BGA_PRJ_adoCnn.Open()
+                    ' This UPDATE goes straight to the database and bypasses the grid, so the views
+                    ' are refreshed afterwards.
+                    _TMP_adoCMD = New OleDbCommand(_TMP_strQry, _BGA_PRJ_adoCnn)
+                    _TMP_adoCMD.ExecuteNonQuery()
+                Finally
+                    _BGA_PRJ_adoCnn.Close()
+                End Try
                 '
                 RibbonButton23_Click(sender, e)
                 '
@@ -582,10 +585,13 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 Dim _TMP_adoCMD As OleDbCommand
                 '
                 _BGA_PRJ_adoCnn = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
-                _BGA_PRJ_adoCnn.Open()
-                _TMP_adoCMD = New OleDbCommand(_TMP_strQry, _BGA_PRJ_adoCnn)
-                _TMP_adoCMD.ExecuteNonQuery()
-                _BGA_PRJ_adoCnn.Close()
+                Try
+                    _BGA_PRJ_adoCnn.Open()
+                    _TMP_adoCMD = New OleDbCommand(_TMP_strQry, _BGA_PRJ_adoCnn)
+                    _TMP_adoCMD.ExecuteNonQuery()
+                Finally
+                    _BGA_PRJ_adoCnn.Close()
+                End Try
                 '
                 RibbonButton23_Click(sender, e)
                 '
@@ -681,9 +687,12 @@ Partial Public Class PRJ_Tabella_CAVIevo
             adoNetCnn.Open()
             adoNetDs = New DataSet
             adoNetDs.AcceptChanges()
-            Dim PartenzaConnessioneAdapter As New OleDbDataAdapter(INTERCONNESSIONI_strQry, adoNetCnn)
-            PartenzaConnessioneAdapter.Fill(adoNetDs, "TABELLA_INTERCONNESSIONI")
-            adoNetCnn.Close()
+            Try
+                Dim PartenzaConnessioneAdapter As New OleDbDataAdapter(INTERCONNESSIONI_strQry, adoNetCnn)
+                PartenzaConnessioneAdapter.Fill(adoNetDs, "TABELLA_INTERCONNESSIONI")
+            Finally
+                adoNetCnn.Close()
+            End Try
 
             '
             Dim _PARTENZA_CONNESSIONE As Double = 0
@@ -709,9 +718,12 @@ Partial Public Class PRJ_Tabella_CAVIevo
             adoNetCnn.Open()
             adoNetDs = New DataSet
             adoNetDs.AcceptChanges()
-            Dim ArrivoConnessioneAdapter As New OleDbDataAdapter(INTERCONNESSIONI_strQry, adoNetCnn)
-            ArrivoConnessioneAdapter.Fill(adoNetDs, "TABELLA_INTERCONNESSIONI")
-            adoNetCnn.Close()
+            Try
+                Dim ArrivoConnessioneAdapter As New OleDbDataAdapter(INTERCONNESSIONI_strQry, adoNetCnn)
+                ArrivoConnessioneAdapter.Fill(adoNetDs, "TABELLA_INTERCONNESSIONI")
+            Finally
+                adoNetCnn.Close()
+            End Try
 
             '
             Dim _ARRIVO_CONNESSIONE As Double = 0

@@ -170,6 +170,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
             ' CAVO stays read-only after each reload.
             C1TrueDBGrid2.Splits(0).DisplayColumns("CAVO").Locked = True
         Catch ex As Exception
+            If Me.TORMEDOR_connection_db2 IsNot Nothing Then Me.TORMEDOR_connection_db2.Close()
             Me.Cursor = Cursors.Default
             Dim MEt As System.Reflection.MethodBase = New StackFrame().GetMethod()
             Dim ErrorString As String

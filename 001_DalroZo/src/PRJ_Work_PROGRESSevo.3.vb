@@ -75,19 +75,20 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
             Dim DATA_BASE_PROFILE As String = QRY_STRING
 
-            Dim BGA_connection As New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
-            BGA_connection.Open()
-            Dim BGA_dataset As New DataSet
-            Dim BGA_dataadapter As New System.Data.OleDb.OleDbDataAdapter(DATA_BASE_PROFILE, BGA_connection)
-            Dim BGA_builder As New System.Data.OleDb.OleDbCommandBuilder(BGA_dataadapter)
-            BGA_dataadapter.Fill(BGA_dataset, "Dropdown_1")
-            BindingSource2.DataSource = BGA_dataset
-            BindingSource2.DataMember = "Dropdown_1"
+            Using BGA_connection As New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
+                BGA_connection.Open()
+                Dim BGA_dataset As New DataSet
+                Dim BGA_dataadapter As New System.Data.OleDb.OleDbDataAdapter(DATA_BASE_PROFILE, BGA_connection)
+                Dim BGA_builder As New System.Data.OleDb.OleDbCommandBuilder(BGA_dataadapter)
+                BGA_dataadapter.Fill(BGA_dataset, "Dropdown_1")
+                BindingSource2.DataSource = BGA_dataset
+                BindingSource2.DataMember = "Dropdown_1"
 
-            C1TrueDBDropdown1.DataSource = BindingSource2
-            C1TrueDBDropdown1.SetDataBinding(BindingSource2, "Dropdown_1", True)
+                C1TrueDBDropdown1.DataSource = BindingSource2
+                C1TrueDBDropdown1.SetDataBinding(BindingSource2, "Dropdown_1", True)
 
-            BGA_connection.Close()
+                BGA_connection.Close()
+            End Using
 
             C1TrueDBDropdown1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
             ' DimW holds the form width set during Load, so that assignment must run before this

@@ -383,14 +383,14 @@ Partial Public Class PRJ_Work_PROGRESSevo
             CMD_UPDATE_0 = "UPDATE TABELLA_CAVI SET TABELLA_CAVI.WP_AREA_IMPIANTO = ?;"
 
             ' ESEGUO IL COMANDO DI AGGIORNAMENTO
-            Dim BGA_PRJ_strConn As OleDbConnection
             Dim BGA_PRJ_Cmd As OleDbCommand
-            BGA_PRJ_strConn = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
-            BGA_PRJ_strConn.Open()
-            BGA_PRJ_Cmd = New OleDbCommand(CMD_UPDATE_0, BGA_PRJ_strConn)
-            BGA_PRJ_Cmd.Parameters.AddWithValue("@AREA", CABLE_AREA)
-            BGA_PRJ_Cmd.ExecuteNonQuery()
-            BGA_PRJ_strConn.Close()
+            Using BGA_PRJ_strConn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
+                BGA_PRJ_strConn.Open()
+                BGA_PRJ_Cmd = New OleDbCommand(CMD_UPDATE_0, BGA_PRJ_strConn)
+                BGA_PRJ_Cmd.Parameters.AddWithValue("@AREA", CABLE_AREA)
+                BGA_PRJ_Cmd.ExecuteNonQuery()
+                BGA_PRJ_strConn.Close()
+            End Using
 
             ' Assegnazione dei dati per la CABLE LIST TABLE
 

@@ -271,9 +271,11 @@ Partial Public Class PRJ_Work_PROGRESSevo
                             ' The command builder derives the UPDATE from this SELECT.
                             ' TABELLA_CAVI needs a primary key or unique column, or Update throws.
                             TORMEDOR_commandBuilder_Work_PROGRESS = New OleDbCommandBuilder(TORMEDOR_dataAdapter_Work_PROGRESS)
-                            TORMEDOR_dataAdapter_Work_PROGRESS.Fill(TORMEDOR_dataSet_Work_PROGRESS, "TMP_TABLE")
-
-                            TORMEDOR_con.Close()
+                            Try
+                                TORMEDOR_dataAdapter_Work_PROGRESS.Fill(TORMEDOR_dataSet_Work_PROGRESS, "TMP_TABLE")
+                            Finally
+                                TORMEDOR_con.Close()
+                            End Try
 
 
                             Dim CAVI_COUNTS As Integer = 0

@@ -594,11 +594,13 @@ Partial Public Class PRJ_Work_PROGRESSevo
                     OleDbDataSet_test_progress = New System.Data.DataSet
                     Dim myOleDbDataAdapter_progress As New OleDbDataAdapter(sql_conn_test_progress, OleDbConnection_test_progress)
                     myOleDbDataAdapter_progress.SelectCommand.Parameters.AddWithValue("@CODICE_CAVO", C1TrueDBGrid1.Columns("CODICE_CAVO").Value.ToString)
-                    myOleDbDataAdapter_progress.Fill(OleDbDataSet_test_progress, "TMP_TABLE")
-
-                    ' The connection is opened and closed once per run of consecutive equal codes.
-                    ' Rows that reuse the cached values never touch the database.
-                    OleDbConnection_test_progress.Close()
+                    Try
+                        myOleDbDataAdapter_progress.Fill(OleDbDataSet_test_progress, "TMP_TABLE")
+                    Finally
+                        ' The connection is opened and closed once per run of consecutive equal codes.
+                        ' Rows that reuse the cached values never touch the database.
+                        OleDbConnection_test_progress.Close()
+                    End Try
 
                     OWNER_CODE_TEST = C1TrueDBGrid1.Columns("CODICE_CAVO").Value.ToString
 
