@@ -59,7 +59,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
                 ' Interconnections are loaded only for the cable in the grid's current row. Single
                 ' quotes are doubled so a name such as A'1 stays inside the literal.
-                Dim SQL As String = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
+                Dim SQL As String = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
                 Call Load_DataBASE_TI(SQL)
             Else
                 MsgBox("Data not found ...", MsgBoxStyle.Information, "Pelrerio Info ...")

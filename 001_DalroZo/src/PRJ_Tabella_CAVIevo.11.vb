@@ -106,7 +106,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 TORMEDOR_dataadapter_db2.UpdateCommand = TORMEDOR_builder_db2.GetUpdateCommand
                 ' The rows just inserted take their ID from the database: the saved rows are shown, on the same row.
                 Dim riga As Integer = C1TrueDBGrid2.Row
-                Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE ? ORDER BY ID ", My.Settings.USER_CABLE)
+                Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = ? ORDER BY ID ", My.Settings.USER_CABLE)
                 C1TrueDBGrid2.Row = riga
             End If
         Catch ex As Exception
@@ -241,7 +241,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
         Try
             Update_DataBASE_TI()
             Aggiorna_Riferimenti_Cavi()
-            Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE ? ORDER BY ID ", My.Settings.USER_CABLE)
+            Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = ? ORDER BY ID ", My.Settings.USER_CABLE)
             Load_DataBASE_WIRE()
             ' With "QR Code always Active" the QR code follows the current cable.
             If QRCodeAlwaysActiveToolStripMenuItem.Checked Then RibbonButton31_Click(Me, EventArgs.Empty)

@@ -42,7 +42,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Cursor = Cursors.WaitCursor
             C1TrueDBGrid1.Delete()
             Update_DataBASE_TC()
-            For Each QUERY As String In {"DELETE * FROM TABELLA_RIEMPIMENTI WHERE CAVO LIKE ?", "DELETE * FROM TABELLA_INTERCONNESSIONI WHERE CAVO LIKE ?"}
+            For Each QUERY As String In {"DELETE * FROM TABELLA_RIEMPIMENTI WHERE CAVO = ?", "DELETE * FROM TABELLA_INTERCONNESSIONI WHERE CAVO = ?"}
                 Dim cn As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
                 cn.Open()
                 Try
@@ -53,7 +53,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                     cn.Close()
                 End Try
             Next
-            Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID ")
+            Load_DataBASE_TI("Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID ")
             Aggiorna_Visualizzazione_Globale()
             Cursor = Cursors.Default
         Catch ex As Exception

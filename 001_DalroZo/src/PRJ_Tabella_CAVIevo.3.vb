@@ -76,7 +76,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
             ' The connections query is keyed on the CAVO value of the current row, so it must run
             ' after Load_DataBASE_TC has filled the cable grid.
-            Qry_STRING = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
+            Qry_STRING = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
             Load_DataBASE_TI(Qry_STRING)
 
             If My.Settings.User_NETWORK_active = True Then
@@ -182,7 +182,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                     ' and connections are then reloaded for the new current cable.
                     Load_DataBASE_TC(SQL_StringCommand)
                     Aggiorna_Riferimenti_Cavi()
-                    Qry_STRING = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
+                    Qry_STRING = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
                     Load_DataBASE_TI(Qry_STRING)
                 End If
             End If

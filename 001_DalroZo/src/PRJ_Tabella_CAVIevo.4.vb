@@ -191,7 +191,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             ' after the cable table has been reloaded.
             Dim Sql_STRING As String
             Sql_STRING = "Select * From TABELLA_INTERCONNESSIONI " _
-                         & "WHERE CAVO LIKE '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' " _
+                         & "WHERE CAVO = '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' " _
                          & "ORDER BY ID "
             Load_DataBASE_TI(Sql_STRING)
             Call Aggiorna_Riferimenti_Cavi()
@@ -246,7 +246,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
                 Dim Sql_STRING As String
                 Sql_STRING = "Select * From TABELLA_INTERCONNESSIONI " _
-                             & "WHERE CAVO LIKE '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' " _
+                             & "WHERE CAVO = '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' " _
                              & "ORDER BY ID "
                 Call Load_DataBASE_TI(Sql_STRING)
             End If
@@ -380,7 +380,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
             Dim Sql_STRING As String
             Sql_STRING = "Select * From TABELLA_INTERCONNESSIONI " _
-                         & "WHERE CAVO LIKE '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' " _
+                         & "WHERE CAVO = '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' " _
                          & "ORDER BY ID "
             Call Load_DataBASE_TI(Sql_STRING)
             My.Settings.Funzione_Importazione_Connessioni_ATTIVA = False

@@ -250,7 +250,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
     Private Sub RibbonButton13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RibbonButton13.Click
         Try
-            Dim Query As String = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(Me.C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
+            Dim Query As String = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & Replace(Me.C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
             Load_DataBASE_TI(Query)
             Me.RibbonComboBox5.Items.Clear()
             'Carico Lista dei Colori Associata al Cavo Selezionato e al Codice Filo
@@ -308,7 +308,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
     Private Sub Paste_Cable_Code()
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim Query As String = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & Replace(Me.C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
+            Dim Query As String = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & Replace(Me.C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
             Load_DataBASE_TI(Query)
 
             ' Raised for the whole paste. Only the successful path lowers it again at the end.

@@ -54,7 +54,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim INTERCONNESSIONI_strQry As String
             ' The grid is reloaded from the database with the current cable's rows, so it shows
             ' what Update_DataBASE_TI just saved.
-            INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
+            INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
             Call Load_DataBASE_TI(INTERCONNESSIONI_strQry)
 
 
@@ -113,7 +113,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             '
             '
             Dim INTERCONNESSIONI_strQry As String
-            INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
+            INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
             Call Load_DataBASE_TI(INTERCONNESSIONI_strQry)
 
             Cursor = Cursors.Default
@@ -169,7 +169,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             '
             '
             Dim INTERCONNESSIONI_strQry As String
-            INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
+            INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
             Call Load_DataBASE_TI(INTERCONNESSIONI_strQry)
 
             Cursor = Cursors.Default
@@ -340,7 +340,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             Dim INTERCONNESSIONI_strQry As String
             ' This reads CAVO after the reload, so the interconnections shown follow the current
             ' row of the newly loaded cable grid.
-            INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
+            INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
             Call Load_DataBASE_TI(INTERCONNESSIONI_strQry)
 
 
@@ -411,7 +411,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 Dim INTERCONNESSIONI_strQry As String
                 ' The interconnection grid is reloaded for the cable that is current after the
                 ' refresh above.
-                INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
+                INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
                 Call Load_DataBASE_TI(INTERCONNESSIONI_strQry)
                 '
             End If
@@ -601,7 +601,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 Call Aggiorna_Riferimenti_Cavi()
                 '
                 Dim INTERCONNESSIONI_strQry As String
-                INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
+                INTERCONNESSIONI_strQry = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & QuoteSqlLiteral(C1TrueDBGrid1.Columns("CAVO").Value.ToString) & "' ORDER BY ID "
                 Call Load_DataBASE_TI(INTERCONNESSIONI_strQry)
                 '
             End If

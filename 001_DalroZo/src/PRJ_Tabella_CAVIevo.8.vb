@@ -315,7 +315,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 ' Doubling single quotes keeps a cable name such as O'1 inside the SQL literal.
                 ' The interconnection grid is reloaded for the row that is current after the
                 ' deletes.
-                SQL_Query = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" + C1TrueDBGrid1.Columns("CAVO").Value.ToString.Replace("'", "''") + "' ORDER BY ID "
+                SQL_Query = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" + C1TrueDBGrid1.Columns("CAVO").Value.ToString.Replace("'", "''") + "' ORDER BY ID "
                 Call Load_DataBASE_TI(SQL_Query)
             End If
 
@@ -372,7 +372,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
                 'QUERY TABELLA INTERCONNESSIONE
                 Dim SQL_Query_TI As String
                 ' The lower grid is requeried for the current cable so it shows the cleared notes.
-                SQL_Query_TI = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO LIKE '" + C1TrueDBGrid1.Columns("CAVO").Value.ToString.Replace("'", "''") + "' ORDER BY ID "
+                SQL_Query_TI = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" + C1TrueDBGrid1.Columns("CAVO").Value.ToString.Replace("'", "''") + "' ORDER BY ID "
                 Call Load_DataBASE_TI(SQL_Query_TI)
             End If
 

@@ -141,7 +141,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             stCom = stCom & "ORDER BY TABELLA_CAVI.CAVO, TABELLA_CAVI.DA_QUADRO, TABELLA_CAVI.DA_MORSETTIERA, TABELLA_CAVI.A_QUADRO, TABELLA_CAVI.A_MORSETTIERA"
             Load_DataBASE_TC(stCom) : Call Aggiorna_Riferimenti_Cavi()
             '------------------------------------------------------------------------------------------
-            stCom = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO Like '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
+            stCom = "Select * From TABELLA_INTERCONNESSIONI WHERE CAVO = '" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "' ORDER BY ID "
             Call Load_DataBASE_TI(stCom)
             Cursor = Cursors.Default
         Catch ex As Exception

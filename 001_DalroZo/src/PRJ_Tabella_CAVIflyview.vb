@@ -994,7 +994,7 @@ Public Class PRJ_Tabella_CAVIflyview
                         PRJ_Tabella_PERCORSIevo.Aggiorna_Dati_Griglia()
 
                         'ricerco il piccolo riempimento del percorso selezionato
-                        Dim BGA_SelectSQL As String = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO LIKE '" &
+                        Dim BGA_SelectSQL As String = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO = '" &
                             Replace(PRJ_Tabella_PERCORSIevo.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
                         ' Row is set above, so the PERCORSO read back is the one of the tray just
                         ' found.

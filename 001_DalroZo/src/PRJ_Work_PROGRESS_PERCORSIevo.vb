@@ -679,7 +679,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
                 '-------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
                 Aggiorna_Dati_Griglia()
                 ' After the reload, the cable grid follows whichever tray row is current.
-                SQL_qry = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO LIKE '" & Replace(Me.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
+                SQL_qry = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO = '" & Replace(Me.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
                 Load_DataBASE_CAVI(SQL_qry)
                 '-------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
                 Me.Cursor = Cursors.Default
@@ -727,7 +727,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
                 SQL_qry = SQL_qry & SQL_cond
                 Load_DataBASE(SQL_qry)
                 Aggiorna_Dati_Griglia()
-                SQL_qry = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO LIKE '" & Replace(Me.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
+                SQL_qry = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO = '" & Replace(Me.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
                 Load_DataBASE_CAVI(SQL_qry)
                 '----------------------------------------------------------------------------------------------------------------------
             End If
@@ -828,7 +828,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
             ' Every click, including clicks on headers or the filter bar, refreshes the status bar
             ' and reloads the cables of the current row.
             Aggiorna_Dati_Griglia()
-            Dim SQL_qry As String = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO LIKE '" & Replace(Me.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
+            Dim SQL_qry As String = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO = '" & Replace(Me.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
             '-----------------------------------------------------------------------------------------------------------------------------------------------
             Load_DataBASE_CAVI(SQL_qry)
         Catch ex As Exception
@@ -884,7 +884,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
             '-----------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
             Aggiorna_Dati_Griglia()
             '-----------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
-            SQL_qry = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO LIKE '" & Replace(Me.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
+            SQL_qry = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO = '" & Replace(Me.C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO "
             '-------------------------------------------------------------------------------------------------------
             Load_DataBASE_CAVI(SQL_qry)
             '-------------------------------------------------------------------------------------------------------------------------------------------------------------------------

@@ -255,9 +255,8 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
 
                             ' OleDb parameters are positional ('?'), so the "@CAVO" name below is
-                            ' ignored and only the order counts. With no wildcard in the value,
-                            ' LIKE matches the exact cable name.
-                            Dim QUERY_SORGENTE_Import_Data As String = "Select * FROM TABELLA_CAVI WHERE CAVO LIKE ? ;"
+                            ' ignored and only the order counts. = matches the exact cable name.
+                            Dim QUERY_SORGENTE_Import_Data As String = "Select * FROM TABELLA_CAVI WHERE CAVO = ? ;"
 
                             Dim TORMEDOR_con As New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
 
