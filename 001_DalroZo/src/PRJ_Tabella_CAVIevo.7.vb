@@ -418,7 +418,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             '
             Cursor = Cursors.Default
             '
-            MsgBox("All cables note deleted ... ", MsgBoxStyle.Information, "Pelrerio Info")
+            If _MsgBoxResult = Windows.Forms.DialogResult.Yes Then MsgBox("All cables note deleted ... ", MsgBoxStyle.Information, "Pelrerio Info")
             '
         Catch ex As Exception
             Cursor = Cursors.Default
@@ -547,7 +547,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             '
             Cursor = Cursors.Default
             '
-            MsgBox("All cables length were recalculated ... ", MsgBoxStyle.Information, "Pelrerio Info")
+            If _MsgBoxResult = Windows.Forms.DialogResult.Yes Then MsgBox("All cables length were recalculated ... ", MsgBoxStyle.Information, "Pelrerio Info")
             '
         Catch ex As Exception
             Cursor = Cursors.Default
@@ -608,7 +608,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
             '
             Cursor = Cursors.Default
             '
-            MsgBox("All cables checkd have been reset ... ", MsgBoxStyle.Information, "Pelrerio Info")
+            If _MsgBoxResult = Windows.Forms.DialogResult.Yes Then MsgBox("All cables checkd have been reset ... ", MsgBoxStyle.Information, "Pelrerio Info")
             '
         Catch ex As Exception
             Cursor = Cursors.Default
