@@ -600,7 +600,7 @@ Public Class PRJ_Tabella_CAVIflyview
                 ' The clipboard is emptied first, so a null cell leaves it empty rather than
                 ' holding the previous text.
                 Clipboard.Clear()
-                If IsDBNull(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) = False Then
+                If Convert.ToString(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) <> "" Then
                     Clipboard.SetText(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value.ToString)
                 End If
             End If

@@ -736,7 +736,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
                 Clipboard.Clear()
                 ' The clipboard was cleared just above, so a null cell leaves it empty rather than
                 ' holding older text.
-                If C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value Is DBNull.Value = False Then
+                If Convert.ToString(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value) <> "" Then
                     Clipboard.SetText(C1TrueDBGrid1.Columns(C1TrueDBGrid1.Col).Value.ToString)
                 End If
             End If
