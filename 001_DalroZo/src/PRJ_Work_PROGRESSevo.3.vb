@@ -407,14 +407,14 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
                 Dim QRY_STRING As String = "SELECT TABELLA_CAVI.* " &
                                             "FROM TABELLA_CAVI INNER JOIN CAPITOLI_TABELLA_CAVI ON TABELLA_CAVI.QUADRO_RIFERIMENTO = CAPITOLI_TABELLA_CAVI.QUADRO " &
-                                            "WHERE (((TABELLA_CAVI.CAVO) Not Like 'BRIDGE%')) AND "
+                                            "WHERE (((TABELLA_CAVI.CAVO) Not Like 'BRIDGE%')) AND ("
                 Dim FILTER_STRING As String = vbNullString
                 ' One LIKE term per grid column, with OR between terms and none after the last.
                 ' Example with columns CAVO and TIPO_CAVO and search x%: TABELLA_CAVI.CAVO LIKE
-                ' 'x%' OR TABELLA_CAVI.TIPO_CAVO LIKE 'x%'
+                ' 'x%' OR TABELLA_CAVI.TIPO_CAVO LIKE 'x%')
                 For col As Int32 = 0 To C1TrueDBGrid1.Columns.Count - 1
                     If col = (C1TrueDBGrid1.Columns.Count - 1) Then
-                        FILTER_STRING = FILTER_STRING + "TABELLA_CAVI." + C1TrueDBGrid1.Columns(col).DataField.ToString + " LIKE '" & SEARCH & "' "
+                        FILTER_STRING = FILTER_STRING + "TABELLA_CAVI." + C1TrueDBGrid1.Columns(col).DataField.ToString + " LIKE '" & SEARCH & "') "
                     Else
                         FILTER_STRING = FILTER_STRING + "TABELLA_CAVI." + C1TrueDBGrid1.Columns(col).DataField.ToString + " LIKE '" & SEARCH & "' " + "OR "
                     End If
