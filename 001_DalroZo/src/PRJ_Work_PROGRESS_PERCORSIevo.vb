@@ -1113,6 +1113,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim MEt As System.Reflection.MethodBase = New StackFrame().GetMethod()
             Dim ErrorString As String
@@ -1174,6 +1175,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim MEt As System.Reflection.MethodBase = New StackFrame().GetMethod()
             Dim ErrorString As String
@@ -1235,6 +1237,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim MEt As System.Reflection.MethodBase = New StackFrame().GetMethod()
             Dim ErrorString As String
@@ -1301,6 +1304,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim MEt As System.Reflection.MethodBase = New StackFrame().GetMethod()
             Dim ErrorString As String
@@ -1549,6 +1553,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
             '-----------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim MEt As System.Reflection.MethodBase = New StackFrame().GetMethod()
             Dim ErrorString As String

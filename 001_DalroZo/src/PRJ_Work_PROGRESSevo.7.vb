@@ -353,6 +353,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
         Catch ex As Exception
             Me.Cursor = System.Windows.Forms.Cursors.Default
+            RibbonProgressBar1.Visible = False
 
             ' The error text is put on the clipboard so the user can paste it. Any file or
             ' connection still open is closed here.

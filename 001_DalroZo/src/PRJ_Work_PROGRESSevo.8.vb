@@ -346,6 +346,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             ' A StackFrame built with no arguments is the current method's frame, so sf.Name is
             ' this handler's name.
             Dim st As New System.Diagnostics.StackFrame()
@@ -510,6 +511,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim st As New System.Diagnostics.StackFrame()
             Dim sf As System.Reflection.MethodBase = st.GetMethod()
@@ -608,6 +610,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim st As New System.Diagnostics.StackFrame()
             Dim sf As System.Reflection.MethodBase = st.GetMethod()
@@ -705,6 +708,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim st As New System.Diagnostics.StackFrame()
             Dim sf As System.Reflection.MethodBase = st.GetMethod()
@@ -802,6 +806,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim st As New System.Diagnostics.StackFrame()
             Dim sf As System.Reflection.MethodBase = st.GetMethod()
@@ -900,6 +905,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim st As New System.Diagnostics.StackFrame()
             Dim sf As System.Reflection.MethodBase = st.GetMethod()

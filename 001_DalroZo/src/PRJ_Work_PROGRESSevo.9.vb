@@ -108,6 +108,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
         Catch ex As Exception
 
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             ' A StackTrace created here has the handler itself at frame 0, so the message names
             ' this event handler. The text replaces the clipboard contents, is shown to the user
@@ -404,6 +405,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
         Catch ex As Exception
 
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim st As StackTrace = New StackTrace()
             Dim sf As StackFrame = st.GetFrame(0)
@@ -655,6 +657,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
         Catch ex As Exception
 
             Me.Cursor = Cursors.Default
+            RibbonProgressBar1.Visible = False
             Clipboard.Clear()
             Dim st As StackTrace = New StackTrace()
             Dim sf As StackFrame = st.GetFrame(0)
