@@ -20,11 +20,14 @@ Partial Public Class PRJ_Tabella_CAVIevo
 
             TORMEDOR_connection = New OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             TORMEDOR_connection.Open()
-            TORMEDOR_dataset = New DataSet
+            Dim new_dataset As New DataSet
+            Dim new_dataadapter As New OleDb.OleDbDataAdapter(QRY_STRING, TORMEDOR_connection)
+            Dim new_builder As New OleDb.OleDbCommandBuilder(new_dataadapter)
+            new_dataadapter.Fill(new_dataset, "TABELLA_CAVI")
+            TORMEDOR_dataset = new_dataset
             BGA_dataset = TORMEDOR_dataset
-            TORMEDOR_dataadapter = New OleDb.OleDbDataAdapter(QRY_STRING, TORMEDOR_connection)
-            TORMEDOR_builder = New OleDb.OleDbCommandBuilder(TORMEDOR_dataadapter)
-            TORMEDOR_dataadapter.Fill(TORMEDOR_dataset, "TABELLA_CAVI")
+            TORMEDOR_dataadapter = new_dataadapter
+            TORMEDOR_builder = new_builder
 
             BindingSource1.DataSource = TORMEDOR_dataset
             BindingSource1.DataMember = "TABELLA_CAVI"

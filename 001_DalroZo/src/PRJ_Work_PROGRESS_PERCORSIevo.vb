@@ -16,8 +16,8 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
 
 
     ''' <summary>
-    ''' Tray table state. Each Load_DataBASE call replaces all four, and the save paths use the
-    ''' adapter and builder from the latest load.
+    ''' Tray table state. Each Load_DataBASE call replaces all four (the last three once Fill
+    ''' succeeds), and the save paths use the adapter and builder from the latest load.
     ''' </summary>
     Private TORMEDOR_connection As OleDbConnection
     Private TORMEDOR_dataadapter As OleDbDataAdapter
@@ -92,7 +92,7 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
     '------------------------------------------------------------------------------
 
     Public Sub Load_DataBASE(ByVal QRY_STRING As String)
-        ' Replaces the tray dataset, adapter and builder on every call, so unsaved edits in the
+        ' Replaces the tray dataset, adapter and builder once Fill succeeds, so unsaved edits in the
         ' previous dataset are lost. Callers that reload run Verifica_Modifiche_DataBASE first.
         ' The query is stored in settings before it runs, so a query that fails is remembered too.
         Try
@@ -105,14 +105,17 @@ Public Class PRJ_Work_PROGRESS_PERCORSIevo
             ' itself when Update runs.
             Me.TORMEDOR_connection.Open()
             '----------------------------------------------------------------------
-            Me.TORMEDOR_dataset = New DataSet
-            Me.TORMEDOR_dataadapter = New OleDbDataAdapter(SQL_QRY, Me.TORMEDOR_connection)
+            Dim new_dataset As New DataSet
+            Dim new_dataadapter As New OleDbDataAdapter(SQL_QRY, Me.TORMEDOR_connection)
             ' The command builder derives the INSERT, UPDATE and DELETE commands that later Update
             ' calls use from this SELECT. That requires a single-table query whose result includes
             ' a primary or unique key.
-            Me.TORMEDOR_builder = New OleDbCommandBuilder(Me.TORMEDOR_dataadapter)
+            Dim new_builder As New OleDbCommandBuilder(new_dataadapter)
             ' This DataTable name must match the one passed to Update in the save paths.
-            Me.TORMEDOR_dataadapter.Fill(TORMEDOR_dataset, "TABELLA_PERCORSI")
+            new_dataadapter.Fill(new_dataset, "TABELLA_PERCORSI")
+            Me.TORMEDOR_dataset = new_dataset
+            Me.TORMEDOR_dataadapter = new_dataadapter
+            Me.TORMEDOR_builder = new_builder
             Me.BindingSource1.DataSource = Me.TORMEDOR_dataset
             Me.BindingSource1.DataMember = "TABELLA_PERCORSI"
             Me.C1TrueDBGrid1.DataSource = Me.BindingSource1

@@ -12,19 +12,23 @@ Partial Public Class PRJ_Work_PROGRESSevo
 
             Dim DATA_BASE_PROFILE As String = QRY_STRING
 
-            ' Each call replaces the form-level connection, dataset, adapter and builder. Saves
+            ' Each call replaces the form-level connection, and once Fill succeeds the dataset,
+            ' adapter and builder, so after a failed query they still match the grid. Saves
             ' always go through the adapter of the most recent load, and unsaved edits in the
             ' previous dataset are dropped. That is why callers run
             ' Verifica_Modifiche_DataBASE_CAVI first.
             BGA_connection = New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             BGA_connection.Open()
 
-            BGA_dataset = New DataSet
-            BGA_dataadapter = New System.Data.OleDb.OleDbDataAdapter(DATA_BASE_PROFILE, BGA_connection)
+            Dim new_dataset As New DataSet
+            Dim new_dataadapter As New System.Data.OleDb.OleDbDataAdapter(DATA_BASE_PROFILE, BGA_connection)
             ' The builder attaches to the adapter and supplies the INSERT, UPDATE and DELETE
             ' commands that Update later uses, derived from this SELECT.
-            BGA_builder = New System.Data.OleDb.OleDbCommandBuilder(BGA_dataadapter)
-            BGA_dataadapter.Fill(BGA_dataset, "TABELLA_CAVI")
+            Dim new_builder As New System.Data.OleDb.OleDbCommandBuilder(new_dataadapter)
+            new_dataadapter.Fill(new_dataset, "TABELLA_CAVI")
+            BGA_dataset = new_dataset
+            BGA_dataadapter = new_dataadapter
+            BGA_builder = new_builder
 
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "TABELLA_CAVI"
