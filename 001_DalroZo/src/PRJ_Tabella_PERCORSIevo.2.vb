@@ -81,8 +81,9 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
     End Sub
 
     Public Sub Load_DataBASE(ByVal QRY_STRING As String)
+        Dim Connessione_SQL As OleDbConnection = Nothing
         Try
-            Dim Connessione_SQL As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
+            Connessione_SQL = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             Connessione_SQL.Open()
             BGA_dataset = New DataSet
             BGA_dataadapter = New OleDbDataAdapter(QRY_STRING, Connessione_SQL)
@@ -94,6 +95,7 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
             C1TrueDBGrid1.SetDataBinding(BindingSource1, "TABELLA_PERCORSI", True)
             Connessione_SQL.Close()
         Catch ex As Exception
+            If Connessione_SQL IsNot Nothing Then Connessione_SQL.Close()
             Cursor = Cursors.Default
             Dim st As New StackFrame()
             Dim currentMethodName = st.GetMethod()
@@ -108,9 +110,10 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
 
     ''' <summary>Lists the cables routed in a tray in the right grid (read only).</summary>
     Public Sub Load_DataBASE_CAVI(ByVal QRY_STRING As String)
+        Dim Connessione_SQL As OleDbConnection = Nothing
         Try
             C1TrueDBGrid2.AllowAddNew = False
-            Dim Connessione_SQL As New OleDbConnection(My.Settings.BGA_PRJ_strConn)
+            Connessione_SQL = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             Connessione_SQL.Open()
             BGA_dataset_db2 = New DataSet
             Dim Adattatore_SQL As New OleDbDataAdapter(QRY_STRING, Connessione_SQL)
@@ -122,6 +125,7 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
             Connessione_SQL.Close()
             C1TrueDBGrid2.Splits(0).DisplayColumns("CAVO").Locked = True
         Catch ex As Exception
+            If Connessione_SQL IsNot Nothing Then Connessione_SQL.Close()
             Cursor = Cursors.Default
             Dim st As New StackFrame()
             Dim currentMethodName = st.GetMethod()

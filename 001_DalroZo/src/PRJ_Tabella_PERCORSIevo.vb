@@ -182,12 +182,15 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
 
                     Connessione_SQL = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
                     Connessione_SQL.Open()
-                    Tabella_SQL = New DataSet
-                    Adattatore_SQL = New OleDb.OleDbDataAdapter(Condizione_SQL, Connessione_SQL)
-                    Adattatore_SQL.SelectCommand.Parameters.AddWithValue("?", Percorso)
-                    Adattatore_SQL.Fill(Tabella_SQL, "TMP_TABLE")
-                    Tabella_SQL.AcceptChanges()
-                    Connessione_SQL.Close()
+                    Try
+                        Tabella_SQL = New DataSet
+                        Adattatore_SQL = New OleDb.OleDbDataAdapter(Condizione_SQL, Connessione_SQL)
+                        Adattatore_SQL.SelectCommand.Parameters.AddWithValue("?", Percorso)
+                        Adattatore_SQL.Fill(Tabella_SQL, "TMP_TABLE")
+                        Tabella_SQL.AcceptChanges()
+                    Finally
+                        Connessione_SQL.Close()
+                    End Try
 
                     Somma_DIAMETRO_CAVO = CDbl(0)
                     ' A route with no fillings gets no group from the HAVING clause and no row
@@ -213,11 +216,14 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
                     Dim SQL_Connessione As OleDbConnection
                     SQL_Connessione = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
                     SQL_Connessione.Open()
-                    Dim SQL_Comando As OleDbCommand = New OleDbCommand(Stringa_SQL, SQL_Connessione)
-                    SQL_Comando.Parameters.AddWithValue("?", CDbl(Riempimento_Percorso))
-                    SQL_Comando.Parameters.AddWithValue("?", Percorso)
-                    SQL_Comando.ExecuteNonQuery()
-                    SQL_Connessione.Close()
+                    Try
+                        Dim SQL_Comando As OleDbCommand = New OleDbCommand(Stringa_SQL, SQL_Connessione)
+                        SQL_Comando.Parameters.AddWithValue("?", CDbl(Riempimento_Percorso))
+                        SQL_Comando.Parameters.AddWithValue("?", Percorso)
+                        SQL_Comando.ExecuteNonQuery()
+                    Finally
+                        SQL_Connessione.Close()
+                    End Try
 
                 End If
 
@@ -236,12 +242,15 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
 
                     Connessione_SQL = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
                     Connessione_SQL.Open()
-                    Tabella_SQL = New DataSet
-                    Adattatore_SQL = New OleDb.OleDbDataAdapter(Condizione_SQL, Connessione_SQL)
-                    Adattatore_SQL.SelectCommand.Parameters.AddWithValue("?", Percorso)
-                    Adattatore_SQL.Fill(Tabella_SQL, "TMP_TABLE")
-                    Tabella_SQL.AcceptChanges()
-                    Connessione_SQL.Close()
+                    Try
+                        Tabella_SQL = New DataSet
+                        Adattatore_SQL = New OleDb.OleDbDataAdapter(Condizione_SQL, Connessione_SQL)
+                        Adattatore_SQL.SelectCommand.Parameters.AddWithValue("?", Percorso)
+                        Adattatore_SQL.Fill(Tabella_SQL, "TMP_TABLE")
+                        Tabella_SQL.AcceptChanges()
+                    Finally
+                        Connessione_SQL.Close()
+                    End Try
 
                     Somma_SUPERFICIE_CAVO = CDbl(0)
                     If Tabella_SQL.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
@@ -258,11 +267,14 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
                     Dim SQL_Connessione As OleDbConnection
                     SQL_Connessione = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
                     SQL_Connessione.Open()
-                    Dim SQL_Comando As OleDbCommand = New OleDbCommand(Stringa_SQL, SQL_Connessione)
-                    SQL_Comando.Parameters.AddWithValue("?", CDbl(Riempimento_Percorso))
-                    SQL_Comando.Parameters.AddWithValue("?", Percorso)
-                    SQL_Comando.ExecuteNonQuery()
-                    SQL_Connessione.Close()
+                    Try
+                        Dim SQL_Comando As OleDbCommand = New OleDbCommand(Stringa_SQL, SQL_Connessione)
+                        SQL_Comando.Parameters.AddWithValue("?", CDbl(Riempimento_Percorso))
+                        SQL_Comando.Parameters.AddWithValue("?", Percorso)
+                        SQL_Comando.ExecuteNonQuery()
+                    Finally
+                        SQL_Connessione.Close()
+                    End Try
 
                 End If
             End If

@@ -89,6 +89,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             C1TrueDBGrid1.Splits(0).DisplayColumns("LIVELLO_CAVO").Locked = True
 
         Catch ex As Exception
+            If TORMEDOR_connection IsNot Nothing Then TORMEDOR_connection.Close()
             Me.Cursor = Cursors.Default
             Dim currentMethodName = New StackFrame().GetMethod()
             Dim MsgTitle As String = ex.Message & ControlChars.NewLine & "(" & Me.Name & " - " & currentMethodName.Name & ")"
@@ -131,6 +132,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             C1TrueDBGrid2.Splits(0).DisplayColumns("INSTRADAMENTO_CAD").Locked = True
 
         Catch ex As Exception
+            If TORMEDOR_connection_db2 IsNot Nothing Then TORMEDOR_connection_db2.Close()
             Me.Cursor = Cursors.Default
             Dim currentMethodName = New StackFrame().GetMethod()
             Dim MsgTitle As String = ex.Message & ControlChars.NewLine & "(" & Me.Name & " - " & currentMethodName.Name & ")"
@@ -154,11 +156,14 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             TORMEDOR_QRY = "Select * From TABELLA_RIEMPIMENTI WHERE REVISIONE_RIEMPIMENTO LIKE '' OR REVISIONE_RIEMPIMENTO IS NULL "
             TORMEDOR_connection_temp = New OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             TORMEDOR_connection_temp.Open()
-            TORMEDOR_dataset_temp = New DataSet
-            TORMEDOR_dataadapter_temp = New OleDb.OleDbDataAdapter(TORMEDOR_QRY, TORMEDOR_connection_temp)
-            TORMEDOR_dataadapter_temp.Fill(TORMEDOR_dataset_temp, "TMP_TABLE")
-            TORMEDOR_dataset_temp.AcceptChanges()
-            TORMEDOR_connection_temp.Close()
+            Try
+                TORMEDOR_dataset_temp = New DataSet
+                TORMEDOR_dataadapter_temp = New OleDb.OleDbDataAdapter(TORMEDOR_QRY, TORMEDOR_connection_temp)
+                TORMEDOR_dataadapter_temp.Fill(TORMEDOR_dataset_temp, "TMP_TABLE")
+                TORMEDOR_dataset_temp.AcceptChanges()
+            Finally
+                TORMEDOR_connection_temp.Close()
+            End Try
             ' Rows.Count - 1 <> -1 is the same as Rows.Count <> 0, so any matching row raises the
             ' warning once.
             If TORMEDOR_dataset_temp.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then

@@ -55,27 +55,30 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         CONN = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                     End If
                     CONN.Open()
+                    Try
 
 
-                    ds2 = New DataSet()
-                    Dim TORMEDOR_tabFORMING As OleDbDataAdapter
-                    TORMEDOR_tabFORMING = New OleDbDataAdapter(selectstringFORMING, CONN)
-                    TORMEDOR_tabFORMING.SelectCommand.Parameters.AddWithValue("@PERCORSO", RibbonComboBox2.Text)
-                    TORMEDOR_tabFORMING.Fill(ds2, "TMP_TABLE")
+                        ds2 = New DataSet()
+                        Dim TORMEDOR_tabFORMING As OleDbDataAdapter
+                        TORMEDOR_tabFORMING = New OleDbDataAdapter(selectstringFORMING, CONN)
+                        TORMEDOR_tabFORMING.SelectCommand.Parameters.AddWithValue("@PERCORSO", RibbonComboBox2.Text)
+                        TORMEDOR_tabFORMING.Fill(ds2, "TMP_TABLE")
 
-                    ' This is true when at least one row came back. With no rows, PERCORSO stays
-                    ' Nothing.
-                    If ds2.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
-                        PERCORSO = ds2.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
-                        PERCORSO_RIEMPIMENTO = ds2.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
-                        PERCORSO_TIPO = ds2.Tables("TMP_TABLE").Rows(0).Item("TIPO_PERCORSO").ToString
-                        PERCORSO_DIMENSIONE = ds2.Tables("TMP_TABLE").Rows(0).Item("DIMENSIONE_PERCORSO").ToString
-                        PERCORSO_LUNGHEZZA = ds2.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_PERCORSO").ToString
+                        ' This is true when at least one row came back. With no rows, PERCORSO stays
+                        ' Nothing.
+                        If ds2.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
+                            PERCORSO = ds2.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
+                            PERCORSO_RIEMPIMENTO = ds2.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
+                            PERCORSO_TIPO = ds2.Tables("TMP_TABLE").Rows(0).Item("TIPO_PERCORSO").ToString
+                            PERCORSO_DIMENSIONE = ds2.Tables("TMP_TABLE").Rows(0).Item("DIMENSIONE_PERCORSO").ToString
+                            PERCORSO_LUNGHEZZA = ds2.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_PERCORSO").ToString
 
-                    End If
+                        End If
 
 
-                    CONN.Close()
+                    Finally
+                        CONN.Close()
+                    End Try
 
                     ' P and Z both map to REV_tp and T maps to REV_tt. Any other type leaves this
                     ' Nothing, which is stored as an empty string.
@@ -106,13 +109,16 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
                     connAGG.Open()
                     Dim comm As Data.OleDb.OleDbCommand
-                    comm = New Data.OleDb.OleDbCommand(selectstring, connAGG)
-                    comm.Parameters.AddWithValue("@REVISIONE_RIEMPIMENTO", If(TIPO_PERCORSO_REV, ""))
-                    ' Every imported tray is bound to the cable in the grid's current row.
-                    comm.Parameters.AddWithValue("@CAVO", C1TrueDBGrid1.Columns("CAVO").Value.ToString)
-                    comm.Parameters.AddWithValue("@PERCORSO", If(PERCORSO, ""))
-                    comm.ExecuteNonQuery()
-                    connAGG.Close()
+                    Try
+                        comm = New Data.OleDb.OleDbCommand(selectstring, connAGG)
+                        comm.Parameters.AddWithValue("@REVISIONE_RIEMPIMENTO", If(TIPO_PERCORSO_REV, ""))
+                        ' Every imported tray is bound to the cable in the grid's current row.
+                        comm.Parameters.AddWithValue("@CAVO", C1TrueDBGrid1.Columns("CAVO").Value.ToString)
+                        comm.Parameters.AddWithValue("@PERCORSO", If(PERCORSO, ""))
+                        comm.ExecuteNonQuery()
+                    Finally
+                        connAGG.Close()
+                    End Try
 
                     'VERIFICA PERCORSO
 
@@ -152,25 +158,28 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                                 CONN = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                             End If
                             CONN.Open()
+                            Try
 
-                            ds2 = New DataSet()
-                            Dim TORMEDOR_tabFORMING_percorsi As OleDbDataAdapter
-                            TORMEDOR_tabFORMING_percorsi = New OleDbDataAdapter(selectstringFORMING, CONN)
-                            TORMEDOR_tabFORMING_percorsi.SelectCommand.Parameters.AddWithValue("@PERCORSO", If(PERCORSO, ""))
-                            TORMEDOR_tabFORMING_percorsi.Fill(ds2, "TMP_TABLE")
+                                ds2 = New DataSet()
+                                Dim TORMEDOR_tabFORMING_percorsi As OleDbDataAdapter
+                                TORMEDOR_tabFORMING_percorsi = New OleDbDataAdapter(selectstringFORMING, CONN)
+                                TORMEDOR_tabFORMING_percorsi.SelectCommand.Parameters.AddWithValue("@PERCORSO", If(PERCORSO, ""))
+                                TORMEDOR_tabFORMING_percorsi.Fill(ds2, "TMP_TABLE")
 
-                            If ds2.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
-                                PERCORSO = ds2.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
-                                PERCORSO_RIEMPIMENTO = ds2.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
-                                PERCORSO_TIPO = ds2.Tables("TMP_TABLE").Rows(0).Item("TIPO_PERCORSO").ToString
-                                PERCORSO_DIMENSIONE = ds2.Tables("TMP_TABLE").Rows(0).Item("DIMENSIONE_PERCORSO").ToString
-                                PERCORSO_LUNGHEZZA = ds2.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_PERCORSO").ToString
-                                PERCORSO_LIVELLO = ds2.Tables("TMP_TABLE").Rows(0).Item("LIVELLO_PERCORSO").ToString
+                                If ds2.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
+                                    PERCORSO = ds2.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
+                                    PERCORSO_RIEMPIMENTO = ds2.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
+                                    PERCORSO_TIPO = ds2.Tables("TMP_TABLE").Rows(0).Item("TIPO_PERCORSO").ToString
+                                    PERCORSO_DIMENSIONE = ds2.Tables("TMP_TABLE").Rows(0).Item("DIMENSIONE_PERCORSO").ToString
+                                    PERCORSO_LUNGHEZZA = ds2.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_PERCORSO").ToString
+                                    PERCORSO_LIVELLO = ds2.Tables("TMP_TABLE").Rows(0).Item("LIVELLO_PERCORSO").ToString
 
-                                PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO, PERCORSO_RIEMPIMENTO, PERCORSO_TIPO, PERCORSO_DIMENSIONE, PERCORSO_LUNGHEZZA, PERCORSO_LIVELLO)
-                            End If
+                                    PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO, PERCORSO_RIEMPIMENTO, PERCORSO_TIPO, PERCORSO_DIMENSIONE, PERCORSO_LUNGHEZZA, PERCORSO_LIVELLO)
+                                End If
 
-                            CONN.Close()
+                            Finally
+                                CONN.Close()
+                            End Try
 
                         End If
                     Else
@@ -190,10 +199,13 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                             End If
 
                             connAGG.Open()
-                            comm = New Data.OleDb.OleDbCommand(selectstring, connAGG)
-                            comm.Parameters.AddWithValue("@PERCORSO", If(PERCORSO, ""))
-                            comm.ExecuteNonQuery()
-                            connAGG.Close()
+                            Try
+                                comm = New Data.OleDb.OleDbCommand(selectstring, connAGG)
+                                comm.Parameters.AddWithValue("@PERCORSO", If(PERCORSO, ""))
+                                comm.ExecuteNonQuery()
+                            Finally
+                                connAGG.Close()
+                            End Try
                         End If
                     End If
 

@@ -157,25 +157,28 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                                         ConnectionOLE_PERCORSI = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                                     End If
                                     ConnectionOLE_PERCORSI.Open()
+                                    Try
 
-                                    Dim DsPERCORSI As New DataSet
-                                    Dim DaPERCORSI As New OleDbDataAdapter(cmdString_PERCORSI, ConnectionOLE_PERCORSI)
-                                    DaPERCORSI.SelectCommand.Parameters.AddWithValue("?", PERCORSO)
-                                    DaPERCORSI.Fill(DsPERCORSI, "TMP2_TABLE")
+                                        Dim DsPERCORSI As New DataSet
+                                        Dim DaPERCORSI As New OleDbDataAdapter(cmdString_PERCORSI, ConnectionOLE_PERCORSI)
+                                        DaPERCORSI.SelectCommand.Parameters.AddWithValue("?", PERCORSO)
+                                        DaPERCORSI.Fill(DsPERCORSI, "TMP2_TABLE")
 
-                                    ' No stored row means nothing is recalculated for this tray.
-                                    If DsPERCORSI.Tables("TMP2_TABLE").Rows.Count - 1 = -1 Then
+                                        ' No stored row means nothing is recalculated for this tray.
+                                        If DsPERCORSI.Tables("TMP2_TABLE").Rows.Count - 1 = -1 Then
 
-                                    Else
-                                        PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("PERCORSO").ToString
-                                        RIEMPIMENTO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("RIEMPIMENTO_PERCORSO").ToString
-                                        TIPO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("TIPO_PERCORSO").ToString
-                                        DIMENSIONE_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("DIMENSIONE_PERCORSO").ToString
-                                        LUNGHEZZA_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("LUNGHEZZA_PERCORSO").ToString
-                                        LIVELLO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("LIVELLO_PERCORSO").ToString
-                                        PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
-                                    End If
-                                    ConnectionOLE_PERCORSI.Close()
+                                        Else
+                                            PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("PERCORSO").ToString
+                                            RIEMPIMENTO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("RIEMPIMENTO_PERCORSO").ToString
+                                            TIPO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("TIPO_PERCORSO").ToString
+                                            DIMENSIONE_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("DIMENSIONE_PERCORSO").ToString
+                                            LUNGHEZZA_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("LUNGHEZZA_PERCORSO").ToString
+                                            LIVELLO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("LIVELLO_PERCORSO").ToString
+                                            PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
+                                        End If
+                                    Finally
+                                        ConnectionOLE_PERCORSI.Close()
+                                    End Try
                                 End If
 
                             Else
@@ -197,10 +200,13 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                                         ConnectionOLE_MARKER = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                                     End If
                                     ConnectionOLE_MARKER.Open()
-                                    oleDbCmd = New OleDbCommand(cmdString_MARKER, ConnectionOLE_MARKER)
-                                    oleDbCmd.Parameters.AddWithValue("?", PERCORSO)
-                                    oleDbCmd.ExecuteNonQuery()
-                                    ConnectionOLE_MARKER.Close()
+                                    Try
+                                        oleDbCmd = New OleDbCommand(cmdString_MARKER, ConnectionOLE_MARKER)
+                                        oleDbCmd.Parameters.AddWithValue("?", PERCORSO)
+                                        oleDbCmd.ExecuteNonQuery()
+                                    Finally
+                                        ConnectionOLE_MARKER.Close()
+                                    End Try
                                 End If
 
                             End If
@@ -227,24 +233,27 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                                         ConnectionOLE_PERCORSI = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                                     End If
                                     ConnectionOLE_PERCORSI.Open()
+                                    Try
 
-                                    Dim DsPERCORSI As New DataSet
-                                    Dim DaPERCORSI As New OleDbDataAdapter(cmdString_PERCORSI, ConnectionOLE_PERCORSI)
-                                    DaPERCORSI.SelectCommand.Parameters.AddWithValue("?", PERCORSO_previous)
-                                    DaPERCORSI.Fill(DsPERCORSI, "TMP2_TABLE")
+                                        Dim DsPERCORSI As New DataSet
+                                        Dim DaPERCORSI As New OleDbDataAdapter(cmdString_PERCORSI, ConnectionOLE_PERCORSI)
+                                        DaPERCORSI.SelectCommand.Parameters.AddWithValue("?", PERCORSO_previous)
+                                        DaPERCORSI.Fill(DsPERCORSI, "TMP2_TABLE")
 
-                                    If DsPERCORSI.Tables("TMP2_TABLE").Rows.Count - 1 = -1 Then
+                                        If DsPERCORSI.Tables("TMP2_TABLE").Rows.Count - 1 = -1 Then
 
-                                    Else
-                                        PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("PERCORSO").ToString
-                                        RIEMPIMENTO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("RIEMPIMENTO_PERCORSO").ToString
-                                        TIPO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("TIPO_PERCORSO").ToString
-                                        DIMENSIONE_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("DIMENSIONE_PERCORSO").ToString
-                                        LUNGHEZZA_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("LUNGHEZZA_PERCORSO").ToString
-                                        LIVELLO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("LIVELLO_PERCORSO").ToString
-                                        PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
-                                    End If
-                                    ConnectionOLE_PERCORSI.Close()
+                                        Else
+                                            PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("PERCORSO").ToString
+                                            RIEMPIMENTO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("RIEMPIMENTO_PERCORSO").ToString
+                                            TIPO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("TIPO_PERCORSO").ToString
+                                            DIMENSIONE_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("DIMENSIONE_PERCORSO").ToString
+                                            LUNGHEZZA_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("LUNGHEZZA_PERCORSO").ToString
+                                            LIVELLO_PERCORSO = DsPERCORSI.Tables("TMP2_TABLE").Rows(0)("LIVELLO_PERCORSO").ToString
+                                            PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
+                                        End If
+                                    Finally
+                                        ConnectionOLE_PERCORSI.Close()
+                                    End Try
                                 End If
 
                             Else
@@ -262,10 +271,13 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                                         ConnectionOLE_MARKER = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                                     End If
                                     ConnectionOLE_MARKER.Open()
-                                    oleDbCmd = New OleDbCommand(cmdString_MARKER, ConnectionOLE_MARKER)
-                                    oleDbCmd.Parameters.AddWithValue("?", PERCORSO_previous)
-                                    oleDbCmd.ExecuteNonQuery()
-                                    ConnectionOLE_MARKER.Close()
+                                    Try
+                                        oleDbCmd = New OleDbCommand(cmdString_MARKER, ConnectionOLE_MARKER)
+                                        oleDbCmd.Parameters.AddWithValue("?", PERCORSO_previous)
+                                        oleDbCmd.ExecuteNonQuery()
+                                    Finally
+                                        ConnectionOLE_MARKER.Close()
+                                    End Try
                                 End If
 
                             End If

@@ -209,12 +209,15 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             Dim My_Connection = New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             My_Connection.Open()
             Dim My_COMMAND = New System.Data.OleDb.OleDbCommand(Sql, My_Connection)
-            My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_NAME)
-            My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_DATE_registation)
-            My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_TIME_registation)
-            My_COMMAND.ExecuteNonQuery()
-            Nota_Utente_Impostata = True
-            My_Connection.Close()
+            Try
+                My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_NAME)
+                My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_DATE_registation)
+                My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_TIME_registation)
+                My_COMMAND.ExecuteNonQuery()
+                Nota_Utente_Impostata = True
+            Finally
+                My_Connection.Close()
+            End Try
             ' ---------------------------------------------------------------------------------------------
             Dim Sql2 As String = Nothing
             ' The setting holds the board, optionally followed by "|" and the terminal strip.
@@ -353,12 +356,15 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             Sql = "UPDATE NETWORK_USERS SET NETWORK_USERS.NETUSER_NOTE = NULL WHERE NETWORK_USERS.NETUSER_CODE Like ? AND NETWORK_USERS.NETUSER_DATE like ? AND NETWORK_USERS.NETUSER_TIME like ? ;"
             My_Connection = New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
             My_Connection.Open()
-            My_COMMAND = New System.Data.OleDb.OleDbCommand(Sql, My_Connection)
-            My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_NAME)
-            My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_DATE_registation)
-            My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_TIME_registation)
-            My_COMMAND.ExecuteNonQuery()
-            My_Connection.Close()
+            Try
+                My_COMMAND = New System.Data.OleDb.OleDbCommand(Sql, My_Connection)
+                My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_NAME)
+                My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_DATE_registation)
+                My_COMMAND.Parameters.AddWithValue("?", My.Settings.User_TIME_registation)
+                My_COMMAND.ExecuteNonQuery()
+            Finally
+                My_Connection.Close()
+            End Try
             ' --------------------------------------------------------------------------------------------
             System.Windows.Forms.Application.DoEvents()
             MDIParent1.ToolStripStatusLabel14.Visible = False

@@ -67,13 +67,13 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
 
 
     Public Sub RicercaCaviInViacavi(ByVal Percorso As String)
+        Dim MyOleDbConnection As OleDbConnection = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
 
 
             Dim STR_TMP As String = "SELECT * FROM TABELLA_RIEMPIMENTI WHERE(((TABELLA_RIEMPIMENTI.PERCORSO) =  ? )) ORDER BY " + "CAVO" + "; "
 
-            Dim MyOleDbConnection As OleDbConnection
             ' The LocalFILLING setting picks the connection string. Every query and update in this
             ' form makes the same choice, so recalculated fills are written to the store they were
             ' read from.
@@ -103,6 +103,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
             MyOleDbConnection.Close()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            If MyOleDbConnection IsNot Nothing Then MyOleDbConnection.Close()
             Me.Cursor = Cursors.Default
             Dim sf As StackFrame = New StackFrame
             Dim currentMethodName = sf.GetMethod
@@ -199,9 +200,12 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                     Dim Dataset1 As DataSet = New DataSet
                     Dim MyOleDbDataAdapter As New System.Data.OleDb.OleDbDataAdapter(STR_TMP, MyOleDbConnection)
                     MyOleDbDataAdapter.SelectCommand.Parameters.AddWithValue("?", Percorso)
-                    MyOleDbDataAdapter.Fill(Dataset1, "TMP_TABLE")
-                    Dataset1.AcceptChanges()
-                    MyOleDbConnection.Close()
+                    Try
+                        MyOleDbDataAdapter.Fill(Dataset1, "TMP_TABLE")
+                        Dataset1.AcceptChanges()
+                    Finally
+                        MyOleDbConnection.Close()
+                    End Try
 
                     Dim Somma_Riempimento As Double = 0
                     If Dataset1.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
@@ -319,9 +323,12 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                     Dim Dataset1 As DataSet = New DataSet
                     Dim MyOleDbDataAdapter As New System.Data.OleDb.OleDbDataAdapter(STR_TMP, MyOleDbConnection)
                     MyOleDbDataAdapter.SelectCommand.Parameters.AddWithValue("?", Percorso)
-                    MyOleDbDataAdapter.Fill(Dataset1, "TMP_TABLE")
-                    Dataset1.AcceptChanges()
-                    MyOleDbConnection.Close()
+                    Try
+                        MyOleDbDataAdapter.Fill(Dataset1, "TMP_TABLE")
+                        Dataset1.AcceptChanges()
+                    Finally
+                        MyOleDbConnection.Close()
+                    End Try
 
                     Dim Somma_Riempimento As Double = 0
                     If Dataset1.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
@@ -345,11 +352,14 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                         MyOleDbConnection_1 = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
                     End If
                     MyOleDbConnection_1.Open()
-                    Dim command_1 As New OleDbCommand(STR_tmp_1, MyOleDbConnection_1)
-                    command_1.Parameters.AddWithValue("?", CDbl(Riempimento_Percorso))
-                    command_1.Parameters.AddWithValue("?", Percorso)
-                    command_1.ExecuteNonQuery()
-                    MyOleDbConnection_1.Close()
+                    Try
+                        Dim command_1 As New OleDbCommand(STR_tmp_1, MyOleDbConnection_1)
+                        command_1.Parameters.AddWithValue("?", CDbl(Riempimento_Percorso))
+                        command_1.Parameters.AddWithValue("?", Percorso)
+                        command_1.ExecuteNonQuery()
+                    Finally
+                        MyOleDbConnection_1.Close()
+                    End Try
                 End If
             End If
         Catch ex As Exception
