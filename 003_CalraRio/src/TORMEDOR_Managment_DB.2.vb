@@ -187,7 +187,7 @@ Partial Public Class TORMEDOR_Managment_DB
             ' missing, the ALTER below raises an error.
             If condizione2 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
                 ' In Access SQL, NUMBER creates a double-precision column.
                 ' QUANTITA_WORK_PROGRESS_3 is the marker for both columns, and existing rows get
@@ -198,6 +198,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver1_4_0_0_Ver3", MsgBoxStyle.Information, "DalroZo")
             End If
 
@@ -221,7 +222,7 @@ Partial Public Class TORMEDOR_Managment_DB
 
             If condizione = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 ' BIT creates a Yes/No column. INSTRADAMENTO_CAD is both the column added and the
@@ -232,12 +233,13 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver1_4_1_2_Ver1", MsgBoxStyle.Information, "DalroZo")
             End If
 
             If condizione1 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 ' LUNGHEZZA_CAD is added as Yes/No and is its own marker.
@@ -248,12 +250,13 @@ Partial Public Class TORMEDOR_Managment_DB
                 comando.ExecuteNonQuery()
 
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver1_4_1_2_Ver2", MsgBoxStyle.Information, "DalroZo")
             End If
 
             If condizione2 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
                 ' DATI_CAD is added as Yes/No and is its own marker.
                 Dim sql As String = "ALTER TABLE TABELLA_PERCORSI  ADD COLUMN " & _
@@ -262,6 +265,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver1_4_1_2_Ver3", MsgBoxStyle.Information, "DalroZo")
             End If
             'Network Users Aggiornamento ver 1_6_5_0 16/10/2020
@@ -341,7 +345,7 @@ Partial Public Class TORMEDOR_Managment_DB
             ' that a table created by an early step also receives every later change.
             If condizione = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
                 Dim sql As String = "ALTER TABLE REFERENCE_DRAWINGS ADD COLUMN " & _
                                     " DRAWING_REV TEXT(255) NULL "
@@ -349,6 +353,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver2_2_1_0_Ver1", MsgBoxStyle.Information, "DalroZo")
             End If
 
@@ -366,7 +371,7 @@ Partial Public Class TORMEDOR_Managment_DB
 
             If condizione = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
                 ' MEMO_CONNESSIONE is added as long text and is its own marker.
                 Dim sql As String = "ALTER TABLE TABELLA_INTERCONNESSIONI ADD COLUMN " & _
@@ -375,6 +380,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver2_5_0_0_Ver1", MsgBoxStyle.Information, "DalroZo")
             End If
 
@@ -437,7 +443,7 @@ Partial Public Class TORMEDOR_Managment_DB
             ' the Catch.
             If condizione1 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
                 Dim sql As String = "ALTER TABLE TABELLA_EVENTI ALTER COLUMN " & _
                                      " EVENTO MEMO NULL "
@@ -445,6 +451,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver2_6_0_0_Ver2", MsgBoxStyle.Information, "DalroZo")
             End If
 
@@ -480,7 +487,7 @@ Partial Public Class TORMEDOR_Managment_DB
 
             If condizione = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 ' CAVO_CANCELLATO is a Yes/No column and its own marker. The next step checks
@@ -492,12 +499,13 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver3_0_0_0_Ver1", MsgBoxStyle.Information, "DalroZo")
             End If
 
             If condizione1 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 Dim sql As String = "ALTER TABLE TABELLA_CAVI  ADD COLUMN " & _
@@ -506,12 +514,13 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver3_0_0_0_Ver2", MsgBoxStyle.Information, "DalroZo")
             End If
 
             If condizione3 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 ' PERCORSI2 is added as MEMO, long text with no 255-character limit.
@@ -521,6 +530,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver3_0_0_0_Ver3", MsgBoxStyle.Information, "DalroZo")
             End If
 
@@ -726,7 +736,7 @@ Partial Public Class TORMEDOR_Managment_DB
 
             If condizione = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 ' QUADRO_RIFERIMENTO is limited to 50 characters, the same size used for that
@@ -737,6 +747,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver3_1_1_1_Ver1", MsgBoxStyle.Information, "DalroZo")
             End If
 
@@ -1269,7 +1280,7 @@ Partial Public Class TORMEDOR_Managment_DB
             ' FILO column leaves the flag True, so nothing is dropped.
             If condizione = False Then
                 Dim connectionstring_1 As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione_1 As New OleDbConnection(connectionstring_1)
+                Using connessione_1 As New OleDbConnection(connectionstring_1)
                 connessione_1.Open()
 
                 ' DROP COLUMN removes FILO and its values from every row of
@@ -1279,6 +1290,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando_1 As New OleDbCommand(sql_1, connessione_1)
                 comando_1.ExecuteNonQuery()
                 connessione_1.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver4_0_0_8_Ver2", MsgBoxStyle.Information, "DalroZo")
             End If
 
@@ -1297,7 +1309,7 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = True Then
 
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 ' MARKER is both the column added and the marker the scan looks for in
@@ -1308,6 +1320,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver4_3_3_0_Ver1", MsgBoxStyle.Information, "DalroZo")
 
             End If
@@ -1327,7 +1340,7 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = True Then
 
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 ' One marker, WP_AREA_IMPIANTO, stands for all eleven columns of this statement.
@@ -1350,6 +1363,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver4_8_0_0_Ver1", MsgBoxStyle.Information, "DalroZo")
 
             End If
@@ -1370,7 +1384,7 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = True Then
 
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 ' WP_AREA_IMPIANTO_DESCRIZIONE is the only marker for these nine columns. A table
@@ -1388,6 +1402,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver6_1_0_0_Ver1", MsgBoxStyle.Information, "DalroZo")
 
             End If
@@ -1410,7 +1425,7 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = True Then
 
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 Dim sql As String = "ALTER TABLE ANAGRAFICA_CAVI ADD COLUMN " & _
@@ -1421,6 +1436,7 @@ Partial Public Class TORMEDOR_Managment_DB
                 Dim comando As New OleDbCommand(sql, connessione)
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver6_1_0_0_Ver2", MsgBoxStyle.Information, "DalroZo")
 
             End If
@@ -1440,7 +1456,7 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = True Then
 
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
-                Dim connessione As New OleDbConnection(connectionstring)
+                Using connessione As New OleDbConnection(connectionstring)
                 connessione.Open()
 
                 ' WP_NOME_GRUPPO_PERCORSO is the only marker for these four columns. If
@@ -1455,6 +1471,7 @@ Partial Public Class TORMEDOR_Managment_DB
 
                 comando.ExecuteNonQuery()
                 connessione.Close()
+                End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver6_1_0_0_Ver3", MsgBoxStyle.Information, "DalroZo")
 
             End If
