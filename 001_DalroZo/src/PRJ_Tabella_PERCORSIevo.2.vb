@@ -28,7 +28,7 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
             Next
             Load_DataBASE("SELECT * FROM TABELLA_PERCORSI ORDER BY PERCORSO ")
             Aggiorna_Dati_Griglia()
-            Load_DataBASE_CAVI("Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO LIKE '" & Replace(C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO ")
+            Load_DataBASE_CAVI("Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO = '" & Replace(C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO ")
             ToolStripButton1.Enabled = False
 
             ' Undocked at its docked size, so the code window can open beside it.
@@ -207,7 +207,7 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
         Try
             If C1TrueDBGrid1.Splits(0).Rows.Count = 0 Then Exit Sub
             Aggiorna_Dati_Griglia()
-            Load_DataBASE_CAVI("Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO LIKE '" & Replace(C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO ")
+            Load_DataBASE_CAVI("Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO = '" & Replace(C1TrueDBGrid1.Columns("PERCORSO").Value.ToString, "'", "''") & "' ORDER BY CAVO ")
         Catch ex As Exception
             Cursor = Cursors.Default
             Dim st As New StackFrame()

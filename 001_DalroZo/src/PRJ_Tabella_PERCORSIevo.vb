@@ -535,7 +535,7 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
 
                 ' Quotes in the route name are doubled so the literal stays valid. The fillings
                 ' are reloaded for whatever route is current after the grid refresh.
-                Condizione_SQL = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO LIKE '" & Replace(C1TrueDBGrid1.Columns("PERCORSO").Value.ToString(), "'", "''") & "' ORDER BY CAVO "
+                Condizione_SQL = "Select * From TABELLA_RIEMPIMENTI WHERE PERCORSO = '" & Replace(C1TrueDBGrid1.Columns("PERCORSO").Value.ToString(), "'", "''") & "' ORDER BY CAVO "
                 Call Load_DataBASE_CAVI(Condizione_SQL)
 
                 Cursor = Cursors.Default

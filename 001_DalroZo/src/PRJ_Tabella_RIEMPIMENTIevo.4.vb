@@ -67,7 +67,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                 Dim QRY_STRING_Riempimenti As String
                 ' The trays grid is reloaded for whichever cable is current after the cable list
                 ' has been reloaded.
-                QRY_STRING_Riempimenti = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO LIKE " & "'" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "'" & " ORDER BY ID "
+                QRY_STRING_Riempimenti = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO = " & "'" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "'" & " ORDER BY ID "
                 Load_DataBASE_RIEMPIMENTI(QRY_STRING_Riempimenti)
                 Aggiorna_Dati_Griglia()
                 Me.Cursor = Cursors.Default
@@ -113,7 +113,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                 QRY_STRING_Project = QRY_STRING_Project & QRY_STRING_Riempimenti & "ORDER BY " & QRY_STRING_Order
                 Load_DataBASE(QRY_STRING_Project)
                 Update_DataBASE_RIEMPIMENTI()
-                QRY_STRING_Project = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO LIKE " & "'" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "'" & " ORDER BY ID "
+                QRY_STRING_Project = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO = " & "'" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "'" & " ORDER BY ID "
                 Load_DataBASE_RIEMPIMENTI(QRY_STRING_Project)
                 Aggiorna_Dati_Griglia()
             End If
@@ -148,7 +148,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             If e.KeyCode = (Keys.Down) Or e.KeyCode = (Keys.Up) Or e.KeyCode = (Keys.PageUp) Or e.KeyCode = (Keys.PageDown) Or e.KeyCode = (Keys.Left) Or e.KeyCode = (Keys.Right) Or e.KeyCode = (Keys.Home) Or e.KeyCode = (Keys.End) Then
                 Aggiorna_Dati_Griglia()
                 Dim QRY_STRING_Riempimenti As String
-                QRY_STRING_Riempimenti = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO LIKE " & "'" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "'" & " ORDER BY ID "
+                QRY_STRING_Riempimenti = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO = " & "'" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "'" & " ORDER BY ID "
                 Load_DataBASE_RIEMPIMENTI(QRY_STRING_Riempimenti)
                 ' RibbonButton8 shows the tray name of the current row in the trays grid.
                 RibbonButton8.Text = C1TrueDBGrid2.Columns("PERCORSO").Value.ToString
@@ -173,7 +173,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
         Try
             Aggiorna_Dati_Griglia()
             Dim QRY_STRING_Riempimenti As String
-            QRY_STRING_Riempimenti = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO LIKE " & "'" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "'" & " ORDER BY ID "
+            QRY_STRING_Riempimenti = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO = " & "'" & Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") & "'" & " ORDER BY ID "
             Load_DataBASE_RIEMPIMENTI(QRY_STRING_Riempimenti)
             RibbonButton8.Text = C1TrueDBGrid2.Columns("PERCORSO").Value.ToString
         Catch ex As Exception
@@ -278,7 +278,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.C1TrueDBGrid1(RECORD_PERCORSO, "RIEMPIMENTO_PERCORSO") = PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento(PERCORSO_INPUT, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
                     PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Update_DataBASE()
                 Else
-                    Dim strSelect As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO LIKE ? ORDER BY ID"
+                    Dim strSelect As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO = ? ORDER BY ID"
                     Dim OleDbConn As OleDbConnection
                     ' ProjectNAME_NETWORK_LocalFILLING chooses which connection string the tray
                     ' table is read from. The same choice is made wherever TABELLA_PERCORSI is
@@ -392,7 +392,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.C1TrueDBGrid1(RECORD_PERCORSO, "RIEMPIMENTO_PERCORSO") = PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento(PERCORSO_INPUT, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
                         PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Update_DataBASE()
                     Else
-                        Dim strSelect As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO LIKE ? ORDER BY ID"
+                        Dim strSelect As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO = ? ORDER BY ID"
                         Dim OleDbConn As OleDbConnection
                         If My.Settings.ProjectNAME_NETWORK_LocalFILLING = True Then
                             OleDbConn = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn_LocalFILLING)

@@ -215,7 +215,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
 
             ' Doubling single quotes keeps the cable name inside the SQL literal.
-            Dim selectstringRIEMPIMENTI As String = "Select * From TABELLA_RIEMPIMENTI " & "WHERE CAVO LIKE '" & C1TrueDBGrid1.Columns("CAVO").Value.ToString.Replace("'", "''") & "' ORDER BY ID "
+            Dim selectstringRIEMPIMENTI As String = "Select * From TABELLA_RIEMPIMENTI " & "WHERE CAVO = '" & C1TrueDBGrid1.Columns("CAVO").Value.ToString.Replace("'", "''") & "' ORDER BY ID "
             Load_DataBASE_RIEMPIMENTI(selectstringRIEMPIMENTI)
 
             ' 11.07.2014

@@ -71,9 +71,8 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         Dim LUNGHEZZA_PERCORSO As String = Nothing
                         Dim LIVELLO_PERCORSO As String = Nothing
 
-                        ' No wildcard is added to the value, so LIKE matches the name itself,
-                        ' barring wildcard characters inside it.
-                        Dim cmdString As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO LIKE ? ORDER BY ID"
+                        ' The name is matched exactly with =, so _ or % in it match only themselves.
+                        Dim cmdString As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO = ? ORDER BY ID"
                         Dim ConnectionOLE As OleDbConnection = Nothing
                         ' Every connection in this method picks the local filling database or the
                         ' project database by this same setting.
@@ -149,7 +148,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                                     PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Update_DataBASE()
                                 Else
                                     'AGGIUNTA NUOVO PERCORSO
-                                    Dim cmdString_PERCORSI As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO LIKE ? ORDER BY ID"
+                                    Dim cmdString_PERCORSI As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO = ? ORDER BY ID"
                                     Dim ConnectionOLE_PERCORSI As OleDbConnection = Nothing
                                     If My.Settings.ProjectNAME_NETWORK_LocalFILLING Then
                                         ConnectionOLE_PERCORSI = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn_LocalFILLING)
@@ -225,7 +224,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                                     PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Update_DataBASE()
                                 Else
                                     'AGGIUNTA NUOVO PERCORSO
-                                    Dim cmdString_PERCORSI As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO LIKE ? ORDER BY ID"
+                                    Dim cmdString_PERCORSI As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO = ? ORDER BY ID"
                                     Dim ConnectionOLE_PERCORSI As OleDbConnection = Nothing
                                     If My.Settings.ProjectNAME_NETWORK_LocalFILLING Then
                                         ConnectionOLE_PERCORSI = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn_LocalFILLING)

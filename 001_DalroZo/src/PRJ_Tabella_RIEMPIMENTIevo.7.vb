@@ -204,7 +204,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         ' OLE DB parameters are positional, so the "?" name passed to AddWithValue
                         ' has no effect and only the order of added parameters matters. If several
                         ' rows match, ORDER BY ID makes the lowest ID the one recalculated.
-                        Dim STR_query_percorso As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO LIKE ? ORDER BY ID"
+                        Dim STR_query_percorso As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO = ? ORDER BY ID"
                         Dim ERP_dataconnection_percorso As System.Data.OleDb.OleDbConnection
                         ' The LocalFILLING setting chooses the connection string. The same choice
                         ' is made again for the MARKER update.

@@ -317,9 +317,8 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             If TmpData.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
                 For i As Integer = 0 To TmpData.Tables("TMP_TABLE").Rows.Count - 1
                     Me.Cursor = Cursors.WaitCursor
-                    ' LIKE with no added wildcard acts as an equality test, unless the route name
-                    ' itself holds % or _.
-                    Sql = "Select * From TABELLA_PERCORSI WHERE PERCORSO LIKE ?"
+                    ' = matches the route name exactly, even when it holds % or _.
+                    Sql = "Select * From TABELLA_PERCORSI WHERE PERCORSO = ?"
 
                     Dim My_ConnectionSTEP3 = New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
                     My_ConnectionSTEP3.Open()

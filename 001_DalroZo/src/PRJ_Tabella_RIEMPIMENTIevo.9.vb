@@ -61,7 +61,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
             ' The fill query uses the current row of the cable grid, so it has to run after the
             ' cable data is loaded and the grid is refreshed.
-            QRY_STRING = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO LIKE '" + Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") + "' ORDER BY ID "
+            QRY_STRING = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO = '" + Replace(C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") + "' ORDER BY ID "
             Load_DataBASE_RIEMPIMENTI(QRY_STRING)
             ' Gives the cable grid three fifths of the width; for example, 1000 pixels puts the
             ' splitter at 600.

@@ -291,7 +291,7 @@ BGA_Next02:
             End Try
 
             '''''' AGGIORNAMENTO DATABASE RIEMPIMENTI PER IL CAVO
-            Dim BGA_Select As String = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO LIKE '" & PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid1.Columns("CAVO").Value.ToString.Replace("'", "''") & "' ORDER BY ID "
+            Dim BGA_Select As String = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO = '" & PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid1.Columns("CAVO").Value.ToString.Replace("'", "''") & "' ORDER BY ID "
             ' Quotes in the cable name are doubled so the name stays inside the SQL literal. The
             ' list is ordered by ID, and MoveLast below selects its last row.
             PRJ_Tabella_RIEMPIMENTIevo.Load_DataBASE_RIEMPIMENTI(BGA_Select)
@@ -453,7 +453,7 @@ BGA_Next02:
                     Update_DataBASE()
                 Else
                     ' procede in ogni caso ad inserire il riempimento, caricando il percorso dal Database
-                    Dim DB_Select As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO LIKE ? ORDER BY ID "
+                    Dim DB_Select As String = "Select * From TABELLA_PERCORSI WHERE PERCORSO = ? ORDER BY ID "
                     Dim DB_Conn As System.Data.OleDb.OleDbConnection
 
                     If My.Settings.ProjectNAME_NETWORK_LocalFILLING = True Then

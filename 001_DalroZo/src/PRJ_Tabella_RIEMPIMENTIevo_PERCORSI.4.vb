@@ -109,7 +109,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                 PRJ_Tabella_RIEMPIMENTIevo.Aggiorna_Dati_Griglia()
 
                 'ricarica tabella viacavi secondari su unico viacavo 
-                Dim STRINGASQL2 As String = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO LIKE '" + Replace(PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") + "' ORDER BY ID "
+                Dim STRINGASQL2 As String = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO = '" + Replace(PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") + "' ORDER BY ID "
                 PRJ_Tabella_RIEMPIMENTIevo.Load_DataBASE_RIEMPIMENTI(STRINGASQL2)
 
             End If
@@ -371,7 +371,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                     PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid1.Row = Punto_Riga
                     PRJ_Tabella_RIEMPIMENTIevo.Aggiorna_Dati_Griglia()
                     'ricarica tabella viacavi secondari su unico viacavo 
-                    Dim STRINGASQL2 As String = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO LIKE '" + Replace(PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") + "' ORDER BY ID "
+                    Dim STRINGASQL2 As String = "Select * From TABELLA_RIEMPIMENTI WHERE CAVO = '" + Replace(PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid1.Columns("CAVO").Value.ToString, "'", "''") + "' ORDER BY ID "
                     PRJ_Tabella_RIEMPIMENTIevo.Load_DataBASE_RIEMPIMENTI(STRINGASQL2)
 
                     PRJ_Tabella_RIEMPIMENTIevo.RibbonButton8.Text = PRJ_Tabella_RIEMPIMENTIevo.C1TrueDBGrid2.Columns("PERCORSO").Value.ToString
