@@ -478,9 +478,9 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
                     Dim SommaDelle_Superfici As Double = 0
 
-                    ' The backslash is integer division in Access SQL, so each radius is truncated
-                    ' before squaring. A diameter of 25 gives 12, and 12*12*3.14 = 452.16.
-                    Dim Sql As String = "SELECT Sum(([DIAMETRO_CAVO]\2)*([DIAMETRO_CAVO]\2)*3.14) AS SommaDiSUPERFICI_CAVO " _
+                    ' The slash is floating division in Access SQL, so each radius keeps its
+                    ' fraction. A diameter of 24 gives 12, and 12*12*3.14 = 452.16.
+                    Dim Sql As String = "SELECT Sum(([DIAMETRO_CAVO]/2)*([DIAMETRO_CAVO]/2)*3.14) AS SommaDiSUPERFICI_CAVO " _
                         & " FROM TABELLA_RIEMPIMENTI LEFT JOIN TABELLA_CAVI ON TABELLA_RIEMPIMENTI.CAVO = TABELLA_CAVI.CAVO GROUP BY TABELLA_RIEMPIMENTI.PERCORSO HAVING (((TABELLA_RIEMPIMENTI.PERCORSO)=?));"
                     '
                     My_Connection = New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
