@@ -424,12 +424,13 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             DimH.Text = H_PRJ_Dim
             DimH.Visible = False
             ' This form keeps 3/5 of its width, and the panel takes the other 2/5 to its right at
-            ' full height. Example: width 1000 gives 600 here and 400 for the panel at x = 600.
+            ' full height. Example: width 1000 gives 600 here and 400 for the panel, 600 to the right
+            ' of this form's left edge.
             ' The / result is rounded to Integer, so 1001 gives 601.
             Size = New Size(W_PRJ_Dim / 5 * 3, Height)
             PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.MdiParent = MdiParent
             PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Show()
-            PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Location = New Point(W_PRJ_Dim / 5 * 3, Location.Y)
+            PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Location = New Point(Location.X + W_PRJ_Dim / 5 * 3, Location.Y)
             PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Size = New Size(W_PRJ_Dim / 5 * 2, H_PRJ_Dim)
             ' ToolStripButton4 is enabled only once the panel has been shown.
             ToolStripButton4.Enabled = True
