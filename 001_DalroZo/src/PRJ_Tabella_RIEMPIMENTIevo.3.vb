@@ -365,6 +365,8 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
     Private Sub ViewAllToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ViewAllToolStripMenuItem.Click
         Try
             Application.DoEvents()
+            Verifica_Modifiche_DataBASE_RIEMPIMENTI()
+            Verifica_Modifiche_DataBASE_CAVI()
             Me.Cursor = Cursors.WaitCursor
             For ind = 0 To C1TrueDBGrid1.Columns.Count - 1
                 ' Column filters are cleared before the reload so every row from the new query is
