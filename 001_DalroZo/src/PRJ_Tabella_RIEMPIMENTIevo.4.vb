@@ -95,17 +95,17 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                 FIND_TEXT = Replace(FIND_TEXT, "'", "''")
                 Dim QRY_STRING_Project As String
                 QRY_STRING_Project = "SELECT * FROM TABELLA_CAVI "
-                QRY_STRING_Project = QRY_STRING_Project & "WHERE TABELLA_CAVI.CODICE_CAVO NOT LIKE 'BRIDGE%' AND "
+                QRY_STRING_Project = QRY_STRING_Project & "WHERE TABELLA_CAVI.CODICE_CAVO NOT LIKE 'BRIDGE%' AND ("
                 Dim QRY_STRING_Riempimenti As String
                 ' Concatenating onto Nothing acts as concatenating onto an empty string, so the
                 ' first term needs no special case.
                 QRY_STRING_Riempimenti = Nothing
                 For N_Rows As Integer = 0 To C1TrueDBGrid1.Columns.Count - 1
-                    ' Every column except the last gets a trailing OR. With columns A, B, C the
-                    ' text is "TABELLA_CAVI.A LIKE 'x' OR TABELLA_CAVI.B LIKE 'x' OR
-                    ' TABELLA_CAVI.C LIKE 'x' ".
+                    ' Every column except the last gets a trailing OR, and the last closes the bracket
+                    ' opened after the BRIDGE filter. With columns A, B, C the text is
+                    ' "TABELLA_CAVI.A LIKE 'x' OR TABELLA_CAVI.B LIKE 'x' OR TABELLA_CAVI.C LIKE 'x') ".
                     If N_Rows = C1TrueDBGrid1.Columns.Count - 1 Then
-                        QRY_STRING_Riempimenti = QRY_STRING_Riempimenti & "TABELLA_CAVI." & C1TrueDBGrid1.Columns(N_Rows).DataField.ToString & " LIKE " & "'" & FIND_TEXT & "'" & " "
+                        QRY_STRING_Riempimenti = QRY_STRING_Riempimenti & "TABELLA_CAVI." & C1TrueDBGrid1.Columns(N_Rows).DataField.ToString & " LIKE " & "'" & FIND_TEXT & "'" & ") "
                     Else
                         QRY_STRING_Riempimenti = QRY_STRING_Riempimenti & "TABELLA_CAVI." & C1TrueDBGrid1.Columns(N_Rows).DataField.ToString & " LIKE " & "'" & FIND_TEXT & "'" & " " & "OR "
                     End If
