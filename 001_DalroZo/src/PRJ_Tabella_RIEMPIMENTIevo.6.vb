@@ -52,9 +52,9 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         Dim SEZ_modif As String = PERCORSO_previous.Substring(Len(PERCORSO_previous) - 1, 1)
                         If IsNumeric(SEZ_modif) = True Then
                             SEZ_modif = PERCORSO_previous.Substring(Len(PERCORSO_previous) - 2, 1)
-                            PERCORSO_MOD = PERCORSO_previous.Substring(0, Len(PERCORSO_previous) - 2) & String_upgrade_CHAR(SEZ_modif) & PERCORSO_previous.Substring(Len(PERCORSO_previous) - 1, 1)
+                            If String_upgrade_CHAR(SEZ_modif) IsNot Nothing Then PERCORSO_MOD = PERCORSO_previous.Substring(0, Len(PERCORSO_previous) - 2) & String_upgrade_CHAR(SEZ_modif) & PERCORSO_previous.Substring(Len(PERCORSO_previous) - 1, 1)
                         Else
-                            PERCORSO_MOD = PERCORSO_previous.Substring(0, Len(PERCORSO_previous) - 1) & String_upgrade_CHAR(SEZ_modif)
+                            If String_upgrade_CHAR(SEZ_modif) IsNot Nothing Then PERCORSO_MOD = PERCORSO_previous.Substring(0, Len(PERCORSO_previous) - 1) & String_upgrade_CHAR(SEZ_modif)
                         End If
                     End If
 
@@ -86,8 +86,8 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         Dim DsLIVELLIPercorsi As New DataSet
                         Dim DaLIVELLIPercorsi As New OleDbDataAdapter(cmdString, ConnectionOLE)
                         ' PERCORSO_MOD is still Nothing when Tipo_modifica is neither UPGRADE nor
-                        ' DOWNGRADE. An empty string is bound instead, because a Nothing value
-                        ' would leave the parameter unset.
+                        ' DOWNGRADE, or when the level letter cannot be shifted. An empty string is
+                        ' bound instead, because a Nothing value would leave the parameter unset.
                         Try
                             DaLIVELLIPercorsi.SelectCommand.Parameters.AddWithValue("?", If(PERCORSO_MOD, String.Empty))
                             DaLIVELLIPercorsi.Fill(DsLIVELLIPercorsi, "TMP_TABLE")
