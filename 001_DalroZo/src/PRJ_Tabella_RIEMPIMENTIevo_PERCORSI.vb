@@ -178,15 +178,18 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
             Dim SQL_STRING As String = QRY_STRING
 
             TORMEDOR_connection.Open()
-            TORMEDOR_dataset = New DataSet()
-            TORMEDOR_dataadapter = New OleDbDataAdapter(SQL_STRING, TORMEDOR_connection)
+            ' The dataset and adapter are built in locals and stored in the fields only after Fill
+            ' succeeds. If Fill throws, the fields still match the dataset the grid is bound to.
+            Dim newDataset As DataSet = New DataSet()
+            Dim newAdapter As OleDbDataAdapter = New OleDbDataAdapter(SQL_STRING, TORMEDOR_connection)
             ' The builder derives the insert, update and delete commands from this SELECT. This
             ' only works if the query returns the table's key column.
-            TORMEDOR_builder = New OleDbCommandBuilder(TORMEDOR_dataadapter)
+            Dim newBuilder As OleDbCommandBuilder = New OleDbCommandBuilder(newAdapter)
 
             ' The table name TABELLA_PERCORSI must stay the same here, in DataMember, in
             ' SetDataBinding and in Update_DataBASE.
-            TORMEDOR_dataadapter.Fill(TORMEDOR_dataset, "TABELLA_PERCORSI")
+            newAdapter.Fill(newDataset, "TABELLA_PERCORSI")
+            TORMEDOR_dataset = newDataset : TORMEDOR_dataadapter = newAdapter : TORMEDOR_builder = newBuilder
             BGA_dataset = TORMEDOR_dataset : BGA_dataadapter = TORMEDOR_dataadapter : BGA_builder = TORMEDOR_builder
             BindingSource1.DataSource = TORMEDOR_dataset
             BindingSource1.DataMember = "TABELLA_PERCORSI"
