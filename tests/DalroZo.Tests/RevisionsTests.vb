@@ -44,6 +44,12 @@ Public Class RevisionsTests
         Dim f = Apri(p, item)
         Dim grid = CType(f.Controls.Find("C1TrueDBGrid1", True)(0), C1TrueDBGrid)
 
+        ' Column Filter's first click shows every column's filter dropdown, the second hides them all.
+        Campo(Of ToolStripItem)(f, "ColumnFilterToolStripMenuItem").PerformClick()
+        Assert.True(grid.Columns.Cast(Of C1DataColumn).All(Function(c) c.FilterDropdown))
+        Campo(Of ToolStripItem)(f, "ColumnFilterToolStripMenuItem").PerformClick()
+        Assert.False(grid.Columns.Cast(Of C1DataColumn).Any(Function(c) c.FilterDropdown))
+
         ' Add a revision: it takes the Project information values; Save writes it.
         Aggiungi(f)
         grid.Columns("REVISIONE").Value = "A"
@@ -61,6 +67,11 @@ Public Class RevisionsTests
         Voce(f, "SaveDBbutton").PerformClick()
         Assert.Equal({"XX|Second issue|ACME"}, p.Sql("SELECT REVISIONE, DESCRIZIONE, CLIENTE_1 FROM " & table))
 
+        ' View All offers to save an unsaved edit before it reloads.
+        grid.Columns("DESCRIZIONE").Value = "Third issue"
+        Campo(Of ToolStripItem)(f, "ViewAllToolStripMenuItem").PerformClick()
+        Assert.Equal({"XX|Third issue"}, p.Sql("SELECT REVISIONE, DESCRIZIONE FROM " & table))
+
         ' Closing publishes the last revision.
         Voce(f, "ToolStripButton1").PerformClick()
         Assert.Empty(p.Main.MdiChildren)
@@ -74,7 +85,7 @@ Public Class RevisionsTests
         Assert.Empty(p.Sql("SELECT REVISIONE FROM " & table))
         If setting IsNot Nothing Then Assert.True(String.IsNullOrEmpty(Settings(setting)))
         If label IsNot Nothing Then Assert.Equal("**", p.Main.StatusStrip.Items(label).Text)
-        Assert.Equal({"Do you want duplicate current Revision ?", "Duplicate revision successfully ... ", "The database has been modified, do you want to save it ? "}, Messages.Select(Function(m) m.Substring(m.IndexOf(": ") + 2)))
+        Assert.Equal({"Do you want duplicate current Revision ?", "Duplicate revision successfully ... ", "The database has been modified, do you want to save it ? ", "The database has been modified, do you want to save it ? "}, Messages.Select(Function(m) m.Substring(m.IndexOf(": ") + 2)))
     End Sub
 
     <Fact>
