@@ -187,8 +187,14 @@ Public Class CataloguesTests
         Premi(f, "SaveDBbutton")
         Assert.Equal({"AB2X", "XY3", "NEW"}, Leggi(p, diSistema, "SELECT " & codice & " FROM " & tabella & " ORDER BY ID"))
 
-        Filtra(g, codice, "X")
+        ' View All offers to save an unsaved edit before it reloads.
+        g.Row = 0
+        Scrivi(g, codice, "AB2XY")
         Answer = DialogResult.Yes
+        Premi(f, "ViewAllToolStripMenuItem")
+        Assert.Equal({"AB2XY", "XY3", "NEW"}, Leggi(p, diSistema, "SELECT " & codice & " FROM " & tabella & " ORDER BY ID"))
+
+        Filtra(g, codice, "X")
         Premi(f, "DeleteFilteredDataToolStripMenuItem")
         Assert.Equal({"NEW"}, Leggi(p, diSistema, "SELECT " & codice & " FROM " & tabella))
 
