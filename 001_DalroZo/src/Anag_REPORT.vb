@@ -28,59 +28,59 @@ Public Class Anag_REPORT
 
             Using cn As New OleDb.OleDbConnection(My.Settings.TORMEDOR_ANAG_strConn)
 
-            cn.Open()
+                cn.Open()
 
-            Dim sTable_ANAGRAFICA As String = "Select * From ANAGRAFICA_" _
-                                            & My.Settings.Anag_CORRENTI _
-                                            & " ORDER BY ID"
+                Dim sTable_ANAGRAFICA As String = "Select * From ANAGRAFICA_" _
+                                                & My.Settings.Anag_CORRENTI _
+                                                & " ORDER BY ID"
 
-            Dim cmd_ANAGRAFICA As New OleDb.OleDbDataAdapter(sTable_ANAGRAFICA, cn)
-
-
-            ' Create data set
-            Dim dsTab As New DataSet()
-
-            ' Create Data Table in Data Set
-            cmd_ANAGRAFICA.Fill(dsTab, "ANAGRAFICA_" & My.Settings.Anag_CORRENTI)
+                Dim cmd_ANAGRAFICA As New OleDb.OleDbDataAdapter(sTable_ANAGRAFICA, cn)
 
 
-            ' Crystal Report Definition:
+                ' Create data set
+                Dim dsTab As New DataSet()
 
-            ' Create Report Document Class
-            Dim rpt As New ReportDocument
+                ' Create Data Table in Data Set
+                cmd_ANAGRAFICA.Fill(dsTab, "ANAGRAFICA_" & My.Settings.Anag_CORRENTI)
 
-            Dim sReportName As String = "Anag_REPORT_" & My.Settings.Anag_CORRENTI
 
-            Dim sReportFile As String = Application.StartupPath & "\" & sReportName & ".rpt"
-            If Not File.Exists(sReportFile) Then
+                ' Crystal Report Definition:
+
+                ' Create Report Document Class
+                Dim rpt As New ReportDocument
+
+                Dim sReportName As String = "Anag_REPORT_" & My.Settings.Anag_CORRENTI
+
+                Dim sReportFile As String = Application.StartupPath & "\" & sReportName & ".rpt"
+                If Not File.Exists(sReportFile) Then
+                    Me.Cursor = Cursors.Default
+                    MsgBox("Unable to locate report file:" & vbCrLf & sReportFile)
+                    Exit Sub
+                End If
+
+
+                rpt.Load(Application.StartupPath & "\" & sReportName & ".rpt")
+
+                rpt.SetDataSource(dsTab.Tables("ANAGRAFICA_" & My.Settings.Anag_CORRENTI))
+
+
+                CrystalReportViewer1.ReportSource = rpt
+
+
+                CrystalReportViewer1.Refresh()
+
+                CrystalReportViewer1.ShowRefreshButton = False
+                CrystalReportViewer1.ShowCloseButton = False
+                CrystalReportViewer1.ShowGroupTreeButton = False
+
+                ' Define formato Stampa ....
+                CrystalReportViewer1.ReportSource = rpt
+
+                ' Salvataggio in PDF ed EXCEL
+                CrystalReportViewer1.AllowedExportFormats = CType(CrystalDecisions.[Shared].ViewerExportFormats.PdfFormat Or CrystalDecisions.[Shared].ViewerExportFormats.ExcelRecordFormat, CrystalDecisions.[Shared].ViewerExportFormats)
+
+                Call RegistrazioneEVENTO("OPEN " & Me.Text)
                 Me.Cursor = Cursors.Default
-                MsgBox("Unable to locate report file:" & vbCrLf & sReportFile)
-                Exit Sub
-            End If
-
-
-            rpt.Load(Application.StartupPath & "\" & sReportName & ".rpt")
-
-            rpt.SetDataSource(dsTab.Tables("ANAGRAFICA_" & My.Settings.Anag_CORRENTI))
-
-
-            CrystalReportViewer1.ReportSource = rpt
-
-
-            CrystalReportViewer1.Refresh()
-
-            CrystalReportViewer1.ShowRefreshButton = False
-            CrystalReportViewer1.ShowCloseButton = False
-            CrystalReportViewer1.ShowGroupTreeButton = False
-
-            ' Define formato Stampa ....
-            CrystalReportViewer1.ReportSource = rpt
-
-            ' Salvataggio in PDF ed EXCEL
-            CrystalReportViewer1.AllowedExportFormats = CType(CrystalDecisions.[Shared].ViewerExportFormats.PdfFormat Or CrystalDecisions.[Shared].ViewerExportFormats.ExcelRecordFormat, CrystalDecisions.[Shared].ViewerExportFormats)
-
-            Call RegistrazioneEVENTO("OPEN " & Me.Text)
-            Me.Cursor = Cursors.Default
             End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default ' ALT-31

@@ -844,15 +844,15 @@ Public Class PRJ_Revisione_CAVIevo
                 "Where (((CARTIGLIO_TABELLA_CAVI.REVISIONE) = ?));"
 
                 Using BGA_connection100 As New System.Data.OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn)
-                BGA_connection100.Open()
-                Using cmd As New OleDbCommand(selectSQL, BGA_connection100)
-                ' OleDb binds parameters by position to the ? marks, so the name given here plays
-                ' no part in matching. A Null REVISIONE becomes an empty string and then matches
-                ' only rows whose REVISIONE is an empty string.
-                cmd.Parameters.AddWithValue("@REVISIONE", C1TrueDBGrid1.Columns("REVISIONE").Value.ToString)
-                Dim rowsAffected As Integer = cmd.ExecuteNonQuery()
-                BGA_connection100.Close()
-                End Using
+                    BGA_connection100.Open()
+                    Using cmd As New OleDbCommand(selectSQL, BGA_connection100)
+                        ' OleDb binds parameters by position to the ? marks, so the name given here plays
+                        ' no part in matching. A Null REVISIONE becomes an empty string and then matches
+                        ' only rows whose REVISIONE is an empty string.
+                        cmd.Parameters.AddWithValue("@REVISIONE", C1TrueDBGrid1.Columns("REVISIONE").Value.ToString)
+                        Dim rowsAffected As Integer = cmd.ExecuteNonQuery()
+                        BGA_connection100.Close()
+                    End Using
                 End Using
                 ' Reloads the whole table so the inserted rows appear; this also clears the filter
                 ' bar texts.

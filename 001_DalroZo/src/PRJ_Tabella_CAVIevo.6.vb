@@ -80,23 +80,23 @@ Partial Public Class PRJ_Tabella_CAVIevo
             MyConnection = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             MyConnection.Open()
             Try
-            'Retrieve the information from the database.
-            MyDataset = New DataSet
-            Dim SQLDataApt As OleDbDataAdapter
-            SQLDataApt = New OleDbDataAdapter(strSQL, MyConnection)
-            ' OleDb ignores parameter names and binds each "?" by position, so these three must be
-            ' added in the order the WHERE clause uses them: panel, terminal block, then terminal.
-            ' Panel and terminal block come from the cable grid, C1TrueDBGrid1, and the terminal
-            ' from the connection grid.
-            SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1.Columns.Item("DA_QUADRO").Value.ToString)
-            SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1.Columns.Item("DA_MORSETTIERA").Value.ToString)
-            SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid2.Columns.Item("PARTENZA_CONNESSIONE").Value.ToString)
+                'Retrieve the information from the database.
+                MyDataset = New DataSet
+                Dim SQLDataApt As OleDbDataAdapter
+                SQLDataApt = New OleDbDataAdapter(strSQL, MyConnection)
+                ' OleDb ignores parameter names and binds each "?" by position, so these three must be
+                ' added in the order the WHERE clause uses them: panel, terminal block, then terminal.
+                ' Panel and terminal block come from the cable grid, C1TrueDBGrid1, and the terminal
+                ' from the connection grid.
+                SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1.Columns.Item("DA_QUADRO").Value.ToString)
+                SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1.Columns.Item("DA_MORSETTIERA").Value.ToString)
+                SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid2.Columns.Item("PARTENZA_CONNESSIONE").Value.ToString)
 
-            SQLDataApt.Fill(MyDataset, "TMP_TABLE")
+                SQLDataApt.Fill(MyDataset, "TMP_TABLE")
 
-            MyDataset.AcceptChanges()
+                MyDataset.AcceptChanges()
             Finally
-            MyConnection.Close() 'Close the connection.
+                MyConnection.Close() 'Close the connection.
             End Try
 
             Dim ij As Integer
@@ -151,19 +151,19 @@ Partial Public Class PRJ_Tabella_CAVIevo
             MyConnection = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             MyConnection.Open()
             Try
-            'Retrieve the information from the database.
-            MyDataset = New DataSet
-            Dim SQLDataApt As OleDbDataAdapter
-            SQLDataApt = New OleDbDataAdapter(strSQL, MyConnection)
-            SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1.Columns.Item("A_QUADRO").Value.ToString)
-            SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1.Columns.Item("A_MORSETTIERA").Value.ToString)
-            SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid2.Columns.Item("ARRIVO_CONNESSIONE").Value.ToString)
+                'Retrieve the information from the database.
+                MyDataset = New DataSet
+                Dim SQLDataApt As OleDbDataAdapter
+                SQLDataApt = New OleDbDataAdapter(strSQL, MyConnection)
+                SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1.Columns.Item("A_QUADRO").Value.ToString)
+                SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid1.Columns.Item("A_MORSETTIERA").Value.ToString)
+                SQLDataApt.SelectCommand.Parameters.AddWithValue("?", C1TrueDBGrid2.Columns.Item("ARRIVO_CONNESSIONE").Value.ToString)
 
-            SQLDataApt.Fill(MyDataset, "TMP_TABLE")
+                SQLDataApt.Fill(MyDataset, "TMP_TABLE")
 
-            MyDataset.AcceptChanges()
+                MyDataset.AcceptChanges()
             Finally
-            MyConnection.Close() 'Close the connection.
+                MyConnection.Close() 'Close the connection.
             End Try
 
             Dim ij As Integer

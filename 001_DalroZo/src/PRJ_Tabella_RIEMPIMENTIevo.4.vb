@@ -289,27 +289,27 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         OleDbConn = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                     End If
                     Using OleDbConn
-                    OleDbConn.Open()
-                    Dim MyDataSet As DataSet = New DataSet
-                    Dim MyOleDbDataAdapter As OleDbDataAdapter = New OleDbDataAdapter(strSelect, OleDbConn)
-                    ' OLE DB parameters are bound by position, not by name. The "@PERCORSO" name
-                    ' is only a label, and the value fills the single "?" in strSelect.
-                    MyOleDbDataAdapter.SelectCommand.Parameters.AddWithValue("@PERCORSO", PERCORSO_INPUT)
-                    MyOleDbDataAdapter.Fill(MyDataSet, "TMP_TABLE")
-                    ' Rows.Count - 1 = -1 means no row matched. The tray is then left as it is,
-                    ' with no recalculation and no error.
-                    If Not (MyDataSet.Tables("TMP_TABLE").Rows.Count - 1 = -1) Then
-                        ' Only the first matching row, the one with the lowest ID, is used for the
-                        ' recalculation.
-                        PERCORSO_INPUT = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
-                        RIEMPIMENTO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
-                        TIPO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("TIPO_PERCORSO").ToString
-                        DIMENSIONE_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("DIMENSIONE_PERCORSO").ToString
-                        LUNGHEZZA_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_PERCORSO").ToString
-                        LIVELLO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("LIVELLO_PERCORSO").ToString
-                        PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO_INPUT, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
-                    End If
-                    OleDbConn.Close()
+                        OleDbConn.Open()
+                        Dim MyDataSet As DataSet = New DataSet
+                        Dim MyOleDbDataAdapter As OleDbDataAdapter = New OleDbDataAdapter(strSelect, OleDbConn)
+                        ' OLE DB parameters are bound by position, not by name. The "@PERCORSO" name
+                        ' is only a label, and the value fills the single "?" in strSelect.
+                        MyOleDbDataAdapter.SelectCommand.Parameters.AddWithValue("@PERCORSO", PERCORSO_INPUT)
+                        MyOleDbDataAdapter.Fill(MyDataSet, "TMP_TABLE")
+                        ' Rows.Count - 1 = -1 means no row matched. The tray is then left as it is,
+                        ' with no recalculation and no error.
+                        If Not (MyDataSet.Tables("TMP_TABLE").Rows.Count - 1 = -1) Then
+                            ' Only the first matching row, the one with the lowest ID, is used for the
+                            ' recalculation.
+                            PERCORSO_INPUT = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
+                            RIEMPIMENTO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
+                            TIPO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("TIPO_PERCORSO").ToString
+                            DIMENSIONE_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("DIMENSIONE_PERCORSO").ToString
+                            LUNGHEZZA_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_PERCORSO").ToString
+                            LIVELLO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("LIVELLO_PERCORSO").ToString
+                            PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO_INPUT, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
+                        End If
+                        OleDbConn.Close()
                     End Using
                 End If
             Else
@@ -331,11 +331,11 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         MyConnectionWORK = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                     End If
                     Using MyConnectionWORK
-                    MyConnectionWORK.Open()
-                    Dim MyCurrent_Cmd = New OleDbCommand(QRY_STRING_Project, MyConnectionWORK)
-                    MyCurrent_Cmd.Parameters.AddWithValue("@PERCORSO", PERCORSO_INPUT)
-                    MyCurrent_Cmd.ExecuteNonQuery()
-                    MyConnectionWORK.Close()
+                        MyConnectionWORK.Open()
+                        Dim MyCurrent_Cmd = New OleDbCommand(QRY_STRING_Project, MyConnectionWORK)
+                        MyCurrent_Cmd.Parameters.AddWithValue("@PERCORSO", PERCORSO_INPUT)
+                        MyCurrent_Cmd.ExecuteNonQuery()
+                        MyConnectionWORK.Close()
                     End Using
                 End If
             End If
@@ -400,21 +400,21 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                             OleDbConn = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                         End If
                         Using OleDbConn
-                        OleDbConn.Open()
-                        Dim MyDataSet As DataSet = New DataSet
-                        Dim MyOleDbDataAdapter As OleDbDataAdapter = New OleDbDataAdapter(strSelect, OleDbConn)
-                        MyOleDbDataAdapter.SelectCommand.Parameters.AddWithValue("@PERCORSO", PERCORSO_INPUT)
-                        MyOleDbDataAdapter.Fill(MyDataSet, "TMP_TABLE")
-                        If Not (MyDataSet.Tables("TMP_TABLE").Rows.Count - 1 = -1) Then
-                            PERCORSO_INPUT = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
-                            RIEMPIMENTO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
-                            TIPO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("TIPO_PERCORSO").ToString
-                            DIMENSIONE_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("DIMENSIONE_PERCORSO").ToString
-                            LUNGHEZZA_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_PERCORSO").ToString
-                            LIVELLO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("LIVELLO_PERCORSO").ToString
-                            PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO_INPUT, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
-                        End If
-                        OleDbConn.Close()
+                            OleDbConn.Open()
+                            Dim MyDataSet As DataSet = New DataSet
+                            Dim MyOleDbDataAdapter As OleDbDataAdapter = New OleDbDataAdapter(strSelect, OleDbConn)
+                            MyOleDbDataAdapter.SelectCommand.Parameters.AddWithValue("@PERCORSO", PERCORSO_INPUT)
+                            MyOleDbDataAdapter.Fill(MyDataSet, "TMP_TABLE")
+                            If Not (MyDataSet.Tables("TMP_TABLE").Rows.Count - 1 = -1) Then
+                                PERCORSO_INPUT = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
+                                RIEMPIMENTO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
+                                TIPO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("TIPO_PERCORSO").ToString
+                                DIMENSIONE_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("DIMENSIONE_PERCORSO").ToString
+                                LUNGHEZZA_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_PERCORSO").ToString
+                                LIVELLO_PERCORSO = MyDataSet.Tables("TMP_TABLE").Rows(0).Item("LIVELLO_PERCORSO").ToString
+                                PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(PERCORSO_INPUT, RIEMPIMENTO_PERCORSO, TIPO_PERCORSO, DIMENSIONE_PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO)
+                            End If
+                            OleDbConn.Close()
                         End Using
                     End If
                 Else
@@ -432,11 +432,11 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                             MyConnectionWORK = New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                         End If
                         Using MyConnectionWORK
-                        MyConnectionWORK.Open()
-                        Dim MyCurrent_Cmd = New OleDbCommand(QRY_STRING_Project, MyConnectionWORK)
-                        MyCurrent_Cmd.Parameters.AddWithValue("@PERCORSO", PERCORSO_INPUT)
-                        MyCurrent_Cmd.ExecuteNonQuery()
-                        MyConnectionWORK.Close()
+                            MyConnectionWORK.Open()
+                            Dim MyCurrent_Cmd = New OleDbCommand(QRY_STRING_Project, MyConnectionWORK)
+                            MyCurrent_Cmd.Parameters.AddWithValue("@PERCORSO", PERCORSO_INPUT)
+                            MyCurrent_Cmd.ExecuteNonQuery()
+                            MyConnectionWORK.Close()
                         End Using
                     End If
                 End If

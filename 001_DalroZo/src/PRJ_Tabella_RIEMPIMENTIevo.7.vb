@@ -215,23 +215,23 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         End If
                         ERP_dataconnection_percorso.Open()
                         Try
-                        Dim ERP_dataset_percorso As System.Data.DataSet = New System.Data.DataSet
-                        Dim ERP_dataadapter_percorso As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter(STR_query_percorso, ERP_dataconnection_percorso)
-                        ERP_dataadapter_percorso.SelectCommand.Parameters.AddWithValue("?", RCB_PERCORSO)
-                        ERP_dataadapter_percorso.Fill(ERP_dataset_percorso, "TMP_TABLE")
-                        ' If no tray matches, nothing is recalculated for this entry.
-                        If ERP_dataset_percorso.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
-                            RCB_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("PERCORSO").ToString
-                            RCB_RIEMPIMENTO_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("RIEMPIMENTO_PERCORSO").ToString
-                            RCB_TIPO_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("TIPO_PERCORSO").ToString
-                            RCB_DIMENSIONE_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("DIMENSIONE_PERCORSO").ToString
-                            RCB_LUNGHEZZA_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("LUNGHEZZA_PERCORSO").ToString
-                            RCB_LIVELLO_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("LIVELLO_PERCORSO").ToString
+                            Dim ERP_dataset_percorso As System.Data.DataSet = New System.Data.DataSet
+                            Dim ERP_dataadapter_percorso As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter(STR_query_percorso, ERP_dataconnection_percorso)
+                            ERP_dataadapter_percorso.SelectCommand.Parameters.AddWithValue("?", RCB_PERCORSO)
+                            ERP_dataadapter_percorso.Fill(ERP_dataset_percorso, "TMP_TABLE")
+                            ' If no tray matches, nothing is recalculated for this entry.
+                            If ERP_dataset_percorso.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
+                                RCB_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("PERCORSO").ToString
+                                RCB_RIEMPIMENTO_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("RIEMPIMENTO_PERCORSO").ToString
+                                RCB_TIPO_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("TIPO_PERCORSO").ToString
+                                RCB_DIMENSIONE_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("DIMENSIONE_PERCORSO").ToString
+                                RCB_LUNGHEZZA_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("LUNGHEZZA_PERCORSO").ToString
+                                RCB_LIVELLO_PERCORSO = ERP_dataset_percorso.Tables("TMP_TABLE").Rows(0)("LIVELLO_PERCORSO").ToString
 
-                            Call PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(RCB_PERCORSO, RCB_RIEMPIMENTO_PERCORSO, RCB_TIPO_PERCORSO, RCB_DIMENSIONE_PERCORSO, RCB_LUNGHEZZA_PERCORSO, RCB_LIVELLO_PERCORSO)
-                        End If
+                                Call PRJ_Tabella_RIEMPIMENTIevo_PERCORSI.Ricalcolo_Riempimento_Percorso(RCB_PERCORSO, RCB_RIEMPIMENTO_PERCORSO, RCB_TIPO_PERCORSO, RCB_DIMENSIONE_PERCORSO, RCB_LUNGHEZZA_PERCORSO, RCB_LIVELLO_PERCORSO)
+                            End If
                         Finally
-                            ERP_dataconnection_percorso.Close()
+                                ERP_dataconnection_percorso.Close()
                         End Try
                     End If
                 Else
@@ -252,11 +252,11 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
                         RCBc1conn.Open()
                         Try
-                        Dim RCBc1command As New OleDbCommand(RCBc1query, RCBc1conn)
-                        RCBc1command.Parameters.AddWithValue("?", RCB_PERCORSO)
-                        RCBc1command.ExecuteNonQuery()
+                            Dim RCBc1command As New OleDbCommand(RCBc1query, RCBc1conn)
+                            RCBc1command.Parameters.AddWithValue("?", RCB_PERCORSO)
+                            RCBc1command.ExecuteNonQuery()
                         Finally
-                            RCBc1conn.Close()
+                                RCBc1conn.Close()
                         End Try
                     End If
                 End If

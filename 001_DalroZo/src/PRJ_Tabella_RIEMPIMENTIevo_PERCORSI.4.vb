@@ -91,17 +91,17 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo_PERCORSI
                         mioConnessione = New OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
                     End If
                     Try
-                    mioConnessione.Open()
-                    Dim mioAccessCommand As New OleDb.OleDbCommand(StringSQL, mioConnessione)
-                    ' OLE DB parameters are positional, and the "?" names are ignored. They must
-                    ' be added in the order of the column list: revision, cable, tray.
-                    mioAccessCommand.Parameters.AddWithValue("?", TORMEDOR_MemoryDATA.TORMEDOR_TEMP_DATA(i1).TEMP_STRING_1)
-                    mioAccessCommand.Parameters.AddWithValue("?", TORMEDOR_MemoryDATA.TORMEDOR_TEMP_DATA(i1).TEMP_STRING_2)
-                    mioAccessCommand.Parameters.AddWithValue("?", TORMEDOR_MemoryDATA.TORMEDOR_TEMP_DATA(i1).TEMP_STRING_3)
-                    mioAccessCommand.ExecuteNonQuery()
-                    mioConnessione.Close()
+                        mioConnessione.Open()
+                        Dim mioAccessCommand As New OleDb.OleDbCommand(StringSQL, mioConnessione)
+                        ' OLE DB parameters are positional, and the "?" names are ignored. They must
+                        ' be added in the order of the column list: revision, cable, tray.
+                        mioAccessCommand.Parameters.AddWithValue("?", TORMEDOR_MemoryDATA.TORMEDOR_TEMP_DATA(i1).TEMP_STRING_1)
+                        mioAccessCommand.Parameters.AddWithValue("?", TORMEDOR_MemoryDATA.TORMEDOR_TEMP_DATA(i1).TEMP_STRING_2)
+                        mioAccessCommand.Parameters.AddWithValue("?", TORMEDOR_MemoryDATA.TORMEDOR_TEMP_DATA(i1).TEMP_STRING_3)
+                        mioAccessCommand.ExecuteNonQuery()
+                        mioConnessione.Close()
                     Finally
-                        mioConnessione.Dispose()
+                            mioConnessione.Dispose()
                     End Try
 
                 Next

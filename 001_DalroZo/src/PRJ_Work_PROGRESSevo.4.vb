@@ -419,12 +419,12 @@ Partial Public Class PRJ_Work_PROGRESSevo
             ' This writes straight to the database on its own connection and bypasses
             ' TORMEDOR_dataset; the grid shows the result only after the reload below.
             Using objConnection As New OleDb.OleDbConnection(DATABASE_str)
-            objConnection.Open()
+                objConnection.Open()
 
-            Dim myAdapterQDB As New OleDb.OleDbCommand(Query, objConnection)
-            myAdapterQDB.ExecuteNonQuery()
+                Dim myAdapterQDB As New OleDb.OleDbCommand(Query, objConnection)
+                myAdapterQDB.ExecuteNonQuery()
 
-            objConnection.Close()
+                objConnection.Close()
             End Using
 
             ' The reload uses the last query, so the grid keeps its current selection.

@@ -138,191 +138,191 @@ Partial Public Class PRJ_Work_PROGRESSevo
                         ' A dump in another encoding will garble accented notes.
                         Using fs As New StreamReader(f.FileName)
 
-                        Dim fields() As String
-                        Dim vString As String
+                            Dim fields() As String
+                            Dim vString As String
 
-                        '-> RECUPERO RIGA DI TESTATA
-                        RibbonProgressBar1.Minimum = 0
-                        ' The file is read a second time just to count lines. The maximum includes
-                        ' the header rows, so Value (records only) never exceeds it and the bar
-                        ' stops short by the header count.
-                        RibbonProgressBar1.Maximum = System.IO.File.ReadAllLines(f.FileName).Length
+                            '-> RECUPERO RIGA DI TESTATA
+                            RibbonProgressBar1.Minimum = 0
+                            ' The file is read a second time just to count lines. The maximum includes
+                            ' the header rows, so Value (records only) never exceeds it and the bar
+                            ' stops short by the header count.
+                            RibbonProgressBar1.Maximum = System.IO.File.ReadAllLines(f.FileName).Length
 
-                        ' Skips the header rows. Zero or a negative number skips none, and a file
-                        ' shorter than the count leaves nothing for the loop to read.
-                        For i = 1 To CInt(NumOfHeadersRow)
+                            ' Skips the header rows. Zero or a negative number skips none, and a file
+                            ' shorter than the count leaves nothing for the loop to read.
+                            For i = 1 To CInt(NumOfHeadersRow)
 
-                            vString = fs.ReadLine()
+                                vString = fs.ReadLine()
 
-                        Next
+                            Next
 
-                        Dim RecIMPORTED As Integer = 0
+                            Dim RecIMPORTED As Integer = 0
 
-                        While True
+                            While True
 
-                            vString = fs.ReadLine()
+                                vString = fs.ReadLine()
 
-                            ' In VB a String compared with Nothing is also equal to the empty
-                            ' string, so this stops at end of file and also at the first blank
-                            ' line. Any data after a blank line is never read.
-                            If vString = Nothing Then Exit While
+                                ' In VB a String compared with Nothing is also equal to the empty
+                                ' string, so this stops at end of file and also at the first blank
+                                ' line. Any data after a blank line is never read.
+                                If vString = Nothing Then Exit While
 
-                            Me.Cursor = Cursors.WaitCursor
+                                Me.Cursor = Cursors.WaitCursor
 
-                            ' Every line must split into at least 30 fields, because indexes up to
-                            ' 29 are read below. A shorter line throws, and the Catch ends the
-                            ' whole import. Rows already updated stay saved, because each one is
-                            ' written as soon as it is read. A '|' inside a note shifts every
-                            ' later field.
-                            fields = vString.Split("|")
+                                ' Every line must split into at least 30 fields, because indexes up to
+                                ' 29 are read below. A shorter line throws, and the Catch ends the
+                                ' whole import. Rows already updated stay saved, because each one is
+                                ' written as soon as it is read. A '|' inside a note shifts every
+                                ' later field.
+                                fields = vString.Split("|")
 
-                            WP_NOME_DOC_TABELLA_CAVI = fields(3)
+                                WP_NOME_DOC_TABELLA_CAVI = fields(3)
 
-                            ' CDbl follows the current culture's decimal separator. Under a
-                            ' culture that uses ',' for decimals, a field "12.5" is read with '.'
-                            ' as a group separator.
-                            WP_NUMERO_METRI_POSATI = CDbl(fields(16))
+                                ' CDbl follows the current culture's decimal separator. Under a
+                                ' culture that uses ',' for decimals, a field "12.5" is read with '.'
+                                ' as a group separator.
+                                WP_NUMERO_METRI_POSATI = CDbl(fields(16))
 
-                            WP_DATA_META_POSATE_FINE_SCAVO = fields(19)
+                                WP_DATA_META_POSATE_FINE_SCAVO = fields(19)
 
-                            ' These variables are declared outside the loop. A value other than
-                            ' "0" or "1" therefore leaves the previous line's flag in place, and
-                            ' the first line falls back to False.
-                            If fields(20) = "0" Then
-                                WP_CAVO_APPROVATO = False
-                            ElseIf fields(20) = "1" Then
-                                WP_CAVO_APPROVATO = True
-                            End If
-
-
-                            WP_CAVO_NOTE_APPROVAZIONE = fields(21)
+                                ' These variables are declared outside the loop. A value other than
+                                ' "0" or "1" therefore leaves the previous line's flag in place, and
+                                ' the first line falls back to False.
+                                If fields(20) = "0" Then
+                                    WP_CAVO_APPROVATO = False
+                                ElseIf fields(20) = "1" Then
+                                    WP_CAVO_APPROVATO = True
+                                End If
 
 
-                            ' Same carry-over rule as the approval flag: an unexpected value keeps
-                            ' the previous line's rejection flag.
-                            If fields(22) = "0" Then
-                                WP_CAVO_RIFIUTATO = False
-                            ElseIf fields(22) = "1" Then
-                                WP_CAVO_RIFIUTATO = True
-                            End If
-
-                            WP_CAVO_RIFIUTATO_NOTE_SUPERVISORE = fields(23)
-                            WP_CAVO_RIFIUTATO_NOTE_INSTALLATORE = fields(24)
-                            WP_CAVO_RIFIUTATO_NOTE_STORICO = fields(25)
-
-                            ' "0000-00-00" is the dump's empty date and is mapped to MinValue,
-                            ' which the update step skips.
-                            If fields(26) = "0000-00-00" Then
-                                WP_DATA_AGGIORNAMENTO_SUPERVISORE = Nothing
-
-                            Else
-                                Dim ANNO As String = Nothing
-                                Dim MESE As String = Nothing
-                                Dim GIORNO As String = Nothing
-
-                                ' Substring(8, 2) needs at least 10 characters, so an empty or
-                                ' short date field throws here. Date.Parse then reads a yyyy-MM-dd
-                                ' value such as "YYYY-MM-DD" whatever the current culture.
-                                ANNO = fields(26).Substring(0, 4)
-                                MESE = fields(26).Substring(5, 2)
-                                GIORNO = fields(26).Substring(8, 2)
-
-                                WP_DATA_AGGIORNAMENTO_SUPERVISORE = Date.Parse((fields(26)))
-
-                            End If
-
-                            WP_UTENTE_SUPERVISORE = fields(27)
-
-                            If fields(28) = "0000-00-00" Then
-                                WP_DATA_AGGIORNAMENTO_INSTALLATORE = Nothing
-
-                            Else
-                                Dim ANNO As String = Nothing
-                                Dim MESE As String = Nothing
-                                Dim GIORNO As String = Nothing
-
-                                ' Same length rule as the supervisor date: fewer than 10
-                                ' characters throws into the Catch.
-                                ANNO = fields(28).Substring(0, 4)
-                                MESE = fields(28).Substring(5, 2)
-                                GIORNO = fields(28).Substring(8, 2)
-
-                                WP_DATA_AGGIORNAMENTO_INSTALLATORE = Date.Parse((fields(28)))
-
-                            End If
-
-                            WP_UTENTE_INSTALLATORE = fields(29)
+                                WP_CAVO_NOTE_APPROVAZIONE = fields(21)
 
 
-                            ' OleDb parameters are positional ('?'), so the "@CAVO" name below is
-                            ' ignored and only the order counts. = matches the exact cable name.
-                            Dim QUERY_SORGENTE_Import_Data As String = "Select * FROM TABELLA_CAVI WHERE CAVO = ? ;"
+                                ' Same carry-over rule as the approval flag: an unexpected value keeps
+                                ' the previous line's rejection flag.
+                                If fields(22) = "0" Then
+                                    WP_CAVO_RIFIUTATO = False
+                                ElseIf fields(22) = "1" Then
+                                    WP_CAVO_RIFIUTATO = True
+                                End If
 
-                            Dim TORMEDOR_con As New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
+                                WP_CAVO_RIFIUTATO_NOTE_SUPERVISORE = fields(23)
+                                WP_CAVO_RIFIUTATO_NOTE_INSTALLATORE = fields(24)
+                                WP_CAVO_RIFIUTATO_NOTE_STORICO = fields(25)
 
-                            TORMEDOR_con.Open()
+                                ' "0000-00-00" is the dump's empty date and is mapped to MinValue,
+                                ' which the update step skips.
+                                If fields(26) = "0000-00-00" Then
+                                    WP_DATA_AGGIORNAMENTO_SUPERVISORE = Nothing
 
-                            Dim TORMEDOR_dataSet_Work_PROGRESS As New DataSet
-                            Dim TORMEDOR_dataAdapter_Work_PROGRESS As OleDbDataAdapter
-                            Dim TORMEDOR_commandBuilder_Work_PROGRESS As OleDbCommandBuilder
-                            TORMEDOR_dataAdapter_Work_PROGRESS = New OleDbDataAdapter(QUERY_SORGENTE_Import_Data, TORMEDOR_con)
-                            TORMEDOR_dataAdapter_Work_PROGRESS.SelectCommand.Parameters.AddWithValue("@CAVO", WP_NOME_DOC_TABELLA_CAVI)
-                            ' The command builder derives the UPDATE from this SELECT.
-                            ' TABELLA_CAVI needs a primary key or unique column, or Update throws.
-                            TORMEDOR_commandBuilder_Work_PROGRESS = New OleDbCommandBuilder(TORMEDOR_dataAdapter_Work_PROGRESS)
-                            Try
-                                TORMEDOR_dataAdapter_Work_PROGRESS.Fill(TORMEDOR_dataSet_Work_PROGRESS, "TMP_TABLE")
-                            Finally
-                                TORMEDOR_con.Close()
-                            End Try
+                                Else
+                                    Dim ANNO As String = Nothing
+                                    Dim MESE As String = Nothing
+                                    Dim GIORNO As String = Nothing
+
+                                    ' Substring(8, 2) needs at least 10 characters, so an empty or
+                                    ' short date field throws here. Date.Parse then reads a yyyy-MM-dd
+                                    ' value such as "YYYY-MM-DD" whatever the current culture.
+                                    ANNO = fields(26).Substring(0, 4)
+                                    MESE = fields(26).Substring(5, 2)
+                                    GIORNO = fields(26).Substring(8, 2)
+
+                                    WP_DATA_AGGIORNAMENTO_SUPERVISORE = Date.Parse((fields(26)))
+
+                                End If
+
+                                WP_UTENTE_SUPERVISORE = fields(27)
+
+                                If fields(28) = "0000-00-00" Then
+                                    WP_DATA_AGGIORNAMENTO_INSTALLATORE = Nothing
+
+                                Else
+                                    Dim ANNO As String = Nothing
+                                    Dim MESE As String = Nothing
+                                    Dim GIORNO As String = Nothing
+
+                                    ' Same length rule as the supervisor date: fewer than 10
+                                    ' characters throws into the Catch.
+                                    ANNO = fields(28).Substring(0, 4)
+                                    MESE = fields(28).Substring(5, 2)
+                                    GIORNO = fields(28).Substring(8, 2)
+
+                                    WP_DATA_AGGIORNAMENTO_INSTALLATORE = Date.Parse((fields(28)))
+
+                                End If
+
+                                WP_UTENTE_INSTALLATORE = fields(29)
 
 
-                            Dim CAVI_COUNTS As Integer = 0
+                                ' OleDb parameters are positional ('?'), so the "@CAVO" name below is
+                                ' ignored and only the order counts. = matches the exact cable name.
+                                Dim QUERY_SORGENTE_Import_Data As String = "Select * FROM TABELLA_CAVI WHERE CAVO = ? ;"
 
-                            CAVI_COUNTS = TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows.Count
+                                Dim TORMEDOR_con As New OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
 
-                            ' Exactly one matching cable is updated. Zero or several matches are
-                            ' skipped without a message, but the line is still counted in
-                            ' RecIMPORTED.
-                            If CAVI_COUNTS - 1 = 0 Then
+                                TORMEDOR_con.Open()
 
-                                ' Only a positive length overwrites LUNGHEZZA_POSATA. A 0 in the
-                                ' dump keeps the length already stored.
-                                If WP_NUMERO_METRI_POSATI > 0 Then TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_POSATA") = CDbl(WP_NUMERO_METRI_POSATI)
+                                Dim TORMEDOR_dataSet_Work_PROGRESS As New DataSet
+                                Dim TORMEDOR_dataAdapter_Work_PROGRESS As OleDbDataAdapter
+                                Dim TORMEDOR_commandBuilder_Work_PROGRESS As OleDbCommandBuilder
+                                TORMEDOR_dataAdapter_Work_PROGRESS = New OleDbDataAdapter(QUERY_SORGENTE_Import_Data, TORMEDOR_con)
+                                TORMEDOR_dataAdapter_Work_PROGRESS.SelectCommand.Parameters.AddWithValue("@CAVO", WP_NOME_DOC_TABELLA_CAVI)
+                                ' The command builder derives the UPDATE from this SELECT.
+                                ' TABELLA_CAVI needs a primary key or unique column, or Update throws.
+                                TORMEDOR_commandBuilder_Work_PROGRESS = New OleDbCommandBuilder(TORMEDOR_dataAdapter_Work_PROGRESS)
+                                Try
+                                    TORMEDOR_dataAdapter_Work_PROGRESS.Fill(TORMEDOR_dataSet_Work_PROGRESS, "TMP_TABLE")
+                                Finally
+                                    TORMEDOR_con.Close()
+                                End Try
 
-                                TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_APPROVATO") = CBool(WP_CAVO_APPROVATO)
-                                TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_NOTE_APPROVAZIONE") = CStr(WP_CAVO_NOTE_APPROVAZIONE)
-                                TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_RIFIUTATO") = CBool(WP_CAVO_RIFIUTATO)
-                                TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_RIFIUTATO_NOTE_SUPERVISORE") = CStr(WP_CAVO_RIFIUTATO_NOTE_SUPERVISORE)
-                                TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_RIFIUTATO_NOTE_INSTALLATORE") = CStr(WP_CAVO_RIFIUTATO_NOTE_INSTALLATORE)
-                                TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_RIFIUTATO_NOTE_STORICO") = CStr(WP_CAVO_RIFIUTATO_NOTE_STORICO)
 
-                                ' A DateTime set to Nothing is DateTime.MinValue. A "0000-00-00"
-                                ' date in the dump therefore leaves the existing database value
-                                ' untouched instead of overwriting it.
-                                If WP_DATA_AGGIORNAMENTO_SUPERVISORE <> Nothing Then TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_DATA_AGGIORNAMENTO_SUPERVISORE") = CDate(WP_DATA_AGGIORNAMENTO_SUPERVISORE)
-                                TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_UTENTE_SUPERVISORE") = CStr(WP_UTENTE_SUPERVISORE)
-                                If WP_DATA_AGGIORNAMENTO_INSTALLATORE <> Nothing Then TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_DATA_AGGIORNAMENTO_INSTALLATORE") = CDate(WP_DATA_AGGIORNAMENTO_INSTALLATORE)
-                                TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_UTENTE_INSTALLATORE") = CStr(WP_UTENTE_INSTALLATORE)
+                                Dim CAVI_COUNTS As Integer = 0
 
-                                ' Update opens the closed connection by itself and closes it
-                                ' again. Each line is committed on its own, with no transaction
-                                ' spanning the file.
-                                TORMEDOR_dataAdapter_Work_PROGRESS.Update(TORMEDOR_dataSet_Work_PROGRESS, "TMP_TABLE")
+                                CAVI_COUNTS = TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows.Count
 
-                            End If
+                                ' Exactly one matching cable is updated. Zero or several matches are
+                                ' skipped without a message, but the line is still counted in
+                                ' RecIMPORTED.
+                                If CAVI_COUNTS - 1 = 0 Then
 
-                            RecIMPORTED += 1
+                                    ' Only a positive length overwrites LUNGHEZZA_POSATA. A 0 in the
+                                    ' dump keeps the length already stored.
+                                    If WP_NUMERO_METRI_POSATI > 0 Then TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("LUNGHEZZA_POSATA") = CDbl(WP_NUMERO_METRI_POSATI)
 
-                            ' DoEvents repaints the progress bar, but it also lets the user click
-                            ' other menu items while the import is still running.
-                            Application.DoEvents()
+                                    TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_APPROVATO") = CBool(WP_CAVO_APPROVATO)
+                                    TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_NOTE_APPROVAZIONE") = CStr(WP_CAVO_NOTE_APPROVAZIONE)
+                                    TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_RIFIUTATO") = CBool(WP_CAVO_RIFIUTATO)
+                                    TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_RIFIUTATO_NOTE_SUPERVISORE") = CStr(WP_CAVO_RIFIUTATO_NOTE_SUPERVISORE)
+                                    TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_RIFIUTATO_NOTE_INSTALLATORE") = CStr(WP_CAVO_RIFIUTATO_NOTE_INSTALLATORE)
+                                    TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_CAVO_RIFIUTATO_NOTE_STORICO") = CStr(WP_CAVO_RIFIUTATO_NOTE_STORICO)
 
-                            RibbonProgressBar1.Value = RecIMPORTED
+                                    ' A DateTime set to Nothing is DateTime.MinValue. A "0000-00-00"
+                                    ' date in the dump therefore leaves the existing database value
+                                    ' untouched instead of overwriting it.
+                                    If WP_DATA_AGGIORNAMENTO_SUPERVISORE <> Nothing Then TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_DATA_AGGIORNAMENTO_SUPERVISORE") = CDate(WP_DATA_AGGIORNAMENTO_SUPERVISORE)
+                                    TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_UTENTE_SUPERVISORE") = CStr(WP_UTENTE_SUPERVISORE)
+                                    If WP_DATA_AGGIORNAMENTO_INSTALLATORE <> Nothing Then TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_DATA_AGGIORNAMENTO_INSTALLATORE") = CDate(WP_DATA_AGGIORNAMENTO_INSTALLATORE)
+                                    TORMEDOR_dataSet_Work_PROGRESS.Tables("TMP_TABLE").Rows(0).Item("WP_UTENTE_INSTALLATORE") = CStr(WP_UTENTE_INSTALLATORE)
 
-                        End While
+                                    ' Update opens the closed connection by itself and closes it
+                                    ' again. Each line is committed on its own, with no transaction
+                                    ' spanning the file.
+                                    TORMEDOR_dataAdapter_Work_PROGRESS.Update(TORMEDOR_dataSet_Work_PROGRESS, "TMP_TABLE")
 
-                        fs.Close()
+                                End If
+
+                                RecIMPORTED += 1
+
+                                ' DoEvents repaints the progress bar, but it also lets the user click
+                                ' other menu items while the import is still running.
+                                Application.DoEvents()
+
+                                RibbonProgressBar1.Value = RecIMPORTED
+
+                            End While
+
+                            fs.Close()
                         End Using
 
                     End If

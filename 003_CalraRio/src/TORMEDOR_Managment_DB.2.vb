@@ -133,52 +133,52 @@ Partial Public Class TORMEDOR_Managment_DB
                 ' does not fit the file.
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                ' The only marker for this step is TITOLO_3 in CARTIGLIO_TABELLA_CAVI, yet the
-                ' same five columns are added to four tables. Suppose a run stops after this first
-                ' ALTER: the next run finds TITOLO_3 and skips the whole step, and the other three
-                ' CARTIGLIO tables keep their old layout. An ALTER raises an error if any of its
-                ' five columns already exists in its table.
-                Dim sql As String = "ALTER TABLE CARTIGLIO_TABELLA_CAVI ADD COLUMN " & _
-                                     " TITOLO_3 TEXT(255) NULL, " & _
-                                     " REPLACES TEXT(255) NULL, " & _
-                                     " SCALE_DOC TEXT(255) NULL, " & _
-                                     " FORMAT TEXT(255) NULL, " & _
-                                     " SHEETS TEXT(255) NULL "
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
+                    ' The only marker for this step is TITOLO_3 in CARTIGLIO_TABELLA_CAVI, yet the
+                    ' same five columns are added to four tables. Suppose a run stops after this first
+                    ' ALTER: the next run finds TITOLO_3 and skips the whole step, and the other three
+                    ' CARTIGLIO tables keep their old layout. An ALTER raises an error if any of its
+                    ' five columns already exists in its table.
+                    Dim sql As String = "ALTER TABLE CARTIGLIO_TABELLA_CAVI ADD COLUMN " & _
+                                         " TITOLO_3 TEXT(255) NULL, " & _
+                                         " REPLACES TEXT(255) NULL, " & _
+                                         " SCALE_DOC TEXT(255) NULL, " & _
+                                         " FORMAT TEXT(255) NULL, " & _
+                                         " SHEETS TEXT(255) NULL "
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
 
-                sql = "ALTER TABLE CARTIGLIO_TABELLA_INTERCONNESSIONI ADD COLUMN " & _
-                                     " TITOLO_3 TEXT(255) NULL, " & _
-                                     " REPLACES TEXT(255) NULL, " & _
-                                     " SCALE_DOC TEXT(255) NULL, " & _
-                                     " FORMAT TEXT(255) NULL, " & _
-                                     " SHEETS TEXT(255) NULL "
+                    sql = "ALTER TABLE CARTIGLIO_TABELLA_INTERCONNESSIONI ADD COLUMN " & _
+                                         " TITOLO_3 TEXT(255) NULL, " & _
+                                         " REPLACES TEXT(255) NULL, " & _
+                                         " SCALE_DOC TEXT(255) NULL, " & _
+                                         " FORMAT TEXT(255) NULL, " & _
+                                         " SHEETS TEXT(255) NULL "
 
-                comando = New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
+                    comando = New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
 
-                sql = "ALTER TABLE CARTIGLIO_TABELLA_PASSERELLE ADD COLUMN " & _
-                                     " TITOLO_3 TEXT(255) NULL, " & _
-                                     " REPLACES TEXT(255) NULL, " & _
-                                     " SCALE_DOC TEXT(255) NULL, " & _
-                                     " FORMAT TEXT(255) NULL, " & _
-                                     " SHEETS TEXT(255) NULL "
+                    sql = "ALTER TABLE CARTIGLIO_TABELLA_PASSERELLE ADD COLUMN " & _
+                                         " TITOLO_3 TEXT(255) NULL, " & _
+                                         " REPLACES TEXT(255) NULL, " & _
+                                         " SCALE_DOC TEXT(255) NULL, " & _
+                                         " FORMAT TEXT(255) NULL, " & _
+                                         " SHEETS TEXT(255) NULL "
 
-                comando = New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
+                    comando = New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
 
-                sql = "ALTER TABLE CARTIGLIO_TABELLA_TUBI ADD COLUMN " & _
-                                     " TITOLO_3 TEXT(255) NULL, " & _
-                                     " REPLACES TEXT(255) NULL, " & _
-                                     " SCALE_DOC TEXT(255) NULL, " & _
-                                     " FORMAT TEXT(255) NULL, " & _
-                                     " SHEETS TEXT(255) NULL "
+                    sql = "ALTER TABLE CARTIGLIO_TABELLA_TUBI ADD COLUMN " & _
+                                         " TITOLO_3 TEXT(255) NULL, " & _
+                                         " REPLACES TEXT(255) NULL, " & _
+                                         " SCALE_DOC TEXT(255) NULL, " & _
+                                         " FORMAT TEXT(255) NULL, " & _
+                                         " SHEETS TEXT(255) NULL "
 
-                comando = New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    comando = New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver1_4_0_0_Ver2", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -188,16 +188,16 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione2 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
-                ' In Access SQL, NUMBER creates a double-precision column.
-                ' QUANTITA_WORK_PROGRESS_3 is the marker for both columns, and existing rows get
-                ' null in both.
-                Dim sql As String = "ALTER TABLE TABELLA_BILL_OF_MATERIAL ADD COLUMN " & _
-                                     " QUANTITA_WORK_PROGRESS_3 NUMBER NULL, " & _
-                                     " QUANTITA_WORK_PROGRESS_4 NUMBER NULL "
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    connessione.Open()
+                    ' In Access SQL, NUMBER creates a double-precision column.
+                    ' QUANTITA_WORK_PROGRESS_3 is the marker for both columns, and existing rows get
+                    ' null in both.
+                    Dim sql As String = "ALTER TABLE TABELLA_BILL_OF_MATERIAL ADD COLUMN " & _
+                                         " QUANTITA_WORK_PROGRESS_3 NUMBER NULL, " & _
+                                         " QUANTITA_WORK_PROGRESS_4 NUMBER NULL "
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver1_4_0_0_Ver3", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -223,16 +223,16 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                ' BIT creates a Yes/No column. INSTRADAMENTO_CAD is both the column added and the
-                ' marker looked for.
-                Dim sql As String = "ALTER TABLE TABELLA_RIEMPIMENTI ADD COLUMN " & _
-                                     " INSTRADAMENTO_CAD BIT "
+                    ' BIT creates a Yes/No column. INSTRADAMENTO_CAD is both the column added and the
+                    ' marker looked for.
+                    Dim sql As String = "ALTER TABLE TABELLA_RIEMPIMENTI ADD COLUMN " & _
+                                         " INSTRADAMENTO_CAD BIT "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver1_4_1_2_Ver1", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -240,16 +240,16 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione1 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                ' LUNGHEZZA_CAD is added as Yes/No and is its own marker.
-                Dim sql As String = "ALTER TABLE TABELLA_CAVI  ADD COLUMN " & _
-                                     " LUNGHEZZA_CAD BIT "
+                    ' LUNGHEZZA_CAD is added as Yes/No and is its own marker.
+                    Dim sql As String = "ALTER TABLE TABELLA_CAVI  ADD COLUMN " & _
+                                         " LUNGHEZZA_CAD BIT "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
 
-                connessione.Close()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver1_4_1_2_Ver2", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -257,14 +257,14 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione2 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
-                ' DATI_CAD is added as Yes/No and is its own marker.
-                Dim sql As String = "ALTER TABLE TABELLA_PERCORSI  ADD COLUMN " & _
-                                     " DATI_CAD BIT "
+                    connessione.Open()
+                    ' DATI_CAD is added as Yes/No and is its own marker.
+                    Dim sql As String = "ALTER TABLE TABELLA_PERCORSI  ADD COLUMN " & _
+                                         " DATI_CAD BIT "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver1_4_1_2_Ver3", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -346,13 +346,13 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
-                Dim sql As String = "ALTER TABLE REFERENCE_DRAWINGS ADD COLUMN " & _
-                                    " DRAWING_REV TEXT(255) NULL "
+                    connessione.Open()
+                    Dim sql As String = "ALTER TABLE REFERENCE_DRAWINGS ADD COLUMN " & _
+                                        " DRAWING_REV TEXT(255) NULL "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver2_2_1_0_Ver1", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -372,14 +372,14 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
-                ' MEMO_CONNESSIONE is added as long text and is its own marker.
-                Dim sql As String = "ALTER TABLE TABELLA_INTERCONNESSIONI ADD COLUMN " & _
-                                    " MEMO_CONNESSIONE MEMO NULL "
+                    connessione.Open()
+                    ' MEMO_CONNESSIONE is added as long text and is its own marker.
+                    Dim sql As String = "ALTER TABLE TABELLA_INTERCONNESSIONI ADD COLUMN " & _
+                                        " MEMO_CONNESSIONE MEMO NULL "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver2_5_0_0_Ver1", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -444,13 +444,13 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione1 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
-                Dim sql As String = "ALTER TABLE TABELLA_EVENTI ALTER COLUMN " & _
-                                     " EVENTO MEMO NULL "
+                    connessione.Open()
+                    Dim sql As String = "ALTER TABLE TABELLA_EVENTI ALTER COLUMN " & _
+                                         " EVENTO MEMO NULL "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver2_6_0_0_Ver2", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -488,17 +488,17 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                ' CAVO_CANCELLATO is a Yes/No column and its own marker. The next step checks
-                ' AGGIORNAMENTO_CANTIERE separately, so either column can be added without the
-                ' other.
-                Dim sql As String = "ALTER TABLE TABELLA_CAVI  ADD COLUMN " & _
-                                     " CAVO_CANCELLATO BIT "
+                    ' CAVO_CANCELLATO is a Yes/No column and its own marker. The next step checks
+                    ' AGGIORNAMENTO_CANTIERE separately, so either column can be added without the
+                    ' other.
+                    Dim sql As String = "ALTER TABLE TABELLA_CAVI  ADD COLUMN " & _
+                                         " CAVO_CANCELLATO BIT "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver3_0_0_0_Ver1", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -506,14 +506,14 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione1 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                Dim sql As String = "ALTER TABLE TABELLA_CAVI  ADD COLUMN " & _
-                                     " AGGIORNAMENTO_CANTIERE MEMO NULL "
+                    Dim sql As String = "ALTER TABLE TABELLA_CAVI  ADD COLUMN " & _
+                                         " AGGIORNAMENTO_CANTIERE MEMO NULL "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver3_0_0_0_Ver2", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -521,15 +521,15 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione3 = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                ' PERCORSI2 is added as MEMO, long text with no 255-character limit.
-                Dim sql As String = "ALTER TABLE PRINT_TABELLA_CABLESCHEDULE  ADD COLUMN " & _
-                                     " PERCORSI2 MEMO NULL "
+                    ' PERCORSI2 is added as MEMO, long text with no 255-character limit.
+                    Dim sql As String = "ALTER TABLE PRINT_TABELLA_CABLESCHEDULE  ADD COLUMN " & _
+                                         " PERCORSI2 MEMO NULL "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver3_0_0_0_Ver3", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -737,16 +737,16 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = True Then
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                ' QUADRO_RIFERIMENTO is limited to 50 characters, the same size used for that
-                ' column in the print tables created in this method.
-                Dim sql As String = "ALTER TABLE PRINT_CI_001  ADD COLUMN " & _
-                                     " QUADRO_RIFERIMENTO TEXT(50) NULL "
+                    ' QUADRO_RIFERIMENTO is limited to 50 characters, the same size used for that
+                    ' column in the print tables created in this method.
+                    Dim sql As String = "ALTER TABLE PRINT_CI_001  ADD COLUMN " & _
+                                         " QUADRO_RIFERIMENTO TEXT(50) NULL "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver3_1_1_1_Ver1", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -1281,15 +1281,15 @@ Partial Public Class TORMEDOR_Managment_DB
             If condizione = False Then
                 Dim connectionstring_1 As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione_1 As New OleDbConnection(connectionstring_1)
-                connessione_1.Open()
+                    connessione_1.Open()
 
-                ' DROP COLUMN removes FILO and its values from every row of
-                ' TABELLA_INTERCONNESSIONI. PRINT_TI_010 and PRINT_TCI_010 define their own FILO
-                ' columns and are not touched here.
-                Dim sql_1 As String = "ALTER TABLE TABELLA_INTERCONNESSIONI DROP COLUMN FILO "
-                Dim comando_1 As New OleDbCommand(sql_1, connessione_1)
-                comando_1.ExecuteNonQuery()
-                connessione_1.Close()
+                    ' DROP COLUMN removes FILO and its values from every row of
+                    ' TABELLA_INTERCONNESSIONI. PRINT_TI_010 and PRINT_TCI_010 define their own FILO
+                    ' columns and are not touched here.
+                    Dim sql_1 As String = "ALTER TABLE TABELLA_INTERCONNESSIONI DROP COLUMN FILO "
+                    Dim comando_1 As New OleDbCommand(sql_1, connessione_1)
+                    comando_1.ExecuteNonQuery()
+                    connessione_1.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver4_0_0_8_Ver2", MsgBoxStyle.Information, "DalroZo")
             End If
@@ -1310,16 +1310,16 @@ Partial Public Class TORMEDOR_Managment_DB
 
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                ' MARKER is both the column added and the marker the scan looks for in
-                ' TABELLA_PERCORSI.
-                Dim sql As String = "ALTER TABLE TABELLA_PERCORSI ADD COLUMN " & _
-                                     " MARKER BIT "
+                    ' MARKER is both the column added and the marker the scan looks for in
+                    ' TABELLA_PERCORSI.
+                    Dim sql As String = "ALTER TABLE TABELLA_PERCORSI ADD COLUMN " & _
+                                         " MARKER BIT "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver4_3_3_0_Ver1", MsgBoxStyle.Information, "DalroZo")
 
@@ -1341,28 +1341,28 @@ Partial Public Class TORMEDOR_Managment_DB
 
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                ' One marker, WP_AREA_IMPIANTO, stands for all eleven columns of this statement.
-                ' If TABELLA_CAVI already has any of the other ten but not the marker, the ALTER
-                ' raises an error. The two YESNO columns are declared NOT NULL, while the text,
-                ' memo and date columns accept null.
-                Dim sql As String = "ALTER TABLE TABELLA_CAVI ADD COLUMN " & _
-                                     " WP_AREA_IMPIANTO TEXT(250) NULL, " & _
-                                     " WP_CAVO_APPROVATO YESNO NOT NULL, " & _
-                                     " WP_CAVO_NOTE_APPROVAZIONE TEXT(250) NULL, " & _
-                                     " WP_CAVO_RIFIUTATO YESNO NOT NULL, " & _
-                                     " WP_CAVO_RIFIUTATO_NOTE_SUPERVISORE TEXT(250) NULL, " & _
-                                     " WP_CAVO_RIFIUTATO_NOTE_INSTALLATORE TEXT(250) NULL, " & _
-                                     " WP_CAVO_RIFIUTATO_NOTE_STORICO MEMO NULL, " & _
-                                     " WP_DATA_AGGIORNAMENTO_SUPERVISORE DATE NULL, " & _
-                                     " WP_UTENTE_SUPERVISORE TEXT(250) NULL, " & _
-                                     " WP_DATA_AGGIORNAMENTO_INSTALLATORE DATE NULL, " & _
-                                     " WP_UTENTE_INSTALLATORE TEXT(250) NULL "
+                    ' One marker, WP_AREA_IMPIANTO, stands for all eleven columns of this statement.
+                    ' If TABELLA_CAVI already has any of the other ten but not the marker, the ALTER
+                    ' raises an error. The two YESNO columns are declared NOT NULL, while the text,
+                    ' memo and date columns accept null.
+                    Dim sql As String = "ALTER TABLE TABELLA_CAVI ADD COLUMN " & _
+                                         " WP_AREA_IMPIANTO TEXT(250) NULL, " & _
+                                         " WP_CAVO_APPROVATO YESNO NOT NULL, " & _
+                                         " WP_CAVO_NOTE_APPROVAZIONE TEXT(250) NULL, " & _
+                                         " WP_CAVO_RIFIUTATO YESNO NOT NULL, " & _
+                                         " WP_CAVO_RIFIUTATO_NOTE_SUPERVISORE TEXT(250) NULL, " & _
+                                         " WP_CAVO_RIFIUTATO_NOTE_INSTALLATORE TEXT(250) NULL, " & _
+                                         " WP_CAVO_RIFIUTATO_NOTE_STORICO MEMO NULL, " & _
+                                         " WP_DATA_AGGIORNAMENTO_SUPERVISORE DATE NULL, " & _
+                                         " WP_UTENTE_SUPERVISORE TEXT(250) NULL, " & _
+                                         " WP_DATA_AGGIORNAMENTO_INSTALLATORE DATE NULL, " & _
+                                         " WP_UTENTE_INSTALLATORE TEXT(250) NULL "
 
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver4_8_0_0_Ver1", MsgBoxStyle.Information, "DalroZo")
 
@@ -1385,23 +1385,23 @@ Partial Public Class TORMEDOR_Managment_DB
 
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                ' WP_AREA_IMPIANTO_DESCRIZIONE is the only marker for these nine columns. A table
-                ' that has some of the others but not the marker makes the statement fail.
-                Dim sql As String = "ALTER TABLE TABELLA_CAVI ADD COLUMN " & _
-                                     " WP_AREA_IMPIANTO_DESCRIZIONE TEXT(250) NULL, " & _
-                                     " WP_LIVELLO_PIANO TEXT(250) NULL, " & _
-                                     " WP_TIPO_CAVO TEXT(250) NULL, " & _
-                                     " WP_TIPOLOGIA_CAVO TEXT(250) NULL, " & _
-                                     " WP_GRUPPO_PER_SEZIONE TEXT(250) NULL, " & _
-                                     " WP_FILI_CAVO TEXT(250) NULL, " & _
-                                     " WP_NOME_DOC_TABELLA_CAVI TEXT(250) NULL, " & _
-                                     " WP_TIPO_IMPIANTO TEXT(250) NULL, " & _
-                                     " WP_MACRO_AREA TEXT(250) NULL"
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    ' WP_AREA_IMPIANTO_DESCRIZIONE is the only marker for these nine columns. A table
+                    ' that has some of the others but not the marker makes the statement fail.
+                    Dim sql As String = "ALTER TABLE TABELLA_CAVI ADD COLUMN " & _
+                                         " WP_AREA_IMPIANTO_DESCRIZIONE TEXT(250) NULL, " & _
+                                         " WP_LIVELLO_PIANO TEXT(250) NULL, " & _
+                                         " WP_TIPO_CAVO TEXT(250) NULL, " & _
+                                         " WP_TIPOLOGIA_CAVO TEXT(250) NULL, " & _
+                                         " WP_GRUPPO_PER_SEZIONE TEXT(250) NULL, " & _
+                                         " WP_FILI_CAVO TEXT(250) NULL, " & _
+                                         " WP_NOME_DOC_TABELLA_CAVI TEXT(250) NULL, " & _
+                                         " WP_TIPO_IMPIANTO TEXT(250) NULL, " & _
+                                         " WP_MACRO_AREA TEXT(250) NULL"
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver6_1_0_0_Ver1", MsgBoxStyle.Information, "DalroZo")
 
@@ -1426,16 +1426,16 @@ Partial Public Class TORMEDOR_Managment_DB
 
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                Dim sql As String = "ALTER TABLE ANAGRAFICA_CAVI ADD COLUMN " & _
-                                     " WP_TIPO_CAVO TEXT(250) NULL, " & _
-                                     " WP_TIPOLOGIA_CAVO TEXT(250) NULL, " & _
-                                     " WP_GRUPPO_PER_SEZIONE TEXT(250) NULL, " & _
-                                     " WP_FILI_CAVO TEXT(250) NULL "
-                Dim comando As New OleDbCommand(sql, connessione)
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    Dim sql As String = "ALTER TABLE ANAGRAFICA_CAVI ADD COLUMN " & _
+                                         " WP_TIPO_CAVO TEXT(250) NULL, " & _
+                                         " WP_TIPOLOGIA_CAVO TEXT(250) NULL, " & _
+                                         " WP_GRUPPO_PER_SEZIONE TEXT(250) NULL, " & _
+                                         " WP_FILI_CAVO TEXT(250) NULL "
+                    Dim comando As New OleDbCommand(sql, connessione)
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver6_1_0_0_Ver2", MsgBoxStyle.Information, "DalroZo")
 
@@ -1457,20 +1457,20 @@ Partial Public Class TORMEDOR_Managment_DB
 
                 Dim connectionstring As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ProjectNAME_FOLDER & "\" & ProjectNAME_ACCDB & ";Jet OLEDB:Database Password=" & ProjectNAME_ACCDB_PASS
                 Using connessione As New OleDbConnection(connectionstring)
-                connessione.Open()
+                    connessione.Open()
 
-                ' WP_NOME_GRUPPO_PERCORSO is the only marker for these four columns. If
-                ' TABELLA_PERCORSI already has WP_AREA_IMPIANTO, WP_AREA_IMPIANTO_DESCRIZIONE or
-                ' WP_MACRO_AREA, the statement raises an error.
-                Dim sql As String = "ALTER TABLE TABELLA_PERCORSI ADD COLUMN " & _
-                                     " WP_NOME_GRUPPO_PERCORSO TEXT(250) NULL, " & _
-                                     " WP_AREA_IMPIANTO TEXT(250) NULL, " & _
-                                     " WP_AREA_IMPIANTO_DESCRIZIONE TEXT(250) NULL, " & _
-                                     " WP_MACRO_AREA TEXT(250) NULL "
-                Dim comando As New OleDbCommand(sql, connessione)
+                    ' WP_NOME_GRUPPO_PERCORSO is the only marker for these four columns. If
+                    ' TABELLA_PERCORSI already has WP_AREA_IMPIANTO, WP_AREA_IMPIANTO_DESCRIZIONE or
+                    ' WP_MACRO_AREA, the statement raises an error.
+                    Dim sql As String = "ALTER TABLE TABELLA_PERCORSI ADD COLUMN " & _
+                                         " WP_NOME_GRUPPO_PERCORSO TEXT(250) NULL, " & _
+                                         " WP_AREA_IMPIANTO TEXT(250) NULL, " & _
+                                         " WP_AREA_IMPIANTO_DESCRIZIONE TEXT(250) NULL, " & _
+                                         " WP_MACRO_AREA TEXT(250) NULL "
+                    Dim comando As New OleDbCommand(sql, connessione)
 
-                comando.ExecuteNonQuery()
-                connessione.Close()
+                    comando.ExecuteNonQuery()
+                    connessione.Close()
                 End Using
                 MsgBox("Update Pelrerio.DB" & vbNewLine & "Update_TO_Ver6_1_0_0_Ver3", MsgBoxStyle.Information, "DalroZo")
 
