@@ -8,7 +8,7 @@ Public Class Anag_REPORT
         Try
             Call RegistrazioneEVENTO("CLOSE " & Me.Text)
         Catch ex As Exception
-            Me.Cursor = Cursors.Default ' ALT-31
+            Me.Cursor = Cursors.Default
             Clipboard.Clear()
             Dim currentMethodName = New StackFrame().GetMethod
             Dim Errmessage As String = ex.Message & vbCrLf & "(" & Me.Name & " - " & currentMethodName.Name & ")"
@@ -83,7 +83,7 @@ Public Class Anag_REPORT
                 Me.Cursor = Cursors.Default
             End Using
         Catch ex As Exception
-            Me.Cursor = Cursors.Default ' ALT-31
+            Me.Cursor = Cursors.Default
             Clipboard.Clear()
             Dim currentMethodName = New StackFrame().GetMethod
             Dim Errmessage As String = ex.Message & vbCrLf & "(" & Me.Name & " - " & currentMethodName.Name & ")"

@@ -4,7 +4,6 @@
 ''' </summary>
 Public Class PRJ_Revisione_PASSevo
 
-    'DbFix_1
 #Region "BGA_rev - Define General Variables"
 
     'Connessioni database
@@ -27,7 +26,6 @@ Public Class PRJ_Revisione_PASSevo
 
 #End Region
 
-    'GridFix_1
 #Region "Carica Database/Aggiorna Griglia"
 
     ''' <summary>
@@ -173,7 +171,6 @@ Public Class PRJ_Revisione_PASSevo
 
 #End Region
 
-    'GridFix_2
 #Region "Zoom Gestione"
 
     ''' <summary>
@@ -424,7 +421,6 @@ Public Class PRJ_Revisione_PASSevo
 
 #End Region
 
-    'GridFix_3
 #Region "Tools"
 
     'VIEW_ALL
@@ -514,7 +510,6 @@ Public Class PRJ_Revisione_PASSevo
 
 #End Region
 
-    'DbFix_2
 #Region "Button SaveDbifModified - Verifico salvataggio dati e Gestione Filtro"
 
     Private Sub C1TrueDBGrid1_BeforeColUpdate(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.BeforeColUpdateEventArgs) Handles C1TrueDBGrid1.BeforeColUpdate
@@ -714,7 +709,6 @@ Public Class PRJ_Revisione_PASSevo
 
 #End Region
 
-    'DbFix_3
 #Region "Button SaveDbifModified - Verifico salvataggio dati e Apri Connessione/Database Dialog"
 
     ''' <summary>
@@ -753,7 +747,6 @@ Public Class PRJ_Revisione_PASSevo
 
 #End Region
 
-    'AddICut_2
 #Region "Delete Filtered Data"
 
     Private Sub DeleteFilteredDataToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteFilteredDataToolStripMenuItem.Click
@@ -908,7 +901,6 @@ Public Class PRJ_Revisione_PASSevo
 
     End Sub
 
-    'LoadFix_1
 #Region "Load Project and checkTecha update"
 
     Private Sub PRJ_Revisione_PASSevo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -953,7 +945,6 @@ Public Class PRJ_Revisione_PASSevo
 
             'FIX: Imposto il Visual Style in base alle impostazioni di MySetting
             C1TrueDBGrid1.VisualStyle = CInt(My.Settings.BGA_VisualStyle)
-            'GridFix_2_2
 #Region "Aggiunge colonna Zoom"
 
             Dim column As C1.Win.C1TrueDBGrid.C1DisplayColumn
@@ -982,7 +973,6 @@ Public Class PRJ_Revisione_PASSevo
         End Try
     End Sub
 
-    'ClosFix_1
     Private Sub PRJ_Revisione_PASSevo_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
             ' Runs first so the user can still save edits before the layout is written and the
@@ -990,7 +980,6 @@ Public Class PRJ_Revisione_PASSevo
             Verifica_Modifiche_DataBASE()
 
             'Salva e uscita
-            'GridFix_2_2
 #Region "Salva Scelte di VisualStyle"
 
             'Salvataggio scelta di VisualStyle
