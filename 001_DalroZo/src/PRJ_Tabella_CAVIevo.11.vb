@@ -50,11 +50,14 @@ Partial Public Class PRJ_Tabella_CAVIevo
         Try
             TORMEDOR_connection_db2 = New OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             TORMEDOR_connection_db2.Open()
-            TORMEDOR_dataset_db2 = New DataSet
-            TORMEDOR_dataadapter_db2 = New OleDb.OleDbDataAdapter(QRY_STRING, TORMEDOR_connection_db2)
-            If CAVO IsNot Nothing Then TORMEDOR_dataadapter_db2.SelectCommand.Parameters.AddWithValue("?", CAVO)
-            TORMEDOR_builder_db2 = New OleDb.OleDbCommandBuilder(TORMEDOR_dataadapter_db2)
-            TORMEDOR_dataadapter_db2.Fill(TORMEDOR_dataset_db2, "TABELLA_INTERCONNESSIONI")
+            ' The dataset and adapter are built in locals and stored in the fields only after Fill
+            ' succeeds. If Fill throws, the fields still match the dataset the grid is bound to.
+            Dim newDataset As New DataSet
+            Dim newAdapter As New OleDb.OleDbDataAdapter(QRY_STRING, TORMEDOR_connection_db2)
+            If CAVO IsNot Nothing Then newAdapter.SelectCommand.Parameters.AddWithValue("?", CAVO)
+            Dim newBuilder As New OleDb.OleDbCommandBuilder(newAdapter)
+            newAdapter.Fill(newDataset, "TABELLA_INTERCONNESSIONI")
+            TORMEDOR_dataset_db2 = newDataset : TORMEDOR_dataadapter_db2 = newAdapter : TORMEDOR_builder_db2 = newBuilder
 
             BindingSource2.DataSource = TORMEDOR_dataset_db2
             BindingSource2.DataMember = "TABELLA_INTERCONNESSIONI"

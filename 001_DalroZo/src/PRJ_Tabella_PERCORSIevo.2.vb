@@ -85,10 +85,13 @@ Partial Public Class PRJ_Tabella_PERCORSIevo
         Try
             Connessione_SQL = New OleDbConnection(My.Settings.BGA_PRJ_strConn)
             Connessione_SQL.Open()
-            BGA_dataset = New DataSet
-            BGA_dataadapter = New OleDbDataAdapter(QRY_STRING, Connessione_SQL)
-            BGA_builder = New OleDbCommandBuilder(BGA_dataadapter)
-            BGA_dataadapter.Fill(BGA_dataset, "TABELLA_PERCORSI")
+            ' The dataset and adapter are built in locals and stored in the fields only after Fill
+            ' succeeds. If Fill throws, the fields still match the dataset the grid is bound to.
+            Dim newDataset As New DataSet
+            Dim newAdapter As New OleDbDataAdapter(QRY_STRING, Connessione_SQL)
+            Dim newBuilder As New OleDbCommandBuilder(newAdapter)
+            newAdapter.Fill(newDataset, "TABELLA_PERCORSI")
+            BGA_dataset = newDataset : BGA_dataadapter = newAdapter : BGA_builder = newBuilder
             BindingSource1.DataSource = BGA_dataset
             BindingSource1.DataMember = "TABELLA_PERCORSI"
             C1TrueDBGrid1.DataSource = BindingSource1

@@ -58,12 +58,15 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
             TORMEDOR_connection = New OleDb.OleDbConnection(My.Settings.TORMEDOR_PRJ_strConn)
             TORMEDOR_connection.Open()
-            TORMEDOR_dataset = New DataSet
-            TORMEDOR_dataadapter = New OleDb.OleDbDataAdapter(TORMEDOR_QRY, TORMEDOR_connection)
+            ' The dataset and adapter are built in locals and stored in the fields only after Fill
+            ' succeeds. If Fill throws, the fields still match the dataset the grid is bound to.
+            Dim newDataset As New DataSet
+            Dim newAdapter As New OleDb.OleDbDataAdapter(TORMEDOR_QRY, TORMEDOR_connection)
             ' The command builder lets Update generate its statements from the select, so the
             ' query must return a primary key or unique column for saving to work.
-            TORMEDOR_builder = New OleDb.OleDbCommandBuilder(TORMEDOR_dataadapter)
-            TORMEDOR_dataadapter.Fill(TORMEDOR_dataset, "TABELLA_CAVI")
+            Dim newBuilder As New OleDb.OleDbCommandBuilder(newAdapter)
+            newAdapter.Fill(newDataset, "TABELLA_CAVI")
+            TORMEDOR_dataset = newDataset : TORMEDOR_dataadapter = newAdapter : TORMEDOR_builder = newBuilder
             BGA_dataset = TORMEDOR_dataset : BGA_dataadapter = TORMEDOR_dataadapter : BGA_builder = TORMEDOR_builder
 
             BindingSource1.DataSource = TORMEDOR_dataset
@@ -116,10 +119,13 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
             End If
 
             TORMEDOR_connection_db2.Open()
-            TORMEDOR_dataset_db2 = New DataSet
-            TORMEDOR_dataadapter_db2 = New OleDb.OleDbDataAdapter(TORMEDOR_QRY, TORMEDOR_connection_db2)
-            TORMEDOR_builder_db2 = New OleDb.OleDbCommandBuilder(TORMEDOR_dataadapter_db2)
-            TORMEDOR_dataadapter_db2.Fill(TORMEDOR_dataset_db2, "TABELLA_RIEMPIMENTI")
+            ' The dataset and adapter are built in locals and stored in the fields only after Fill
+            ' succeeds. If Fill throws, the fields still match the dataset the grid is bound to.
+            Dim newDataset As New DataSet
+            Dim newAdapter As New OleDb.OleDbDataAdapter(TORMEDOR_QRY, TORMEDOR_connection_db2)
+            Dim newBuilder As New OleDb.OleDbCommandBuilder(newAdapter)
+            newAdapter.Fill(newDataset, "TABELLA_RIEMPIMENTI")
+            TORMEDOR_dataset_db2 = newDataset : TORMEDOR_dataadapter_db2 = newAdapter : TORMEDOR_builder_db2 = newBuilder
             BGA_dataset_db2 = TORMEDOR_dataset_db2 : BGA_dataadapter_db2 = TORMEDOR_dataadapter_db2 : BGA_builder_db2 = TORMEDOR_builder_db2
             BindingSource2.DataSource = TORMEDOR_dataset_db2
             BindingSource2.DataMember = "TABELLA_RIEMPIMENTI"
