@@ -884,7 +884,7 @@ Public Class Anag_PERCORSIevo
 
         Clipboard.Clear()
         ' Copies the cell text currently shown in the status bar, not a fresh read of the grid.
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
 
     End Sub
     REM

@@ -787,7 +787,7 @@ Public Class Anag_CAVIevo
 
     Private Sub RibbonButton1_Click(sender As Object, e As EventArgs) Handles RibbonButton1.Click
         Clipboard.Clear()
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
     End Sub
 
     Private Sub SaveDBbutton_Click(sender As Object, e As EventArgs) Handles SaveDBbutton.Click

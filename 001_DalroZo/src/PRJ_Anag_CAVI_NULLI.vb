@@ -504,7 +504,7 @@ Public Class PRJ_Anag_CAVI_NULLI
     '-----------------------
     Private Sub RibbonButton1_Click(sender As System.Object, e As System.EventArgs) Handles RibbonButton1.Click
         Clipboard.Clear()
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
     End Sub
 
     Private Sub PRJ_Anag_CAVI_NULLI_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load

@@ -787,7 +787,7 @@ MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
     ''' </summary>
     Private Sub RibbonButton1_Click(sender As Object, e As EventArgs) Handles RibbonButton1.Click
         Clipboard.Clear()
-        Clipboard.SetText(Me.RibbonButton1.Text)
+        If Me.RibbonButton1.Text <> "" Then Clipboard.SetText(Me.RibbonButton1.Text)
     End Sub
 
     Private Sub SaveDBbutton_Click(sender As Object, e As EventArgs) Handles SaveDBbutton.Click

@@ -712,7 +712,7 @@ Public Class PRJ_Anag_FILIevo
     Private Sub RibbonButton1_Click(sender As Object, e As EventArgs) Handles RibbonButton1.Click
         'Putta il Testo nella Clipboard
         Clipboard.Clear()
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
     End Sub
 
     ''' <summary>

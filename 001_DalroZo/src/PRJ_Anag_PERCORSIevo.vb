@@ -656,7 +656,7 @@ Public Class PRJ_Anag_PERCORSIevo
     ''' </summary>
     Private Sub RibbonButton1_Click(sender As Object, e As EventArgs) Handles RibbonButton1.Click
         Clipboard.Clear()
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
     End Sub
 
     ''' <summary>

@@ -648,7 +648,7 @@ Public Class PRJ_Revisione_BOBINEevo
     Private Sub RibbonButton1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RibbonButton1.Click
         ' The status button shows the current cell value, so clicking it copies that value.
         Clipboard.Clear()
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
     End Sub
 
     Private Sub SaveDBbutton_Click(sender As Object, e As EventArgs) Handles SaveDBbutton.Click

@@ -568,7 +568,7 @@ Public Class PRJ_Revisione_INTERCevo
     Private Sub RibbonButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RibbonButton1.Click
         ' Copies the current-cell text shown on the status bar button.
         Clipboard.Clear()
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
     End Sub
     Private Sub SaveDBbutton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveDBbutton.Click
         Try

@@ -704,7 +704,7 @@ Public Class PRJ_Revisione_PASSevo
     Private Sub RibbonButton1_Click(sender As Object, e As EventArgs) Handles RibbonButton1.Click
         'Copia il contenuto della cella corrente nella clipboard
         Clipboard.Clear()
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
     End Sub
 
 #End Region

@@ -547,7 +547,7 @@ Public Class PRJ_Revisione_TUBIevo
     End Sub
     Private Sub RibbonButton1_Click(sender As System.Object, e As System.EventArgs) Handles RibbonButton1.Click
         Clipboard.Clear()
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
     End Sub
     Private Sub SaveDBbutton_Click(sender As System.Object, e As System.EventArgs) Handles SaveDBbutton.Click
         Try

@@ -251,7 +251,7 @@ Partial Public Class PRJ_Tabella_CAVIevo
         Try
             Clipboard.Clear()
             ' Copies the button's own caption, not a grid value.
-            Clipboard.SetText(RibbonButton4.Text)
+            If RibbonButton4.Text <> "" Then Clipboard.SetText(RibbonButton4.Text)
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default

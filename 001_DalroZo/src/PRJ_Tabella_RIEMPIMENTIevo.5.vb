@@ -249,7 +249,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
     ''' </summary>
     Private Sub RibbonButton1_Click(sender As Object, e As EventArgs) Handles RibbonButton1.Click
         Clipboard.Clear()
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
 
     End Sub
 

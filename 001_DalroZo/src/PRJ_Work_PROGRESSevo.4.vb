@@ -106,7 +106,7 @@ Partial Public Class PRJ_Work_PROGRESSevo
     End Sub
     Private Sub RibbonButton1_Click(sender As Object, e As System.EventArgs) Handles RibbonButton1.Click
         Clipboard.Clear()
-        Clipboard.SetText(RibbonButton1.Text)
+        If RibbonButton1.Text <> "" Then Clipboard.SetText(RibbonButton1.Text)
     End Sub
 #End Region
 

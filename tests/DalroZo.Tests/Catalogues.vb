@@ -31,6 +31,14 @@ Public Module Catalogues
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Moves to the first empty cell of the first row with the arrow keys, then clicks the status button that shows it.</summary>
+    Public Sub CopiaCellaVuota(form As Form, grid As Control)
+        Dim view = Vista(grid)
+        view.CurrentCell = view.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.FormattedValue.ToString() = "")
+        view.GetType().GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(view, {New KeyEventArgs(Keys.Right)})
+        Click(Campo(Of Object)(form, "RibbonButton1"))
+    End Sub
+
     ''' <summary>The DataGridView the grid shows its rows in.</summary>
     Public Function Vista(grid As Control) As DataGridView
         Return grid.Controls.OfType(Of DataGridView).Single()

@@ -163,6 +163,7 @@ Public Class CataloguesTests
         Assert.False(g.Columns.Cast(Of C1DataColumn).Any(Function(c) c.FilterDropdown))
         Premi(f, "ViewAllToolStripMenuItem")
         Assert.Equal(3, Vista(g).RowCount)
+        CopiaCellaVuota(f, g)
         Assert.Empty(Messages)
     End Sub
 

@@ -71,6 +71,7 @@ Public Class RevisionsTests
         grid.Columns("DESCRIZIONE").Value = "Third issue"
         Campo(Of ToolStripItem)(f, "ViewAllToolStripMenuItem").PerformClick()
         Assert.Equal({"XX|Third issue"}, p.Sql("SELECT REVISIONE, DESCRIZIONE FROM " & table))
+        CopiaCellaVuota(f, grid)
 
         ' Closing publishes the last revision.
         Voce(f, "ToolStripButton1").PerformClick()
