@@ -544,7 +544,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
             Next i
 
             ' Aggiorno il Datagrid1 con l'elenco delle anagrafiche
-            Dim strQuery As String = "Select * From TABELLA_CAVI WHERE SEZIONE_CAVO LIKE '.....' "
+            Dim strQuery As String = "Select * From TABELLA_CAVI"
             Load_DataBASE(strQuery)
 
             Cursor = Cursors.Default
@@ -932,7 +932,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
                     & "                                SELECT '" & Replace(C1TrueDBGrid2.Columns("CODICE_CAVO").Value.ToString(), "'", "''") & "' AS Espr1, " _
                     & "                                '" & Replace(C1TrueDBGrid2.Columns("SEZIONE_CAVO").Value.ToString(), "'", "''") & "' AS Espr2, " _
                     & "                                '" & Replace(C1TrueDBGrid2.Columns("TIPO_CAVO").Value.ToString(), "'", "''") & "' AS Espr3, " _
-                    & "                                " & C1TrueDBGrid2.Columns("DIAMETRO_CAVO").Value.ToString() & " AS Espr4, " _
+                    & "                                ? AS Espr4, " _
                     & "                                '" & Replace(C1TrueDBGrid2.Columns("CODICE_FILO").Value.ToString(), "'", "''") & "' AS Espr5," _
                     & "                                '" & Replace(C1TrueDBGrid2.Columns("DESCRIZIONE_CAVO1").Value.ToString(), "'", "''") & "' AS Espr6," _
                     & "                                '" & Replace(C1TrueDBGrid2.Columns("DESCRIZIONE_CAVO2").Value.ToString(), "'", "''") & "' AS Espr7," _
@@ -948,6 +948,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
                 Dim comand As Data.OleDb.OleDbCommand
 
                 comand = New Data.OleDb.OleDbCommand(strComando, connessione)
+                comand.Parameters.AddWithValue("@DIAMETRO_CAVO", C1TrueDBGrid2.Columns("DIAMETRO_CAVO").Value)
 
                 comand.ExecuteNonQuery()
 
@@ -964,7 +965,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
             Dim stringa1 As String = "Update TABELLA_CAVI Set TABELLA_CAVI.CODICE_CAVO = '" & Replace(C1TrueDBGrid2.Columns("CODICE_CAVO").Value.ToString(), "'", "''") & "', " & _
                                     "TABELLA_CAVI.SEZIONE_CAVO = '" & Replace(C1TrueDBGrid2.Columns("SEZIONE_CAVO").Value.ToString(), "'", "''") & "', " & _
                                     "TABELLA_CAVI.TIPO_CAVO = '" & Replace(C1TrueDBGrid2.Columns("TIPO_CAVO").Value.ToString(), "'", "''") & "', " & _
-                                    "TABELLA_CAVI.DIAMETRO_CAVO = " & C1TrueDBGrid2.Columns("DIAMETRO_CAVO").Value.ToString() & ", " & _
+                                    "TABELLA_CAVI.DIAMETRO_CAVO = ?, " & _
                                     "TABELLA_CAVI.CODICE_FILO = '" & Replace(C1TrueDBGrid2.Columns("CODICE_FILO").Value.ToString(), "'", "''") & "'" & vbCrLf & _
                                     "WHERE(((TABELLA_CAVI.CAVO) = '" & Replace(CAVOcorrente, "'", "''") & "'));"
 
@@ -974,6 +975,7 @@ Public Class PRJ_Anag_CAVI_GLOBALE
             Dim comand2 As Data.OleDb.OleDbCommand
 
             comand2 = New Data.OleDb.OleDbCommand(stringa1, connessione2)
+            comand2.Parameters.AddWithValue("@DIAMETRO_CAVO", C1TrueDBGrid2.Columns("DIAMETRO_CAVO").Value)
 
             comand2.ExecuteNonQuery()
 

@@ -132,6 +132,23 @@ Public Class CataloguesTests
             Assert.Equal({"AB1", "AB2", "XY3"}, Enumerable.Range(1, sheet.LastRowNum).Select(Function(r) sheet.GetRow(r).GetCell(colonna).StringCellValue))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Global_cable_types_View_All_lists_every_cable_and_Apply_gives_them_the_chosen_type()
+        Dim p As New Project()
+        p.Sql("INSERT INTO TABELLA_CAVI (CAVO, SEZIONE_CAVO, DIAMETRO_CAVO) VALUES ('W1', '3x2.5', 9), ('W2', '4x16', 20)")
+        ' A type whose diameter is not known yet.
+        p.Sql("DELETE FROM ANAGRAFICA_CAVI; INSERT INTO ANAGRAFICA_CAVI (CODICE_CAVO, SEZIONE_CAVO, TIPO_CAVO) VALUES ('FG7', '3G1.5', 'FG7OR')")
+        Dim f = Apri(p, "RibbonButton95")
+        Dim g = Campo(Of C1TrueDBGrid)(f, "C1TrueDBGrid1")
+        Premi(f, "ViewAllToolStripMenuItem")
+        Assert.Equal({"W1", "W2"}, Valori(g, "CAVO").Where(Function(v) v <> ""))
+
+        Answer = DialogResult.Yes
+        Premi(f, "ApplyForCurrentSelectionToolStripMenuItem")
+        Assert.Equal({"W1|FG7|3G1.5|FG7OR|", "W2|FG7|3G1.5|FG7OR|"}, p.Sql("SELECT CAVO, CODICE_CAVO, SEZIONE_CAVO, TIPO_CAVO, DIAMETRO_CAVO FROM TABELLA_CAVI ORDER BY CAVO"))
+        Assert.Equal({"Pelrerio Info: Do you want apply current Cable Type (C.Evo db System) to cable in current selection ?", "Pelrerio Info: Cable code update successfully executed ... "}, Messages)
+    End Sub
 #End Region
 
 #Region "Each catalogue"
