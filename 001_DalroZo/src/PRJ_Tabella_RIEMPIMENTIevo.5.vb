@@ -8,9 +8,9 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
 
     ''' <summary>
     ''' Adds every tray listed in RibbonComboBox2 to the routing of the cable selected in
-    ''' C1TrueDBGrid1. Trays already in the routing are reported and skipped. For each new tray, a
-    ''' TABELLA_RIEMPIMENTI row is inserted, then the tray's fill is recalculated or the tray is
-    ''' marked for later.
+    ''' C1TrueDBGrid1. Trays already in the routing are reported and skipped, and so are trays that
+    ''' TABELLA_PERCORSI does not hold. For each new tray, a TABELLA_RIEMPIMENTI row is inserted,
+    ''' then the tray's fill is recalculated or the tray is marked for later.
     ''' </summary>
     Private Sub ImportCabletrayListToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportCabletrayListToolStripMenuItem.Click
 
@@ -65,7 +65,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                         TORMEDOR_tabFORMING.Fill(ds2, "TMP_TABLE")
 
                         ' This is true when at least one row came back. With no rows, PERCORSO stays
-                        ' Nothing.
+                        ' Nothing, and the tray is skipped below.
                         If ds2.Tables("TMP_TABLE").Rows.Count - 1 <> -1 Then
                             PERCORSO = ds2.Tables("TMP_TABLE").Rows(0).Item("PERCORSO").ToString
                             PERCORSO_RIEMPIMENTO = ds2.Tables("TMP_TABLE").Rows(0).Item("RIEMPIMENTO_PERCORSO").ToString
@@ -79,6 +79,7 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     Finally
                         CONN.Close()
                     End Try
+                    If PERCORSO Is Nothing Then Continue For
 
                     ' P and Z both map to REV_tp and T maps to REV_tt. Any other type leaves this
                     ' Nothing, which is stored as an empty string.

@@ -181,18 +181,19 @@ Public Class FillingTests
     <Fact>
     Public Sub Export_a_routing_as_a_tray_list_and_import_it_on_another_cable()
         Dim p = NewProject()
-        ' The _ of T_01 matches no other tray, such as TA01 listed before it.
+        ' The _ of T_01 matches no other tray, such as TA01 listed before it. T_GONE is a tray no longer in the table: the import skips it.
         p.Sql("INSERT INTO TABELLA_PERCORSI (REVISIONE_PERCORSO, PERCORSO, LUNGHEZZA_PERCORSO, LIVELLO_PERCORSO, DIMENSIONE_PERCORSO, TIPO_PERCORSO) VALUES ('A', 'TA01', 0, '1', 100, 'P'), ('A', 'T_01', 0, '1', 100, 'P')")
-        p.Sql("INSERT INTO TABELLA_RIEMPIMENTI (REVISIONE_RIEMPIMENTO, CAVO, PERCORSO) VALUES ('A', 'W1', 'T_01')")
+        p.Sql("INSERT INTO TABELLA_RIEMPIMENTI (REVISIONE_RIEMPIMENTO, CAVO, PERCORSO) VALUES ('A', 'W1', 'T_GONE'), ('A', 'W1', 'T_01')")
         Dim f = OpenFilling(p)
         f.ASCToolStripMenuItem.PerformClick()
-        Assert.Equal({"T001", "C001", "T_01"}, f.RibbonComboBox2.Items.Cast(Of Object).Select(Function(i) i.ToString))
+        Assert.Equal({"T001", "C001", "T_GONE", "T_01"}, f.RibbonComboBox2.Items.Cast(Of Object).Select(Function(i) i.ToString))
         GoTo_(f.C1TrueDBGrid1, 1)
         f.ImportCabletrayListToolStripMenuItem.PerformClick()
         Assert.Contains(Messages, Function(m) m.Contains("Cabletray 'T001' existing in current routing"))
         Assert.Contains(Messages, Function(m) m.Contains("Import Cabletray successfully completed"))
         Assert.Equal({"T001", "C001", "T_01"}, p.Sql("SELECT PERCORSO FROM TABELLA_RIEMPIMENTI WHERE CAVO = 'W2' ORDER BY ID"))
         Assert.Equal({"W2|14"}, p.Sql("SELECT CAVO, LUNGHEZZA_TOTALE FROM TABELLA_CAVI WHERE CAVO = 'W2'"))
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("error information"))
     End Sub
 
     <Fact>
