@@ -163,9 +163,9 @@ Partial Public Class PRJ_Tabella_RIEMPIMENTIevo
                     '*************************************************************************************************************************
                 End If
                 If Tipo_Percorso = "T" Then
-                    ' In this SQL, \ is integer division, so each diameter is halved and truncated
-                    ' before squaring. Example: diameter 15 gives 7*7*3.14 = 153.86, not 176.63.
-                    Dim QRY_STRING As String = "SELECT Sum(([DIAMETRO_CAVO]\2)*([DIAMETRO_CAVO]\2)*3.14) AS SommaDiSUPERFICI_CAVO " &
+                    ' The slash is floating division in Access SQL, so each radius keeps its
+                    ' fraction. Example: diameter 15 gives 7.5*7.5*3.14 = 176.63.
+                    Dim QRY_STRING As String = "SELECT Sum(([DIAMETRO_CAVO]/2)*([DIAMETRO_CAVO]/2)*3.14) AS SommaDiSUPERFICI_CAVO " &
                                                " FROM TABELLA_RIEMPIMENTI LEFT JOIN TABELLA_CAVI ON TABELLA_RIEMPIMENTI.CAVO = TABELLA_CAVI.CAVO GROUP BY TABELLA_RIEMPIMENTI.PERCORSO HAVING (((TABELLA_RIEMPIMENTI.PERCORSO)=?));"
                     If My.Settings.ProjectNAME_NETWORK_LocalFILLING Then
                         Dim2 = New OleDb.OleDbConnection(My.Settings.BGA_PRJ_strConn_LocalFILLING)
